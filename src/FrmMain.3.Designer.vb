@@ -1,0 +1,60 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents menuLng As System.Windows.Forms.ToolStripComboBox
+
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents chkExAdjTPS As System.Windows.Forms.CheckBox
+    Friend WithEvents chkExAdjRPM As System.Windows.Forms.CheckBox
+    Friend WithEvents menuTestInj As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tspBtnParameterA As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnOptionA As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnOilTime1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnOilAngle2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnIgnAngle3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnIgnTime4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnAFR5 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnCompEctInj7 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnCompEctIgn8 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnCompMap9 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnIdleLimit6 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tspBtnInfoA As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents lblEcuGuest As System.Windows.Forms.Label
+    Friend WithEvents tspAFR_Tab As System.Windows.Forms.ToolStrip
+    Friend WithEvents tspBtnAfrYes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspBtnAfrNo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuAFR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShowAFR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShowAfrPoor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLoginExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuReckonPassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrTx100ms As System.Windows.Forms.Timer
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents menuF5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuF6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GrpAFR_Setup As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoEx As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoOG As System.Windows.Forms.RadioButton
+    Friend WithEvents picOpenCloseAFR As System.Windows.Forms.PictureBox
+    Friend WithEvents lblAfrControl As System.Windows.Forms.Label
+    Friend WithEvents menuImp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GrpExAdj As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpEctMotor As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpMapMotor As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpIatInj As System.Windows.Forms.GroupBox
+    Friend WithEvents Dgv_IAT_INJ As System.Windows.Forms.DataGridView
+    Friend WithEvents GrpVEct As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpVIat As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpVMap As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpIdleLimit As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpOtherOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpStrtAdd As System.Windows.Forms.GroupBox
+    Friend WithEvents Dgv_EctStrt_Add As System.Windows.Forms.DataGridView
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents GrpTpsOption As System.Windows.Forms.GroupBox
+    Friend WithEvents Dgv_Tps_Option As System.Windows.Forms.DataGridView
+    Friend WithEvents GrpRpmOption As System.Windows.Forms.GroupBox
+    Friend WithEvents Dgv_Rpm_Option As System.Windows.Forms.DataGridView
+End Class

@@ -1,0 +1,142 @@
+Module UartDatTx
+
+    Public Sub proIntoRT()
+        proTxCommand(105)
+    End Sub
+
+    '==定时函数发送串口数据到ECU
+    Public Sub proTx100ms()
+        '======================================计数显示电压
+        UartTypeDef.Uart.timShow_vBt += 1
+
+        ' The threshold scales with the timer interval so the voltage display refreshes about
+        ' every 300 ms. At 100 ms the threshold is 3, so the flag is set on every fourth tick.
+        If UartTypeDef.Uart.timShow_vBt > 300 / FrmMain.tmrTx100ms.Interval Then
+            UartTypeDef.Uart.timShow_vBt = 0
+            UartTypeDef.Uart.B_SHOW_vBT = True
+        End If
+
+        '======================================发送
+        If TepyDeyModule.RT.switchDelay <> 0 Then
+            TepyDeyModule.RT.switchDelay -= 1
+        End If
+
+        If UartTypeDef.Uart.B_READY_TX Then
+
+            ' CurState takes the pending mode only when a frame actually goes out, so it always
+            ' reflects the last transmitted command.
+            If UartTypeDef.Uart.SwitchMode Then
+                UartTypeDef.Uart.CurState = UartTypeDef.Uart.CurStateTem
+                UartTypeDef.Uart.SwitchMode = False
+            End If
+
+            UartDatRx.ComTxString(TepyDeyModule.TxString)
+            ' Clearing the flag sends each built frame once. A new frame needs another
+            ' proTxCommand call.
+            UartTypeDef.Uart.B_READY_TX = False
+        End If
+    End Sub
+
+
+    ' 发送数据到tqmcu
+    '=======把命令封装好后发送
+    Public Function proTxCommand(ByVal iMode As Integer) As Boolean
+        Try
+            '=====================================================================
+            If iMode <> 105 Then
+                UartTypeDef.Uart.SwitchMode = True
+                UartTypeDef.Uart.CurStateTem = iMode
+            Else
+                UartTypeDef.Uart.CurState = 105
+            End If
+            '=====================================================================
+            TepyDeyModule.txOneEven = 0
+            TepyDeyModule.TxString = ""
+            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode)
+            Select Case iMode
+
+                Case 105
+
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(UartDatRx.proSwithNum()) '功能选择
+                Case 171
+                    UartTypeDef.Uart.ComandEven = iMode
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) 'ECU告诉我密码
+                Case 154
+                    UartTypeDef.Uart.ComandEven = UartDatRx.RetPageNumber() '去第几页
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(UartTypeDef.Uart.ComandEven)
+                Case 139
+                    UartTypeDef.Uart.ComandEven = iMode '读电子狗
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode)
+                Case 90
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) '停止测试喷油
+                Case 220
+                    ' Once tTEST_INJ passes Sum_Test_Inj, a 0 is sent to end the trial injection.
+                    ' Otherwise the next count, Sum_Test_Inj + 1, is sent.
+                    If TepyDeyModule.tTEST_INJ > TepyDeyModule.Sum_Test_Inj Then
+                        TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(0) '结束试喷
+                    Else
+                        TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(TepyDeyModule.Sum_Test_Inj + 1) '增加试喷
+                    End If
+                Case 72, 119
+                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) '长通 测试喷油
+                Case Else
+                    ' SwitchMode and CurStateTem are already set at this point, but the frame is
+                    ' never marked ready.
+                    Return False 'ERROR
+            End Select
+            '====================================求反码 和尾码
+            Dim iEven As Integer = TepyDeyModule.txOneEven Mod 256
+            ' The complement goes first, then the checksum. For a checksum of 60 this appends 195
+            ' and then 60.
+            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(255 - iEven)
+            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iEven)
+
+            '====================================帧头
+            Dim Mylen As Integer = Int((TepyDeyModule.TxString.Length + 1) / 3 + 1) Mod 256
+            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(Mylen)
+
+            '=====================================可以发送
+            UartTypeDef.Uart.B_READY_TX = True
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+
+
+    '===================================================================禁止用户选择dgv并发送页数
+    Public Sub proDgvEnter(ByVal IfCur As Boolean, ByVal numPage As Integer)
+
+        '=======================================================================
+        If UartDatRx.proComNormal() = False Then
+            Exit Sub
+        End If
+
+        If macroReckon.proCheckData = False Then
+            Exit Sub
+        End If
+
+        If ModlePassword.ifCheckNeedPassword() = False Then
+            Exit Sub
+        End If
+
+        '========================================================================
+        UartTypeDef.Uart.WrNumPage = numPage
+
+        ' 205 selects the current page and 188 selects the other one. Either value only takes
+        ' effect when proTx100ms next sends a ready frame.
+        If IfCur = True Then
+            UartTypeDef.Uart.CurStateTem = 205
+        Else
+            UartTypeDef.Uart.CurStateTem = 188
+        End If
+
+        UartTypeDef.Uart.SwitchMode = True
+        UartOther.isLoaded()
+        UartTypeDef.Uart.BOK = False
+        UartDatRx.proUartSendToEcu(UartTypeDef.Uart.WrNumPage)
+    End Sub
+
+End Module
