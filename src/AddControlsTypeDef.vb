@@ -50,6 +50,26 @@ Module AddControlsTypeDef
         Dgv_ImpTpsOption = Element_Course.UpDgv
         Dgv_ImpRpmOption = Element_Course.UpDgv
     End Enum
+    ''' <summary>
+    ''' Foreground styles of the generated controls.
+    ''' </summary>
+    Public Enum stMain
+        Lbl_label
+        Lbl_outScheck
+        Black
+        ForeGreenText
+        ForeBlueText
+    End Enum
+    ''' <summary>
+    ''' Placement patterns of the generated grids and labels.
+    ''' </summary>
+    Public Enum Element_Course
+        TopDW
+        DW_Right
+        TopDgvLblRight
+        DoubleLeftRight
+        UpDgv
+    End Enum
     Public menu As AddControls__
     ''' <summary>
     ''' A bound of 4 gives five items, indexes 0 to 4. These arrays and the single items below stay

@@ -24,6 +24,14 @@ Partial Module Afr_Record_Define
     Public idle_Byte As Byte
     Public REC As AfrRecordDefine
     Public frm As frmfrm
+    ''' <summary>
+    ''' One AFR record sample: RPM, TPS voltage and AFR.
+    ''' </summary>
+    Public Structure AfrRecordDefine
+        Public Rpm As Single
+        Public TpsV As Single
+        Public Afr As Single
+    End Structure
     Public Structure frmfrm
         Public frmMain As Byte
         Public frmAfrRecord As Byte

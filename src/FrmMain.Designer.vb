@@ -1,5 +1,21 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class FrmMain
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -2236,4 +2252,79 @@ Partial Class FrmMain
 
     End Sub
 
+    Friend WithEvents ToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripComboBox3 As ToolStripComboBox
+    Friend WithEvents Dgv_Oil_Time1 As DataGridView
+    Friend WithEvents StuState As StatusStrip
+    Friend WithEvents tspLblUart As ToolStripStatusLabel
+    Friend WithEvents MenuStrip As MenuStrip
+    Friend WithEvents MenuFile As ToolStripMenuItem
+    Friend WithEvents menuOpen As ToolStripMenuItem
+    Friend WithEvents menuSave As ToolStripMenuItem
+    Friend WithEvents menuSaveAS As ToolStripMenuItem
+    Friend WithEvents MenuData As ToolStripMenuItem
+    Friend WithEvents MenuCom As ToolStripMenuItem
+    Friend WithEvents SwCom As ToolStripComboBox
+    Friend WithEvents menuStudyTPS As ToolStripMenuItem
+    Friend WithEvents menuHelp As ToolStripMenuItem
+    Friend WithEvents MnuClolorSetup As ToolStripMenuItem
+    Friend WithEvents menuHelpFile1 As ToolStripMenuItem
+    Friend WithEvents menuAbout As ToolStripMenuItem
+    Friend WithEvents menuOpenParameter As ToolStripMenuItem
+    Friend WithEvents tspMain As ToolStrip
+    Friend WithEvents tspBtnOpen As ToolStripButton
+    Friend WithEvents tspBtnSave As ToolStripButton
+    Friend WithEvents tspBtnSaveAS As ToolStripButton
+    Friend WithEvents tspBtnRead As ToolStripButton
+    Friend WithEvents tspBtnSend As ToolStripButton
+    Friend WithEvents tspBtnReset As ToolStripButton
+    Friend WithEvents tspBtnOpenClose As ToolStripButton
+    Friend WithEvents tspBtnCoad As ToolStripButton
+    Friend WithEvents odlg As OpenFileDialog
+    Friend WithEvents tmrRxCom As Timer
+    Friend WithEvents Dgv_Oil_Angle1 As DataGridView
+    Friend WithEvents Dgv_Ign_Angle1 As DataGridView
+    Friend WithEvents Dgv_Ign_Time1 As DataGridView
+    Friend WithEvents Dgv_AFR_Dat1 As DataGridView
+    Friend WithEvents Dgv_ECT_INJ As DataGridView
+    Friend WithEvents Dgv_Ect_Motor As DataGridView
+    Friend WithEvents ESP As System.IO.Ports.SerialPort
+    Friend WithEvents Dgv_ECT_IGN As DataGridView
+    Friend WithEvents OpenFileDialog2 As OpenFileDialog
+    Friend WithEvents tspFunction As ToolStrip
+    Friend WithEvents Dgv_MAP_INJ As DataGridView
+    Friend WithEvents Dgv_Option As DataGridView
+    Friend WithEvents Dgv_vAFR As DataGridView
+    Friend WithEvents GrpInfo As GroupBox
+    Friend WithEvents GrpSoftSettings As GroupBox
+    Friend WithEvents ChkA_FVoltage As CheckBox
+    Friend WithEvents ChkTpsVoltage As CheckBox
+    Friend WithEvents ChkMapVoltage As CheckBox
+    Friend WithEvents ChkGwVoltage As CheckBox
+    Friend WithEvents GrpSetup As GroupBox
+    Friend WithEvents chkSpare As CheckBox
+    Friend WithEvents ChkMaxPower As CheckBox
+    Friend WithEvents ChkPassword As CheckBox
+    Friend WithEvents ChkNoMap As CheckBox
+    Friend WithEvents ChkOnlyAngle As CheckBox
+    Friend WithEvents sdlgAs As SaveFileDialog
+    Friend WithEvents lblVer As Label
+    Friend WithEvents sdlg As SaveFileDialog
+    Friend WithEvents tspNumber As ToolStrip
+    Friend WithEvents TspNo1 As ToolStripLabel
+    Friend WithEvents TspNo2 As ToolStripLabel
+    Friend WithEvents picSecond As PictureBox
+    Friend WithEvents picFirst As PictureBox
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents GrpChg As GroupBox
+    Friend WithEvents Dgv_Chg As DataGridView
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents ToolStripTextBox1 As ToolStripTextBox
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ToolStripTextBox2 As ToolStripTextBox
+    Friend WithEvents ToolStripComboBox1 As ToolStripComboBox
+    Friend WithEvents GrpVAFR As GroupBox
+    Friend WithEvents lblFontTest As Label
 End Class

@@ -171,6 +171,11 @@ Module GuestIcon
     Function __IsA15() As Boolean
         Return False
     End Function
+    '=================================
+    ' The idle actuator of this build is a step motor ("Motor(±STEP)"), not a solenoid.
+    Function __IsMotorSolenoid() As Boolean
+        Return False
+    End Function
 
     '====================Function:__IsA15_Voltage===========================
     '	Abstract:

@@ -695,4 +695,6 @@ Module proToolBar
             proSelect3(Obj2, False)
         End If
     End Sub
+    Public Sub __SetupSizeToolStripLabel()
+    End Sub
 End Module

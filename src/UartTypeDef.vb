@@ -60,6 +60,14 @@ Module UartTypeDef
     End Structure
 
     ''' <summary>
+    ''' Port states that draw the gauge faces grey: 0 is a closed port (CurState).
+    ''' </summary>
+    Enum EuartCmdReply
+        uart_NoneRs232 = 0
+        uart_GetPortList = -1
+    End Enum
+
+    ''' <summary>
     ''' COM_UART is a value type, so assigning Uart to a local makes a copy; changes must be made on
     ''' Uart itself.
     ''' </summary>

@@ -64,4 +64,7 @@ Module _____ColorAfr
         Return Dat
 
     End Function
+    ' 根据AFR的值让背景颜色渐变
+    Public Sub ColorAfrRecord(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal iCol As Integer, ByVal Afr As Single)
+    End Sub
 End Module

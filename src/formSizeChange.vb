@@ -105,16 +105,16 @@ Module formSizeChange
                 ResetGrp_New(.GrpTpsOption, TspDown, .Dgv_Tps_Option)
                 ResetGrp_New(.GrpRpmOption, TspDown, .Dgv_Rpm_Option)
                 ResetGrp_New(.GrpChg, TspDown, .Dgv_Chg)
-                ResetGrp_NewA15(GrpAutoShift, .GrpIdleLimit, Dgv_AutoShift.Item(1))
-                ResetGrp_NewA15(Grp_Four_Spare, GrpAutoShift, Dgv_Four_Spare.Item(1))
+                ResetGrp_NewA15(GrpAutoShift, .GrpIdleLimit, Dgv_AutoShift(1))
+                ResetGrp_NewA15(Grp_Four_Spare, GrpAutoShift, Dgv_Four_Spare(1))
             Else
                 ResetGrp_New(.GrpTpsOption, TspVoltage, .Dgv_Tps_Option)
                 ResetGrp_New(.GrpRpmOption, TspVoltage, .Dgv_Rpm_Option)
                 ' Without A15, GrpChg sits under GrpVAFR, which proRes_vAFR has already
                 ' positioned.
                 ResetGrp_New(.GrpChg, .GrpVAFR, .Dgv_Chg)
-                ResetGrp_New(GrpAutoShift, .GrpIdleLimit, Dgv_AutoShift.Item(1))
-                ResetGrp_New(Grp_Four_Spare, GrpAutoShift, Dgv_Four_Spare.Item(1))
+                ResetGrp_New(GrpAutoShift, .GrpIdleLimit, Dgv_AutoShift(1))
+                ResetGrp_New(Grp_Four_Spare, GrpAutoShift, Dgv_Four_Spare(1))
             End If
             proRes_Map_Motor()
             proResDgvIatInj()
@@ -198,17 +198,17 @@ Module formSizeChange
             If iGrp.Name = GrpAutoShift.Name Then
                 ' The Ign box is 10 px from the right edge and the Inj box is one box width plus 5
                 ' px to its left; both use the width of box 1.
-                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn.Item(1).Width - 10
-                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn.Item(1).Width - 5
+                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 10
+                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn(1).Width - 5
                 For i As Integer = 1 To 4
-                    AutoShift_ChkIgn.Item(i).top = Topp
-                    AutoShift_ChkIgn.Item(i).left = LLL
-                    AutoShift_ChkInj.Item(i).top = Topp
-                    AutoShift_ChkInj.Item(i).left = LLL2
-                    Dgv_AutoShift.Item(i).Item(0, 0).Value = "Data"
-                    Dgv_AutoShift.Item(i).Columns(0).HeaderCell.Value = "Name"
+                    AutoShift_ChkIgn(i).top = Topp
+                    AutoShift_ChkIgn(i).left = LLL
+                    AutoShift_ChkInj(i).top = Topp
+                    AutoShift_ChkInj(i).left = LLL2
+                    Dgv_AutoShift(i).Item(0, 0).Value = "Data"
+                    Dgv_AutoShift(i).Columns(0).HeaderCell.Value = "Name"
                 Next
-                For ICol As Integer = 1 To Dgv_AutoShift.Item(1).ColumnCount - 1
+                For ICol As Integer = 1 To Dgv_AutoShift(1).ColumnCount - 1
                     ' Column ICol shows the EnumAutoShift member whose value is ICol - 1, with
                     ' underscores turned into spaces; a value with no member comes back as the
                     ' bare number.
@@ -224,7 +224,7 @@ Module formSizeChange
                     For iRow As Integer = 1 To 4
                         ' Headers for all four grids come from grid 1's column count, so grids 2
                         ' to 4 need at least as many columns.
-                        Dgv_AutoShift.Item(iRow).Columns(ICol).HeaderCell.Value = sName
+                        Dgv_AutoShift(iRow).Columns(ICol).HeaderCell.Value = sName
                     Next
                 Next
             End If
@@ -246,20 +246,20 @@ Module formSizeChange
             iGrp.Height = DGV_HIGHT * (iDgv.RowCount + 2) + 2
             Dim LL As Integer = DGV_HIGHT
             If iGrp.Name = GrpAutoShift.Name Then
-                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn.Item(1).Width - 20
-                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn.Item(1).Width - 5
+                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 20
+                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn(1).Width - 5
                 For i As Integer = 1 To 4
-                    __A15_Font_B(AutoShift_ChkIgn.Item(i))
-                    __A15_Font_B(AutoShift_ChkInj.Item(i))
+                    __A15_Font_B(AutoShift_ChkIgn(i))
+                    __A15_Font_B(AutoShift_ChkInj(i))
                     ' Box bottoms line up with the first DGV_HIGHT band.
-                    AutoShift_ChkIgn.Item(i).top = LL - AutoShift_ChkIgn.Item(i).Height
-                    AutoShift_ChkIgn.Item(i).left = LLL
-                    AutoShift_ChkInj.Item(i).top = LL - AutoShift_ChkIgn.Item(i).Height
-                    AutoShift_ChkInj.Item(i).left = LLL2
-                    Dgv_AutoShift.Item(i).Item(0, 0).Value = "Data"
-                    Dgv_AutoShift.Item(i).Columns(0).HeaderCell.Value = "Name"
+                    AutoShift_ChkIgn(i).top = LL - AutoShift_ChkIgn(i).Height
+                    AutoShift_ChkIgn(i).left = LLL
+                    AutoShift_ChkInj(i).top = LL - AutoShift_ChkIgn(i).Height
+                    AutoShift_ChkInj(i).left = LLL2
+                    Dgv_AutoShift(i).Item(0, 0).Value = "Data"
+                    Dgv_AutoShift(i).Columns(0).HeaderCell.Value = "Name"
                 Next
-                For ICol As Integer = 1 To Dgv_AutoShift.Item(1).ColumnCount - 1
+                For ICol As Integer = 1 To Dgv_AutoShift(1).ColumnCount - 1
                     Dim sName As String = [Enum].Parse(GetType(EnumAutoShift), ICol - 1).ToString.Replace("_"c, " ")
                     Select Case ICol - 1
                         Case 2
@@ -270,7 +270,7 @@ Module formSizeChange
                             sName += "(Some)"
                     End Select
                     For iRow As Integer = 1 To 4
-                        Dgv_AutoShift.Item(iRow).Columns(ICol).HeaderCell.Value = sName
+                        Dgv_AutoShift(iRow).Columns(ICol).HeaderCell.Value = sName
                     Next
                 Next
             End If

@@ -1,0 +1,3 @@
+Public Class frmAfrPoor
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmAfrRecord
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmCOM
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmColorSetup
+
+End Class

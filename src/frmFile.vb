@@ -1,0 +1,3 @@
+Public Class frmFile
+
+End Class

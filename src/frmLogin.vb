@@ -1,0 +1,3 @@
+Public Class frmLogin
+
+End Class
