@@ -18,4 +18,24 @@ Public Class FrmMain
         Call PositiveCloseUart()
     End Sub
 
+    Private Sub FrmMain_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+        Call proLogin(e, Me)
+    End Sub
+
+    '---------- ECU link: timers and the ECU button ----------
+
+    '---------- ECU transfers ----------
+
+    '---------- Pages, gauges and switches ----------
+
+    '---------- Tune files ----------
+
+    '---------- Editing the tables ----------
+
+    '---------- AFR windows ----------
+
+    '---------- Login and passwords ----------
+
+    '---------- Language, colours and Help ----------
+
 End Class
