@@ -38,4 +38,33 @@ Public Class FrmMain
 
     '---------- Language, colours and Help ----------
 
+    Private Sub menuLng_SelectedIndexChanged(sender As Object, e As EventArgs) Handles menuLng.SelectedIndexChanged
+        ' ReadSystemLanguage selects the saved language during the start; nothing to do then.
+        If Not FrmMain_Load_Over Then Exit Sub
+        iniLng = menuLng.SelectedIndex
+        Call __SaveIniConfig()
+        Call LanguageSetup.SetupLanguage()
+    End Sub
+
+    Private Sub MnuClolorSetup_Click(sender As Object, e As EventArgs) Handles MnuClolorSetup.Click
+        CloseMainKey(False)
+        frmColorSetup.Show()
+    End Sub
+
+    Private Sub menuHelpFile1_Click(sender As Object, e As EventArgs) Handles menuHelpFile1.Click
+        proOpenDocument(IO.Path.Combine(Application.StartupPath, HELP_FILE1))
+    End Sub
+
+    Private Sub menuHelpFile2_Click(sender As Object, e As EventArgs) Handles menuHelpFile2.Click
+        proOpenDocument(IO.Path.Combine(Application.StartupPath, HELP_FILE2))
+    End Sub
+
+    Private Sub menuAbout_Click(sender As Object, e As EventArgs) Handles menuAbout.Click
+        proAbout()
+    End Sub
+
+    Private Sub menuDownloadsData_Click(sender As Object, e As EventArgs) Handles menuDownloadsData.Click
+        proOpenDocument(Customer.URL)
+    End Sub
+
 End Class
