@@ -28,6 +28,78 @@ Public Class FrmMain
 
     '---------- Pages, gauges and switches ----------
 
+    Private Sub tspBtnFun_Click(sender As Object, e As EventArgs) Handles tspBtnOilTime1.Click, tspBtnOilAngle2.Click, tspBtnIgnAngle3.Click, tspBtnIgnTime4.Click, tspBtnAFR5.Click, tspBtnIdleLimit6.Click, tspBtnCompEctInj7.Click, tspBtnCompEctIgn8.Click, tspBtnCompMap9.Click, tspBtnOptionA.Click, tspBtnParameterA.Click, tspBtnInfoA.Click
+        Call proToolStrip2(sender, SwObjNumber)
+    End Sub
+
+    Private Sub TspNo_Click(sender As Object, e As EventArgs) Handles TspNo1.Click, TspNo2.Click, TspNo3.Click, TspNo4.Click
+        Call proToolStrip2(SwObjFun, sender)
+    End Sub
+
+    Private Sub ChkTpsVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkTpsVoltage.CheckedChanged
+        Call AllRowHeader()
+        Call proExAdj_TpsOrRpm()
+    End Sub
+
+    Private Sub ChkMapVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkMapVoltage.CheckedChanged
+        Call proChkMapVoltage()
+    End Sub
+
+    Private Sub ChkGwVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkGwVoltage.CheckedChanged
+        Call proChkGwVoltage()
+    End Sub
+
+    Private Sub ChkA_FVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkA_FVoltage.CheckedChanged
+        Call __DrawRefrsh()
+    End Sub
+
+    Private Sub Chk_Color_CheckedChanged(sender As Object, e As EventArgs) Handles Chk_Color.CheckedChanged
+        ' The designer sets it before any page exists; Reset_FrmMain colours the tables itself.
+        If Not FrmMain_Load_Over Then Exit Sub
+        Call proDgv_Color()
+    End Sub
+
+    Private Sub Chk_TrueFalse_CheckedChanged(sender As Object, e As EventArgs) Handles Chk_TrueFalse.CheckedChanged
+        Call proTrueFalse(Chk_TrueFalse.Checked)
+        Call proDgv_Color()
+    End Sub
+
+    Private Sub ChkOnlyAngle_CheckedChanged(sender As Object, e As EventArgs) Handles ChkOnlyAngle.CheckedChanged
+        Call OnlyIgnAngle()
+    End Sub
+
+    Private Sub ChkPassword_CheckedChanged(sender As Object, e As EventArgs) Handles ChkPassword.CheckedChanged
+        Call proIfPassword()
+    End Sub
+
+    Private Sub chkExAdj_Click(sender As Object, e As EventArgs) Handles chkExAdjTPS.Click, chkExAdjRPM.Click
+        Call proExAdjChange(sender)
+    End Sub
+
+    Private Sub AfrControl_Click(sender As Object, e As EventArgs) Handles picOpenCloseAFR.Click, lblAfrControl.Click
+        Call proAFR_CONTROL()
+    End Sub
+
+    Private Sub tspBtnAfrYes_Click(sender As Object, e As EventArgs) Handles tspBtnAfrYes.Click
+        Call proAFR_OpenClose(ShowDgv, True)
+    End Sub
+
+    Private Sub tspBtnAfrNo_Click(sender As Object, e As EventArgs) Handles tspBtnAfrNo.Click
+        Call proAFR_OpenClose(ShowDgv, False)
+    End Sub
+
+    Private Sub menuOpenParameter_Click(sender As Object, e As EventArgs) Handles menuOpenParameter.Click
+        Call OpenCloseParameter()
+    End Sub
+
+    Private Sub picFirst_Click(sender As Object, e As EventArgs) Handles picFirst.Click
+        Call __Twin(1)
+    End Sub
+
+    Private Sub picSecond_Click(sender As Object, e As EventArgs) Handles picSecond.Click
+        Call __Twin(2)
+    End Sub
+
     '---------- Tune files ----------
 
     '---------- Editing the tables ----------

@@ -49,6 +49,7 @@ Module KeyDown
             If e.Modifiers = Keys.Control Then
                 Select Case e.KeyCode
                     Case Keys.L
+                        OpenCloseParameter()
                     Case Keys.R
                         .tspBtnReadAll.PerformClick()
                     Case Keys.T

@@ -696,5 +696,8 @@ Module proToolBar
         End If
     End Sub
     Public Sub __SetupSizeToolStripLabel()
+        For Each Item In FrmMain.tspFunction.Items
+            If TypeOf Item Is ToolStripLabel Then __SetupSizeToolStripLabelBB(Item)
+        Next
     End Sub
 End Module

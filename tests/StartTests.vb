@@ -1,7 +1,8 @@
 Public Class StartTests
     <Fact>
     Public Sub StartShowsTheFuelTable()
-        Dim rows = Ui.Run(Function() If(Ui.Main.Dgv_Oil_Time1.Visible, Ui.Main.Dgv_Oil_Time1.RowCount, -1))
+        ' The fuel table of the selected No. (the ECU mode decides which, LoginMoude.proNoEnable).
+        Dim rows = Ui.Run(Function() If(norteRen.ShowDgv.Visible AndAlso norteRen.ObjName(norteRen.ShowDgv) = "Dgv_Oil_Time", norteRen.ShowDgv.RowCount, -1))
         Assert.Null(Ui.StartError)
         Assert.Equal(14, rows)
     End Sub
