@@ -24,6 +24,23 @@ Public Class FrmMain
 
     '---------- ECU link: timers and the ECU button ----------
 
+    Private Sub tmrRxCom_Tick(sender As Object, e As EventArgs) Handles tmrRxCom.Tick
+        Call proUartTim()
+    End Sub
+
+    Private Sub tmrTx100ms_Tick(sender As Object, e As EventArgs) Handles tmrTx100ms.Tick
+        Call proTx100ms()
+    End Sub
+
+    Private Sub tspBtnOpenClose_Click(sender As Object, e As EventArgs) Handles tspBtnOpenClose.Click
+        If ESP.IsOpen Then
+            Uart.CurState = 0
+            Call ComOpenClose("CLOSE")
+        Else
+            Call ComOpenClose("OPEN")
+        End If
+    End Sub
+
     '---------- ECU transfers ----------
 
     '---------- Pages, gauges and switches ----------
