@@ -8,16 +8,6 @@ Public Class PagesTests
         Return Ui.Main.Controls.Find(name, True)(0)
     End Function
 
-    ''' <summary>A 53-byte live frame as proUartDat leaves it in Uart.Dat (hex, one space after each byte).</summary>
-    Private Shared Function RtFrame(rpm As Integer, ecuId As Byte) As String
-        Dim b(52) As Byte
-        b(0) = &HA1 : b(1) = 128 : b(6) = rpm \ 256 : b(7) = rpm Mod 256 : b(49) = ecuId
-        Dim sum As Integer = 0
-        For i = 0 To 50 : sum += b(i) : Next
-        b(51) = sum Mod 256 : b(52) = &HFF - b(0)
-        Return String.Concat(b.Select(Function(x) x.ToString("X2") & " "))
-    End Function
-
     <Fact>
     Public Sub EachPageButtonShowsItsGridAndNoSwitchesTheSet()
         Dim shown = Ui.Run(Function()
@@ -66,34 +56,39 @@ Public Class PagesTests
         Assert.Equal(("TspNo2", False, False), r)
     End Sub
 
+    ''' <summary>RT.RPM, and whether the live-cell marker is shown on the fuel-table column whose
+    ''' Dgv_Rpm_Option range holds it; its Left.</summary>
+    Private Shared Function Marker() As (Rpm As Integer, OnItsColumn As Boolean, Left As Integer)
+        Return Ui.Run(Function()
+                          Dim c = 1
+                          Do While c < 29 AndAlso Ui.Main.Dgv_Rpm_Option(c + 1, 0).Value <= RT.RPM : c += 1 : Loop
+                          Dim x = RtDgv.GetCellDisplayRectangle(c, 0, False)
+                          Return (RT.RPM, picRT_Block.Visible AndAlso picRT_Block.Left >= x.Left AndAlso picRT_Block.Left <= x.Right + 1, picRT_Block.Left)
+                      End Function)
+    End Function
+
     <Fact>
-    Public Sub LiveFrameMovesTheGaugeValuesAndTheCellMarker()
-        Dim r = Ui.Run(Function()
-                           Dim m = Ui.Main
-                           Dim wasFun = SwObjFun, wasId = ECU_ID_PC
-                           m.tspBtnOilTime1.PerformClick()
-                           ECU_ID_PC = 7
-                           ' What tmrRxCom's proUartTim does with a frame read in state 105.
-                           Uart.CurState = 105
-                           Uart.Dat = RtFrame(3000, 7)
-                           RxShuDat()
-                           Dim at3000 = (RT.RPM, picRT_Block.Visible, picRT_Block.Left, RtDgv.GetCellDisplayRectangle(6, 0, False))
-                           Uart.Dat = RtFrame(6000, 7)
-                           RxShuDat()
-                           Dim at6000 = (RT.RPM, picRT_Block.Visible, picRT_Block.Left, RtDgv.GetCellDisplayRectangle(12, 0, False))
-                           Uart.CurState = 0 : Uart.B_READY_TX = False : ECU_ID_PC = wasId
-                           ResetRT()
-                           __DrawRefrsh()
-                           proToolStrip2(wasFun, SwObjNumber)
-                           Return (at3000, at6000, picRT_Block.Visible)
-                       End Function)
-        Dim a = r.Item1, b = r.Item2
-        Assert.Equal((3000, True), (a.Item1, a.Item2))
-        Assert.Equal((6000, True), (b.Item1, b.Item2))
-        ' The marker sits on the 3000 rpm column, then on the 6000 rpm one.
-        Assert.InRange(a.Item3, a.Item4.Left - 1, a.Item4.Right)
-        Assert.InRange(b.Item3, b.Item4.Left - 1, b.Item4.Right)
-        Assert.False(r.Item3)
+    Public Sub LiveFramesFromTheEcuMoveTheGaugeValuesAndTheCellMarker()
+        Dim wasFun = Ui.Run(Function() SwObjFun)
+        Ui.Run(Sub() Ui.Main.tspBtnOilTime1.PerformClick())
+        Assert.True(Ecu.Connect())
+        Try
+            Assert.True(Ui.WaitFor(Function() picRT_Block.Visible, 5))
+            Dim first = Marker()
+            ' The stand-in's RPM moves by 300 a frame: wait until it is two columns on.
+            Assert.True(Ui.WaitFor(Function() Math.Abs(RT.RPM - first.Rpm) >= 1000, 10))
+            Dim second = Marker()
+            Assert.True(first.OnItsColumn, $"marker at {first.Left} for {first.Rpm} rpm")
+            Assert.True(second.OnItsColumn, $"marker at {second.Left} for {second.Rpm} rpm")
+            Assert.NotEqual(first.Left, second.Left)
+        Finally
+            Ecu.Disconnect()
+            Ui.Run(Sub()
+                       ResetRT()
+                       __DrawRefrsh()
+                       proToolStrip2(wasFun, SwObjNumber)
+                   End Sub)
+        End Try
     End Sub
 
     <Fact>
