@@ -179,4 +179,42 @@ Module DgvResetMoude
             WrDgvIdeLimit(.Dgv_Idle_Limit4, 3, 1, 14500)
         End With
     End Sub
+
+    ''' <summary>
+    ''' The grid of Obj's numbered family (Dgv_Oil_Time1..4, Dgv_AFR_Dat1..4, Dgv_Idle_Limit1..4...) for
+    ''' set n; Nothing for a grid outside the families.
+    ''' </summary>
+    Public Function __DgvNo(Obj As DataGridView, n As Integer) As DataGridView
+        Dim Found() As Control = FrmMain.Controls.Find(ObjName(Obj) & n, True)
+        If Found.Length = 0 Then Return Nothing
+        Return Found(0)
+    End Function
+
+    ''' <summary>
+    ''' Current Data Copy to No.n (0: every other No.): the shown table, or the Idle grid on the Idle
+    ''' page, goes to set n through the grids' own read and write routines.
+    ''' </summary>
+    Public Sub proCopyDgvTo(n As Integer)
+        Dim m As Integer = Mid(SwObjNumber.name, SwObjNumber.name.length)
+        Dim Obj As DataGridView = ShowDgv
+        If proIfDgvIdle() Then Obj = __DgvNo(DgvPageIdle, m)
+        For k As Integer = 1 To 4
+            If k <> m And (n = 0 Or n = k) Then
+                Dim ObjTo As DataGridView = __DgvNo(Obj, k)
+                If ObjTo Is Nothing Then Exit Sub
+                If proIfDgvIdle() Then
+                    For i As Integer = 0 To Obj.RowCount * 3 - 1
+                        WrDgvIdeLimit(ObjTo, i, 1, proRdDgv3(Obj, i))
+                    Next
+                Else
+                    For i As Integer = 0 To Obj.RowCount - 1
+                        For j As Integer = 1 To Obj.ColumnCount - 1
+                            proWriteDgvDat(ObjTo, j, i, proReadDgvDat(Obj, j, i))
+                        Next
+                    Next
+                End If
+            End If
+        Next
+        proDgv_Color()
+    End Sub
 End Module
