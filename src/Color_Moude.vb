@@ -96,7 +96,7 @@ Module Color_Moude
                     Exit Sub
             End Select
         End With
-        proWriteDgvDat(dgv, iCol, iRow, Value)
+        proWriteDgvDat(dgv, iCol, iRow, Math.Round(Value, 2))
         __CellColor(dgv, iCol, iRow, __ColorMax(dgv))
     End Sub
 

@@ -59,8 +59,8 @@ Public Class EditTests
                        If Ui.Main.Chk_Color.Checked Then Assert.NotEqual(Color.Empty, g(3, 2).Style.BackColor)
                        ' Enter ends the entry; the next digits start a new one, held at InjMax.
                        Key(g, Keys.Enter, Keys.D9, Keys.D9)
-                       Assert.Equal(norteRen.InjMax, CSng(g(3, 2).Value))
-                       Assert.Equal(norteRen.InjMax, CSng(g(5, 4).Value))
+                       Assert.Equal(norteRen.InjMax, CSng(g(3, 2).Value), 2)
+                       Assert.Equal(norteRen.InjMax, CSng(g(5, 4).Value), 2)
                    Finally
                        Restore(s)
                    End Try
