@@ -13,7 +13,7 @@ Module Ecu
     Dim Img(9962) As Byte
     Dim Code As Integer = 28, Mode As Integer = 2, Id As Integer = &H20, Pass As String = "0000"
     Dim Ver As String = "10.3", Silent As Boolean, Tick As Integer
-    ' RT frame of §8 (bytes 1-50); RPM, TPS, ECU_ID and flags are set per frame.
+    ' RT frame of §8 (bytes 1-50, flags 0); RPM, TPS and ECU_ID are set per frame.
     Const RT = "19 6C 80 02 00 0B B8 00 80 06 40 00 90 0A 00 0A 00 00 00 00 00 00 00 00 80 00 80 03 E0 03 E0 02 00 02 00 00 80 00 00 80 00 00 FB 00 00 00 00 00 20 00"
 
     Sub Main(args As String())
