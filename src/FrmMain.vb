@@ -34,6 +34,14 @@ Public Class FrmMain
 
     '---------- AFR windows ----------
 
+    Private Sub menuShowAFR_Click(sender As Object, e As EventArgs) Handles menuShowAFR.Click
+        Call FrmShow(frmAfrRecord)
+    End Sub
+
+    Private Sub menuShowAfrPoor_Click(sender As Object, e As EventArgs) Handles menuShowAfrPoor.Click
+        Call FrmShow(frmAfrPoor)
+    End Sub
+
     '---------- Login and passwords ----------
 
     '---------- Language, colours and Help ----------

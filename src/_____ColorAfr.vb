@@ -65,6 +65,15 @@ Module _____ColorAfr
 
     End Function
     ' 根据AFR的值让背景颜色渐变
+    ' 14.7 stays white; richer cells shade to red at 9, leaner ones to blue at 18.
     Public Sub ColorAfrRecord(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal iCol As Integer, ByVal Afr As Single)
+        Dim k As Integer
+        If Afr < 14.7 Then
+            k = proReckonA(14.7, 255, 9, 80, Afr)
+            dgv.Rows(iRow).Cells(iCol).Style.BackColor = Color.FromArgb(255, k, k)
+        Else
+            k = proReckonA(14.7, 255, 18, 80, Afr)
+            dgv.Rows(iRow).Cells(iCol).Style.BackColor = Color.FromArgb(k, k, 255)
+        End If
     End Sub
 End Module

@@ -24,11 +24,20 @@ Partial Class frmAfrPoor
     Private Sub InitializeComponent()
         Me.Tsp = New System.Windows.Forms.ToolStrip()
         Me.Dgv_AFR_Poor = New System.Windows.Forms.DataGridView()
+        Me.tspBtnRun = New System.Windows.Forms.ToolStripButton()
         Me.SuspendLayout()
         '
         'Tsp
         '
+        Me.Tsp.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tspBtnRun})
         Me.Tsp.Name = "Tsp"
+        '
+        'tspBtnRun
+        '
+        Me.tspBtnRun.Image = Global.norteRen.My.Resources.Resources.AFR_RUN
+        Me.tspBtnRun.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tspBtnRun.Name = "tspBtnRun"
+        Me.tspBtnRun.Text = "AFR Run"
         '
         'Dgv_AFR_Poor
         '
@@ -41,6 +50,7 @@ Partial Class frmAfrPoor
         Me.ClientSize = New System.Drawing.Size(800, 400)
         Me.Controls.Add(Me.Dgv_AFR_Poor)
         Me.Controls.Add(Me.Tsp)
+        Me.KeyPreview = True
         Me.Name = "frmAfrPoor"
         Me.Text = "AFR Adjust"
         Me.ResumeLayout(False)
@@ -50,4 +60,5 @@ Partial Class frmAfrPoor
 
     Friend WithEvents Tsp As ToolStrip
     Friend WithEvents Dgv_AFR_Poor As DataGridView
+    Friend WithEvents tspBtnRun As ToolStripButton
 End Class

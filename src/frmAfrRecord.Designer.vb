@@ -36,11 +36,17 @@ Partial Class frmAfrRecord
         '
         'tspBtnRecond
         '
+        Me.tspBtnRecond.Image = Global.norteRen.My.Resources.Resources.AFR_Record
+        Me.tspBtnRecond.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tspBtnRecond.Name = "tspBtnRecond"
+        Me.tspBtnRecond.Text = "AFR Record"
         '
         'tspBtnReadAfrRecord
         '
+        Me.tspBtnReadAfrRecord.Image = Global.norteRen.My.Resources.Resources.ReadAfrDat
+        Me.tspBtnReadAfrRecord.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tspBtnReadAfrRecord.Name = "tspBtnReadAfrRecord"
+        Me.tspBtnReadAfrRecord.Text = "Read AFR Record"
         '
         'Dgv_AFR_Record
         '
@@ -49,6 +55,7 @@ Partial Class frmAfrRecord
         'PicRT
         '
         Me.PicRT.Name = "PicRT"
+        Me.PicRT.Visible = False
         '
         'frmAfrRecord
         '
@@ -58,6 +65,7 @@ Partial Class frmAfrRecord
         Me.Controls.Add(Me.PicRT)
         Me.Controls.Add(Me.Dgv_AFR_Record)
         Me.Controls.Add(Me.Tsp)
+        Me.KeyPreview = True
         Me.Name = "frmAfrRecord"
         Me.Text = "AFR Record"
         Me.ResumeLayout(False)
