@@ -1,8 +1,9 @@
 ' Stand-in for the ECU (none can be had here): opens its end of the serial link and answers
 ' norteRen's frames (ref/ECU-PROTOCOL.md §3-§8) from one memory image, so what is written reads back.
 ' Logs each frame in hex to stderr. Run under mono with LD_PRELOAD=ptyshim.so:
-'   mono Ecu.exe PATH [--code=28] [--mode=2] [--id=32] [--password=0000] [--version=10.3] [--silent]
-' code: customer code of this build; mode: PC mode 1-3; silent: log frames, answer none.
+'   mono Ecu.exe PATH [--code=28] [--mode=2] [--id=32] [--password=0000] [--version=10.3] [--silent] [--afr]
+' code: customer code of this build; mode: PC mode 1-3; silent: log frames, answer none;
+' afr: play the AFR recorder instead (9-byte frames to 0x5A and 0x69, its record dump to 0x48).
 Imports System.IO.Ports
 
 Module Ecu
@@ -12,7 +13,7 @@ Module Ecu
     Const COMP = 247, SETS = 1237, SETLEN = 2172, EXADJ = 9925, PW = 161
     Dim Img(9962) As Byte
     Dim Code As Integer = 28, Mode As Integer = 2, Id As Integer = &H20, Pass As String = "0000"
-    Dim Ver As String = "10.3", Silent As Boolean, Tick As Integer
+    Dim Ver As String = "10.3", Silent As Boolean, Afr As Boolean, Tick As Integer
     ' RT frame of §8 (bytes 1-50); RPM, TPS, ECU_ID and flags are set per frame.
     Const RT = "19 6C 80 02 00 0B B8 00 80 06 40 00 90 0A 00 0A 00 00 00 00 00 00 00 00 80 00 80 03 E0 03 E0 02 00 02 00 00 80 00 00 80 00 00 FB 00 00 00 00 00 20 00"
 
@@ -25,6 +26,7 @@ Module Ecu
             If a.StartsWith("--password=") Then Pass = v
             If a.StartsWith("--version=") Then Ver = v
             If a = "--silent" Then Silent = True
+            If a = "--afr" Then Afr = True
         Next
         Factory()
         Dim p As New SerialPort(args(0), 38400, Parity.Even, 8, StopBits.Two)
@@ -80,6 +82,7 @@ Module Ecu
 
     Function Answer(f As Byte()) As Byte()
         Dim pg = f(1), n As Integer, o As Integer
+        If Afr And (f(0) = &H5A Or f(0) = &H69) Then Return Frame(&HA5, New Byte(5) {})
         Select Case f(0)
             Case &H5A : Return Identity()
             Case &H69 : Return If(pg >= 128, Record(), Live())
@@ -149,6 +152,9 @@ Module Ecu
         d(0) = tps \ 4 : d(46) = tps Mod 4
         d(5) = rpm >> 8 : d(6) = rpm And 255
         d(48) = Id
+        ' Flags: O2 sensor present (bit 3), as in the record frames; without it the program stops
+        ' an AFR recording on the next live frame.
+        d(49) = 8
         Return Frame(&HA1, d)
     End Function
 
