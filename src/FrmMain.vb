@@ -36,6 +36,18 @@ Public Class FrmMain
 
     '---------- Login and passwords ----------
 
+    Private Sub mnuLoginExit_Click(sender As Object, e As EventArgs) Handles mnuLoginExit.Click
+        Call proLoginUser()
+    End Sub
+
+    Private Sub mnuChangePassword_Click(sender As Object, e As EventArgs) Handles mnuChangePassword.Click
+        Call proChangePassword()
+    End Sub
+
+    Private Sub menuReckonPassword_Click(sender As Object, e As EventArgs) Handles menuReckonPassword.Click
+        Call proReckonPassword()
+    End Sub
+
     '---------- Language, colours and Help ----------
 
 End Class

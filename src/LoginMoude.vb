@@ -3,8 +3,29 @@ Module LoginMoude
     End Sub
 
     Public Sub pro_mnuLoginExitName()
+        ' mnuLoginExit logs in at level 0 and out above it (proLoginUser).
+        If BLogin = 0 Then
+            FrmMain.mnuLoginExit.Text = "登陆"
+        Else
+            FrmMain.mnuLoginExit.Text = "退出登陆"
+        End If
     End Sub
 
     Public Sub proCheckSOLRIVIA()
+        ' F12: the factory password, checked by TeltariaDll alone.
+        Dim s As String = InputBox("Factory password", "F12")
+        If IsSys.IsFtcPassword(s) = True Then OverLogin(3)
+    End Sub
+
+    Public Sub proReckonPassword()
+        ' Digits are encoded; anything else is taken as a code and decoded back to its digits.
+        Dim s As String = InputBox("Password or code", "计算密码")
+        If s = "" Then Exit Sub
+        If CheckNumber0To9(s) Then
+            s = proEncoding(s)
+        Else
+            s = proDecoding(s)
+        End If
+        InputBox("Password or code", "计算密码", s)
     End Sub
 End Module
