@@ -36,6 +36,11 @@ Public Class LoginTests
         Return Application.OpenForms("frmLogin")
     End Function
 
+    Private Function ComShown() As Boolean
+        Dim f = Application.OpenForms("frmCOM")
+        Return f IsNot Nothing AndAlso f.Visible
+    End Function
+
     <Fact>
     Public Sub F8WithoutEcuSaysNotConnected()
         Ui.Run(Sub() proLogin(New KeyEventArgs(Keys.F8), Ui.Main))
@@ -93,6 +98,100 @@ Public Class LoginTests
             Assert.Equal("2468", Answer(box2, ""))
         Finally
             Ui.Run(Sub() OverLogin(0))
+        End Try
+    End Sub
+
+    ''' <summary>Enters s in the open frmLogin, presses OK and returns lblTishi (Nothing once it closed).</summary>
+    Private Function Enter(s As String) As String
+        Return Ui.Run(Function()
+                          Login.txtInputPassword.Text = s
+                          Login.btnOK.PerformClick()
+                          Return If(Login() Is Nothing, Nothing, Login.lblTishi.Text)
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub EcuPasswordLogsInAtLevel1()
+        Assert.True(Ecu.Connect())
+        Try
+            Ui.Run(Sub() Ui.Main.mnuLoginExit.PerformClick())
+            Assert.Null(Enter("0000"))
+            Assert.Equal(1, Ui.Run(Function() BLogin))
+            Assert.True(Ui.Run(Function() picRtDat.Visible AndAlso Ui.Main.mnuChangePassword.Available AndAlso Ui.Main.MenuStrip.Enabled))
+            Assert.Equal("退出登陆", Ui.Run(Function() Ui.Main.mnuLoginExit.Text))
+        Finally
+            Ui.Run(Sub() OverLogin(0))
+            Ecu.Disconnect()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WrongOrEmptyEntryIsShownInTheHint()
+        Assert.True(Ecu.Connect())
+        Try
+            Ui.Run(Sub() proLogin(New KeyEventArgs(Keys.F8), Ui.Main))
+            Assert.Equal("请输入密码", Enter(""))
+            Assert.Equal("密码错误", Enter("1234"))
+            Assert.Equal(0, Ui.Run(Function() BLogin))
+        Finally
+            Ui.Run(Sub() If Login() IsNot Nothing Then Login.btnCancel.PerformClick())
+            Ecu.Disconnect()
+        End Try
+    End Sub
+
+    ''' <summary>Opens frmChangePassword with F7 (logged in at level 1) and fills it.</summary>
+    Private Function Change(old As String, pw As String, again As String) As frmChangePassword
+        Return Ui.Run(Function()
+                          OverLogin(1)
+                          proLogin(New KeyEventArgs(Keys.F7), Ui.Main)
+                          Dim f As frmChangePassword = Application.OpenForms("frmChangePassword")
+                          f.TextBox1.Text = old : f.TextBox2.Text = pw : f.TextBox3.Text = again
+                          Return f
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub ChangedPasswordReachesTheEcuAndLogsIn()
+        Assert.True(Ecu.Connect())
+        Try
+            Dim f = Change("0000", "4321", "4321")
+            Dim n = Ecu.Sent("CD B0 04 03 02 01 00 00")
+            Ui.Run(Sub() f.btnOK.PerformClick())
+            Assert.True(Ui.WaitFor(Function() Ecu.Sent("CD B0 04 03 02 01 00 00") = n + 1, 10))
+            ' frmCOM ends the transfer; the new password comes back in the ECU's identity.
+            Ui.WaitFor(Function() Not ComShown(), 5)
+            Ui.Run(Sub() OverLogin(0))
+            Ecu.Disconnect()
+            Assert.True(Ecu.Connect())
+            Ui.Run(Sub() Ui.Main.mnuLoginExit.PerformClick())
+            Assert.Null(Enter("4321"))
+            Assert.Equal(1, Ui.Run(Function() BLogin))
+        Finally
+            Ui.Run(Sub()
+                       OverLogin(0)
+                       Password_ECU = "0000" : Password_PC = "0000"
+                       If ComShown() Then Application.OpenForms("frmCOM").Hide()
+                   End Sub)
+            Ecu.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MismatchedNewEntriesAreRefused()
+        Assert.True(Ecu.Connect())
+        Try
+            Dim f = Change("0000", "1111", "2222")
+            Dim n = Ecu.Sent("CD")
+            Dim ended = Later(Sub() f.btnOK.PerformClick())
+            Dim box = Dialog("Exclamation")
+            Ui.Run(Sub() box.Close())
+            Assert.True(Ui.WaitFor(ended, 10))
+            Assert.Equal(n, Ecu.Sent("CD"))
+            Ui.Run(Sub() f.btnCancel.PerformClick())
+            Assert.True(Ui.Run(Function() f.IsDisposed AndAlso Ui.Main.MenuStrip.Enabled))
+        Finally
+            Ui.Run(Sub() OverLogin(0))
+            Ecu.Disconnect()
         End Try
     End Sub
 End Class
