@@ -241,14 +241,14 @@ Module FileModule
         If proCheckString(1, "garleNix Pro Ver") = False Then Return 0
         If proCheckString(NumberStart, vbNewLine) = False Then Return 0
         Dim LEN As Integer
-        ' The number is taken from character 14 up to the first line break after the marker. A
-        ' missing marker or line break, or a break at or before position 14, gives version 0.
-        If NumberEnd > 14 Then
-            LEN = NumberEnd - 14
+        ' The number is taken from just after the marker up to the first line break after it. A
+        ' missing marker or line break, or nothing between them, gives version 0.
+        If NumberEnd > NumberStart + VER_DATA.Length Then
+            LEN = NumberEnd - NumberStart - VER_DATA.Length
         Else
             Return 0
         End If
-        Dim sNumber As String = Mid(FileString, 14, LEN)
+        Dim sNumber As String = Mid(FileString, NumberStart + VER_DATA.Length, LEN)
 
         Dim s As Single = CommaDecimal(sNumber)
         Return s
@@ -258,9 +258,9 @@ Module FileModule
 
         ' Shows the progress form before reading. Every exception below ends in proOpenFileError.
         proFrmFileIfShow(True, 0, "")
-        __ReadFileString(path)
-        Dim k As String = FileString.Length
         Try
+            __ReadFileString(path)
+            Dim k As String = FileString.Length
             FileVer = ReadFileVer()
             OpenNewFile()
             AllRowHeader()
