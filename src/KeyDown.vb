@@ -60,6 +60,8 @@ Module KeyDown
                 Select Case e.KeyCode
                     Case Keys.Enter
                         .tspBtnSend.PerformClick()
+                        ' The Enter character is dropped so txtInput does not send it again.
+                        e.SuppressKeyPress = True
                     Case Keys.F7
                         .mnuChangePassword.PerformClick()
                     Case Keys.F8
@@ -138,6 +140,25 @@ Module KeyDown
         If Not proCheckPc() Then Exit Sub
         If Not ifCheckNeedPassword() Then Exit Sub
         proTxCommand(&H9A)
+        isLoaded()
+    End Sub
+
+    Public Sub proKeyWrCur()
+        ' The guards of write-all; proDgvEnter checks the data and the password itself.
+        If Not proComNormal() Then Exit Sub
+        If ECU_MODE >= 4 Then
+            proVerNoUart()
+            Exit Sub
+        End If
+        proDgvEnter(True, RetPageNumber())
+    End Sub
+
+    Public Sub proKeyReset()
+        ' Restores the factory data: the ECU answers with all its tables, as for read-all.
+        If Not proComNormal() Then Exit Sub
+        If Not ifCheckNeedPassword() Then Exit Sub
+        If BLogin <> 3 Then If proIfOk(Lng(109)) = False Then Exit Sub
+        proTxCommand(&H8B)
         isLoaded()
     End Sub
 

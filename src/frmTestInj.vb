@@ -1,0 +1,25 @@
+''' <summary>
+''' The injector test: start asks the ECU to fire the injector (0xDC), stop ends it with 0x5A.
+''' </summary>
+Public Class frmTestInj
+
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+        ' With tTEST_INJ not past Sum_Test_Inj the frame asks for Sum_Test_Inj + 1; RxShuDat case
+        ' 220 sends it again after each answer until stop.
+        tTEST_INJ = 0
+        proTxCommand(&HDC)
+        picState.Image = My.Resources.TEST_INJ_WORK
+    End Sub
+
+    Private Sub btnStop_Click(sender As Object, e As EventArgs) Handles btnStop.Click
+        ' The ECU's identity answer to 0x5A brings back live data.
+        proTxCommand(90)
+        picState.Image = My.Resources.TEST_INJ_STOP
+    End Sub
+
+    Private Sub frmTestInj_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If Uart.CurStateTem = 220 Then proTxCommand(90)
+        CloseMainKey(True)
+    End Sub
+
+End Class
