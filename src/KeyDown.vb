@@ -59,9 +59,8 @@ Module KeyDown
             Else
                 Select Case e.KeyCode
                     Case Keys.Enter
-                        .tspBtnSend.PerformClick()
-                        ' The Enter character is dropped so txtInput does not send it again.
-                        e.SuppressKeyPress = True
+                        ' In txtInput the Enter character sends (proTxtOnlyNumber), so it is not sent twice.
+                        If Not .txtInput.Focused Then .tspBtnSend.PerformClick()
                     Case Keys.F7
                         .mnuChangePassword.PerformClick()
                     Case Keys.F8
