@@ -1109,7 +1109,8 @@ Module UartDatRx
 
             Case 220
                 Uart.nNoRT = 0
-                If proRTuart() Then Call proTxCommand(220)
+                ' As in case 105, a command queued meanwhile (stop: 0x5A) is not overwritten.
+                If proRTuart() Then If Not Uart.SwitchMode Then Call proTxCommand(220)
 
 
             Case 72, 139, 154, 171
