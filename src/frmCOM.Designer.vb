@@ -51,8 +51,7 @@ Partial Class frmCOM
         '
         'frmCOM
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackgroundImage = My.Resources.Resources.comBack
         Me.ClientSize = New System.Drawing.Size(480, 300)
         Me.ControlBox = False

@@ -25,13 +25,14 @@ Partial Class frmTestInj
         Me.picState = New System.Windows.Forms.PictureBox()
         Me.btnStart = New System.Windows.Forms.Button()
         Me.btnStop = New System.Windows.Forms.Button()
+        Me.btnClose = New System.Windows.Forms.Button()
         CType(Me.picState, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'picState
         '
         Me.picState.Image = My.Resources.Resources.TEST_INJ_ready
-        Me.picState.Location = New System.Drawing.Point(110, 20)
+        Me.picState.Location = New System.Drawing.Point(160, 20)
         Me.picState.Name = "picState"
         Me.picState.Size = New System.Drawing.Size(100, 100)
         Me.picState.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -41,7 +42,7 @@ Partial Class frmTestInj
         'btnStart
         '
         Me.btnStart.Image = My.Resources.Resources.TestInj_Start
-        Me.btnStart.Location = New System.Drawing.Point(40, 140)
+        Me.btnStart.Location = New System.Drawing.Point(30, 140)
         Me.btnStart.Name = "btnStart"
         Me.btnStart.Size = New System.Drawing.Size(100, 40)
         Me.btnStart.TabIndex = 0
@@ -52,7 +53,7 @@ Partial Class frmTestInj
         'btnStop
         '
         Me.btnStop.Image = My.Resources.Resources.TestInj_Stop
-        Me.btnStop.Location = New System.Drawing.Point(180, 140)
+        Me.btnStop.Location = New System.Drawing.Point(160, 140)
         Me.btnStop.Name = "btnStop"
         Me.btnStop.Size = New System.Drawing.Size(100, 40)
         Me.btnStop.TabIndex = 1
@@ -60,11 +61,21 @@ Partial Class frmTestInj
         Me.btnStop.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
         Me.btnStop.UseVisualStyleBackColor = True
         '
+        'btnClose
+        '
+        Me.btnClose.Location = New System.Drawing.Point(290, 140)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(100, 40)
+        Me.btnClose.TabIndex = 3
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
         'frmTestInj
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(320, 200)
+        Me.ClientSize = New System.Drawing.Size(420, 200)
+        Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnStop)
         Me.Controls.Add(Me.btnStart)
         Me.Controls.Add(Me.picState)
@@ -84,5 +95,6 @@ Partial Class frmTestInj
     Friend WithEvents picState As PictureBox
     Friend WithEvents btnStart As Button
     Friend WithEvents btnStop As Button
+    Friend WithEvents btnClose As Button
 
 End Class

@@ -17,7 +17,12 @@ Public Class frmTestInj
         picState.Image = My.Resources.TEST_INJ_STOP
     End Sub
 
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
     Private Sub frmTestInj_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Closing during a test stops it first.
         If Uart.CurStateTem = 220 Then proTxCommand(90)
         CloseMainKey(True)
     End Sub

@@ -187,8 +187,8 @@ Public Class TransferTests
         Dim n = Ecu.Sent("DC")
         Threading.Thread.Sleep(500)
         Assert.Equal(n, Ecu.Sent("DC"))
-        Ui.Run(Sub() f.Close())
-        Assert.True(Ui.Run(Function() Ui.Main.MenuStrip.Enabled))
+        Ui.Run(Sub() f.btnClose.PerformClick())
+        Assert.True(Ui.Run(Function() Application.OpenForms("frmTestInj") Is Nothing AndAlso Ui.Main.MenuStrip.Enabled))
     End Sub
 
     <Fact>
