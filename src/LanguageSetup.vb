@@ -47,6 +47,7 @@ Module LanguageSetup
         LngText(94) = {"ECT Start Add", "ECT Start Add", "ECT Start Add", "缸温启动增量", "缸溫啟動增量", "ECT Start Add", "ECT Start Add", "ECT Start Add"}
         LngText(98) = {"The file cannot be opened.", "Không mở được tệp.", "ไม่สามารถเปิดไฟล์ได้", "文件打开错误。", "檔案開啟錯誤。", "File tidak dapat dibuka.", "Fail tidak dapat dibuka.", "Hindi mabuksan ang file."}
         LngText(108) = {"Send all data to the ECU?", "Gửi tất cả dữ liệu đến ECU?", "ส่งข้อมูลทั้งหมดไปยัง ECU?", "发送所有数据到ECU？", "傳送所有資料到ECU？", "Kirim semua data ke ECU?", "Hantar semua data ke ECU?", "Ipadala ang lahat ng data sa ECU?"}
+        LngText(109) = {"Restore the factory data?", "Khôi phục dữ liệu gốc?", "คืนค่าข้อมูลจากโรงงาน?", "恢复出厂数据？", "恢復出廠資料？", "Kembalikan data pabrik?", "Pulihkan data kilang?", "Ibalik ang factory data?"}
         LngText(110) = {"Read all data from the ECU?", "Đọc tất cả dữ liệu từ ECU?", "อ่านข้อมูลทั้งหมดจาก ECU?", "读取ECU全部数据？", "讀取ECU全部資料？", "Baca semua data dari ECU?", "Baca semua data dari ECU?", "Basahin ang lahat ng data mula sa ECU?"}
         LngText(111) = {"Off", "Tắt", "ปิด", "关闭", "關閉", "Mati", "Tutup", "Sarado"}
         LngText(112) = {"Normal", "Bình thường", "ปกติ", "正常", "正常", "Normal", "Normal", "Normal"}
