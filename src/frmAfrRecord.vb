@@ -1,5 +1,10 @@
 Public Class frmAfrRecord
 
+    Private Sub frmAfrRecord_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' The grid takes the keys and mouse as FrmMain's grids do, so the selection stays in step.
+        __AddControlsCom(Dgv_AFR_Record)
+    End Sub
+
     Private Sub frmAfrRecord_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' Until start-up is over proInilitizeDataGridView sizes the grid. The state kept here is
         ' the one FrmShow restores from minimised.
@@ -29,22 +34,6 @@ Public Class frmAfrRecord
         If Not proComNormal() Then Exit Sub
         proTxCommand(&H48)
         isLoaded()
-    End Sub
-
-    Private Sub Dgv_AFR_Record_MouseDown(sender As Object, e As MouseEventArgs) Handles Dgv_AFR_Record.MouseDown
-        proDgvMouseDown(Dgv_AFR_Record)
-    End Sub
-
-    Private Sub Dgv_AFR_Record_MouseMove(sender As Object, e As MouseEventArgs) Handles Dgv_AFR_Record.MouseMove
-        proDgvMove(Dgv_AFR_Record, e)
-    End Sub
-
-    Private Sub Dgv_AFR_Record_MouseClick(sender As Object, e As MouseEventArgs) Handles Dgv_AFR_Record.MouseClick
-        proDgvMouseClick(Dgv_AFR_Record, e)
-    End Sub
-
-    Private Sub Dgv_AFR_Record_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Dgv_AFR_Record.ColumnHeaderMouseClick
-        proColumnHeaderMouseClick(Dgv_AFR_Record, e)
     End Sub
 
 End Class

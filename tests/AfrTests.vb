@@ -133,7 +133,8 @@ Public Class AfrTests
     <Fact>
     Public Sub CorrectionsAppliedTwiceChangeTheFuelTableOnce()
         Dim r = Ui.Run(Function()
-                           Dim fuel = Ui.Main.Dgv_Oil_Time1
+                           ' The fuel table of the selected No., which proAFR_Run corrects.
+                           Dim fuel = __DgvNo(Ui.Main.Dgv_Oil_Time1, CInt(Right(SwObjNumber.Name, 1)))
                            Dim before = CSng(fuel(3, 5).Value)
                            Poor.Dgv_AFR_Poor(3, 5).Value = 0.5
                            Poor.tspBtnRun.PerformClick()
