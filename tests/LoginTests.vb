@@ -1,16 +1,6 @@
 Imports norteRen
 
 Public Class LoginTests
-    ''' <summary>Starts a step that opens a modal box; the result tells when the step has ended.</summary>
-    Private Function Later(a As Action) As Func(Of Boolean)
-        Dim done = False
-        Ui.Run(Sub() Ui.Main.BeginInvoke(Sub()
-                                              a()
-                                              done = True
-                                          End Sub))
-        Return Function() done
-    End Function
-
     ''' <summary>The open window titled t other than old, once it shows.</summary>
     Private Function Dialog(t As String, Optional old As Form = Nothing) As Form
         Dim f As Form = Nothing

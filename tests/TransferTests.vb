@@ -49,16 +49,6 @@ Public Class TransferTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) If(TypeOf x Is DataGridView, {DirectCast(x, DataGridView)}, Grids(x)))
     End Function
 
-    ''' <summary>Starts a step that may open a modal box; the result tells when the step has ended.</summary>
-    Private Shared Function Later(a As Action) As Func(Of Boolean)
-        Dim ended = False
-        Ui.Run(Sub() Ui.Main.BeginInvoke(Sub()
-                                              a()
-                                              ended = True
-                                          End Sub))
-        Return Function() ended
-    End Function
-
     ''' <summary>Waits for the open message box and presses its button named b.</summary>
     Private Shared Sub Press(b As String)
         Dim f As Form = Nothing

@@ -46,6 +46,16 @@ Friend Module Ui
         Main.Invoke(a)
     End Sub
 
+    ''' <summary>Starts a step that may open a modal box; the result tells when the step has ended.</summary>
+    Public Function Later(a As Action) As Func(Of Boolean)
+        Dim ended = False
+        Run(Sub() Main.BeginInvoke(Sub()
+                                       a()
+                                       ended = True
+                                   End Sub))
+        Return Function() ended
+    End Function
+
     ''' <summary>Waits, with the program's timers running, until cond holds on its thread.</summary>
     Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
         Dim t = Date.Now
