@@ -280,8 +280,9 @@ Module FileModule
         Dim sTitle As String = "Error"
         Dim style As MsgBoxStyle = MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2
         Dim response As MsgBoxResult
-        response = MsgBox(Lng(98), style, sTitle)
+        ' The always-on-top wait window closes first, so the message is not hidden behind it.
         frmFile.Close()
+        response = MsgBox(Lng(98), style, sTitle)
         CloseMainKey(True)
         FrmMain.Show()
     End Sub
@@ -465,7 +466,8 @@ Module FileModule
         For i As Integer = 1 To N_INFO_LABEL
             s = ReadFileString()
             If i = 3 Then
-                If VerRT = True Or InfoTxt(i).Text = "" Then
+                ' A file saved with no ECU has no mode: the current one stays.
+                If (VerRT = True Or InfoTxt(i).Text = "") And s <> "" Then
                     __EcuMode(s)
                 End If
 

@@ -281,7 +281,7 @@ Public Class FrmMain
         Call proTxtOnlyNumber(e, sender)
     End Sub
 
-    Private Sub menuCopyTo_DropDownOpening(sender As Object, e As EventArgs) Handles menuCopyTo.DropDownOpening
+    Private Sub menuCopyTo_Click(sender As Object, e As EventArgs) Handles menuCopyTo.Click
         Call proMenuIfEnable(menuCopyTo1)
         Call proMenuIfEnable(menuCopyTo2)
         Call proMenuIfEnable(menuCopyTo3)

@@ -5,6 +5,7 @@ Module Initialise_Res1
     Public Sub FrmShow(ByVal iForm As Form) '重新显示窗口
         iForm.Show()
         iForm.Focus()
+        iForm.Activate()
         ' The restore state comes from the value kept for that form's name. Forms not listed stay
         ' minimised.
         If iForm.WindowState = FormWindowState.Minimized Then
@@ -274,6 +275,7 @@ Module Initialise_Res1
                         .Columns(i).HeaderCell.Value = ss
                     Next
                 End If
+                .Invalidate()
             End With
         End With
     End Sub

@@ -47,6 +47,8 @@ Module KeyDown
         With FrmMain
             'e.Modifiers.CompareTo(Keys.Control) = 0 等同上语法
             If e.Modifiers = Keys.Control Then
+                ' In txtInput Ctrl+E/R/T also arrive as characters (proTxtOnlyNumber), which act alone.
+                If .txtInput.Focused And e.KeyCode <> Keys.L Then Exit Sub
                 Select Case e.KeyCode
                     Case Keys.L
                         OpenCloseParameter()

@@ -118,7 +118,8 @@ Module LanguageModle
         Dim n As MsgBoxStyle
         Dim nResult As MsgBoxResult
         n = MsgBoxStyle.Exclamation
-        nResult = MsgBox(s, n, "Exclamation")
+        ' Owned by the active window, so it stays in front of an always-on-top one (frmChangePassword).
+        nResult = MessageBox.Show(Form.ActiveForm, s, "Exclamation", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
     Public Sub OutLanguage(ByVal obj As Object, ByVal sEn As String)
         ' This is late-bound, so obj must expose a Text property at run time.

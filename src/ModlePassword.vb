@@ -156,6 +156,7 @@ Module ModlePassword
             Case myPassword.Wrong
                 LoginLeft("密码错误")
         End Select
+        frmLogin.txtInputPassword.Focus()
     End Sub
     Public Sub LoginLeft(s As String)
         With frmLogin.lblTishi

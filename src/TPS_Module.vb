@@ -49,8 +49,8 @@ Module TPS_Module
     End Sub
 
     Public Function proIfOk(ByVal s As String) As Boolean
-        ' Yes is the default button. Only an explicit No returns False.
-        If MessageBox.Show(s, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
+        ' Yes is the default button. Only Yes goes on: No, Escape and the close box return False.
+        If MessageBox.Show(s, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
             proIfOk = False
         Else
             proIfOk = True

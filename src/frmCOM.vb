@@ -22,13 +22,13 @@ Public Class frmCOM
                     proDgv_Color()
                     OverLogin(BLogin)
             End Select
-            Me.Close()
             CloseMainKey(True)
+            Me.Close()
             proIntoRT()
         ElseIf Guage > 50 Then
             tmrCom.Enabled = False
-            Me.Close()
             CloseMainKey(True)
+            Me.Close()
             proIntoOnline()
             proMsgBox("The ECU does not answer.")
         Else

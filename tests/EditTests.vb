@@ -147,10 +147,9 @@ Public Class EditTests
                    Try
                        norteRen.proToolStrip2(m.tspBtnAFR5, m.TspNo1)
                        Assert.Same(a1, norteRen.ShowDgv)
-                       m.menuCopyTo.ShowDropDown()
+                       m.menuCopyTo.PerformClick()
                        Assert.False(m.menuCopyTo1.Enabled)
                        Assert.True(m.menuCopyTo3.Enabled)
-                       m.menuCopyTo.HideDropDown()
                        For r = 0 To a1.RowCount - 1
                            For c = 1 To a1.ColumnCount - 1
                                norteRen.proWriteDgvDat(a1, c, r, 12 + (c Mod 5) * 0.1F)

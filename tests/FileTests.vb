@@ -171,6 +171,31 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub FileSavedWithNoEcuOpensOnTheSetShown()
+        Dim f = TempFile(".garleNix")
+        Dim old = Ui.Run(Function() New Object() {InfoTxt(3).Text, ECU_MODE, SwObjFun, SwObjNumber})
+        Try
+            ' No ECU: the mode field is saved empty.
+            Ui.Run(Sub()
+                       InfoTxt(3).Text = ""
+                       ECU_MODE = 2
+                       proToolStrip2(Ui.Main.tspBtnOilTime1, Ui.Main.TspNo3)
+                       proSaveFile(f, True)
+                   End Sub)
+            WaitFileWindowGone()
+            Assert.True(OpenFile(f))
+            Assert.Equal(New Object() {2, Ui.Main.TspNo3.Name}, Ui.Run(Function() New Object() {CInt(ECU_MODE), SwObjNumber.Name}))
+        Finally
+            Ui.Run(Sub()
+                       InfoTxt(3).Text = old(0)
+                       ECU_MODE = old(1)
+                       proToolStrip2(old(2), old(3))
+                   End Sub)
+            File.Delete(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OpeningAFileThatIsNoTuneFileEndsInTheErrorBox()
         Dim f = TempFile(".garleNix")
         File.WriteAllText(f, "This is not a tune file." & vbCrLf)

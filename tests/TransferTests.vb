@@ -49,14 +49,16 @@ Public Class TransferTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) If(TypeOf x Is DataGridView, {DirectCast(x, DataGridView)}, Grids(x)))
     End Function
 
-    ''' <summary>Waits for the open message box and presses its button named b.</summary>
+    ''' <summary>Waits for the open message box and presses its button named b ("Close": its close box).</summary>
     Private Shared Sub Press(b As String)
         Dim f As Form = Nothing
         Assert.True(Ui.WaitFor(Function()
                                    f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "MessageBoxForm" AndAlso x.Visible)
                                    Return f IsNot Nothing
                                End Function, 10))
-        Ui.Run(Sub() f.Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = b).PerformClick())
+        Ui.Run(Sub()
+                   If b = "Close" Then f.Close() Else f.Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = b).PerformClick()
+               End Sub)
     End Sub
 
     ''' <summary>Waits until the transfer window has closed and the main window is back.</summary>
@@ -145,6 +147,10 @@ Public Class TransferTests
         Ui.Run(Sub() Ui.Main.tspBtnSend.PerformClick())
         Assert.True(Done())
         Dim ended = Later(Sub() Ui.Main.menuReset.PerformClick())
+        Press("Close")
+        Assert.True(Ui.WaitFor(ended))
+        Assert.Equal(0, Ecu.Sent("8B"))
+        ended = Later(Sub() Ui.Main.menuReset.PerformClick())
         Press("Yes")
         Assert.True(Done(ended))
         Assert.Equal(1, Ecu.Sent("8B 8B"))

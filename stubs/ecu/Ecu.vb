@@ -1,5 +1,6 @@
 ' Stand-in for the ECU (none can be had here): opens its end of the serial link and answers
-' norteRen's frames (ref/ECU-PROTOCOL.md §3-§8) from one memory image, so what is written reads back.
+' norteRen's frames from one memory image, so what is written reads back. The program sends
+' [command] [page] data [FF-S] [S] [length mod 256]; the ECU answers [command] data [S] [FF-command].
 ' Logs each frame in hex to stderr. Run under mono with LD_PRELOAD=ptyshim.so:
 '   mono Ecu.exe PATH [--code=28] [--mode=2] [--id=32] [--password=0000] [--version=10.3] [--silent] [--afr]
 ' code: customer code of this build; mode: PC mode 1-3; silent: log frames, answer none;
@@ -7,14 +8,14 @@
 Imports System.IO.Ports
 
 Module Ecu
-    ' The image in read-all order (§5.3, §6): Other 247 · ECT_INJ, ECT_IGN, MAP_INJ 330 each ·
+    ' The image in read-all order: Other 247 · ECT_INJ, ECT_IGN, MAP_INJ 330 each ·
     ' 4 sets of [Oil_Time 840 · Oil_Angle 420 · Ign_Angle 420 · Ign_Time 30 · AFR 420 · Idle_Limit 24 ·
     ' AutoShift 9 · Four_Spare 9] · EX_ADJ 30 · Chg 8 (sent from version 10.3 on).
     Const COMP = 247, SETS = 1237, SETLEN = 2172, EXADJ = 9925, PW = 161
     Dim Img(9962) As Byte
     Dim Code As Integer = 28, Mode As Integer = 2, Id As Integer = &H20, Pass As String = "0000"
     Dim Ver As String = "10.3", Silent As Boolean, Afr As Boolean, Tick As Integer
-    ' RT frame of §8 (bytes 1-50); RPM, TPS, ECU_ID and flags are set per frame.
+    ' RT frame (bytes 1-50); RPM, TPS, ECU_ID and flags are set per frame.
     Const RT = "19 6C 80 02 00 0B B8 00 80 06 40 00 90 0A 00 0A 00 00 00 00 00 00 00 00 80 00 80 03 E0 03 E0 02 00 02 00 00 80 00 00 80 00 00 FB 00 00 00 00 00 20 00"
 
     Sub Main(args As String())
@@ -64,14 +65,14 @@ Module Ecu
             String.Concat(f.Take(64).Select(Function(x) " " & x.ToString("X2"))) & If(f.Length > 64, " ...", ""))
     End Sub
 
-    ' PC frame trailer (§3.1): ... [FF-S] [S] [length mod 256], S = sum of the bytes before FF-S.
+    ' PC frame trailer: ... [FF-S] [S] [length mod 256], S = sum of the bytes before FF-S.
     Function Valid(f As List(Of Byte)) As Boolean
         Dim n = f.Count, s = 0
         For i = 0 To n - 4 : s += f(i) : Next
         Return f(n - 1) = n Mod 256 And f(n - 2) = s Mod 256 And f(n - 3) = 255 - s Mod 256
     End Function
 
-    ' ECU frame (§3.2): b0 data [S] [FF-b0], S = sum of every byte before it.
+    ' ECU frame: b0 data [S] [FF-b0], S = sum of every byte before it.
     Function Frame(b0 As Integer, data As IEnumerable(Of Byte)) As Byte()
         Dim f As New List(Of Byte) From {b0}
         f.AddRange(data)
@@ -125,7 +126,7 @@ Module Ecu
         Return Img.Take(COMP).Concat(Img.Skip(EXADJ).Take(30 + ChgLen))
     End Function
 
-    ' Offset in Img (-1: none) and length n of table page pg >> 4, set (pg And 15) \ 2 (§5.1, §5.2).
+    ' Offset in Img (-1: none) and length n of table page pg >> 4, set (pg And 15) \ 2.
     Function Blk(pg As Integer, ByRef n As Integer) As Integer
         Dim p = pg >> 4, k = (pg And 15) \ 2
         Dim len = {0, 840, 420, 420, 30, 420, 42, 330, 330, 330}, at = {0, 0, 840, 1260, 1680, 1710, 2130}
@@ -136,7 +137,7 @@ Module Ecu
         Return SETS + (k - 1) * SETLEN + at(p)
     End Function
 
-    ' Identity (§4.2): 41 bytes.
+    ' Identity: 41 bytes.
     Function Identity() As Byte()
         Dim d = Text.Encoding.ASCII.GetBytes("STANDIN-ECU     " & Ver.PadRight(4).Substring(0, 4) & "240315").ToList
         d.AddRange(New Byte() {Mode << 4, 0, 2, &H31, 0, Code, 0, Id})
@@ -144,7 +145,7 @@ Module Ecu
         Return Frame(&H5A, d)
     End Function
 
-    ' RT frame (§4.4): RPM and TPS move on each frame.
+    ' RT frame: RPM and TPS move on each frame.
     Function Live() As Byte()
         Dim d = RT.Split(" "c).Select(Function(h) Convert.ToByte(h, 16)).ToArray
         Tick += 1
@@ -158,7 +159,7 @@ Module Ecu
         Return Frame(&HA1, d)
     End Function
 
-    ' AFR record frame (§4.4, flag bits 2 and 3): four samples of RPM, TPS adc/4 and AFR adc.
+    ' AFR record frame (flag bits 2 and 3): four samples of RPM, TPS adc/4 and AFR adc.
     Function Record() As Byte()
         Dim d(49) As Byte
         Tick += 1
@@ -174,7 +175,7 @@ Module Ecu
         Return Frame(&HA1, d)
     End Function
 
-    ' AFR record dump (§5.8): 14 TPS x 30 RPM cells of words rpmSum, tpsSum, afrSum, count, one
+    ' AFR record dump: 14 TPS x 30 RPM cells of words rpmSum, tpsSum, afrSum, count, one
     ' sample each at the table's breakpoints.
     Function AfrDump() As Byte()
         Dim d(3360) As Byte
@@ -189,7 +190,7 @@ Module Ecu
         Return Frame(&H48, d)
     End Function
 
-    ' Factory image (§6): values that pass the program's proCheckData.
+    ' Factory image: values that pass the program's proCheckData.
     Sub Factory()
         Array.Clear(Img, 0, Img.Length)
         put(14, {0, 1, 6, 12, 24, 40, 60, 80, 100, 120, 140, 160, 180, 200})
