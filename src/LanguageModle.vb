@@ -115,9 +115,7 @@ Module LanguageModle
         proMsgBox("This version cannot change the data.")
     End Sub
     Public Sub proMsgBox(ByVal s As String)
-        Dim n As MsgBoxStyle
         Dim nResult As MsgBoxResult
-        n = MsgBoxStyle.Exclamation
         ' Owned by the active window, so it stays in front of an always-on-top one (frmChangePassword).
         nResult = MessageBox.Show(Form.ActiveForm, s, "Exclamation", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
