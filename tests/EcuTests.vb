@@ -23,6 +23,8 @@ Public Class EcuTests
     Public Sub EcuButtonClosesAnOpenPort()
         Assert.True(Ecu.Connect())
         Ecu.Disconnect()
+        ' A frame sent just before the close reaches the stand-in's log a little later.
+        Threading.Thread.Sleep(300)
         Dim n = Ecu.Sent("69")
         Threading.Thread.Sleep(500)
         Assert.False(Ui.Run(Function() Ui.Main.ESP.IsOpen))

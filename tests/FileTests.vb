@@ -113,7 +113,7 @@ Public Class FileTests
     Public Sub ImportCopiesOneTableIntoTheCurrentNumber()
         Dim f = TempFile(".garleNix")
         Dim old = Ui.Run(Function() New Object() {Ui.Main.Dgv_Oil_Time1.Item(3, 2).Value, Ui.Main.Dgv_Oil_Time2.Item(3, 2).Value,
-                                                  Ui.Main.Dgv_Ign_Time1.Item(3, 0).Value})
+                                                  Ui.Main.Dgv_Ign_Time1.Item(3, 0).Value, SwObjFun, SwObjNumber})
         Try
             Ui.Run(Sub()
                        With Ui.Main
@@ -125,6 +125,7 @@ Public Class FileTests
                            proWriteDgvDat(.Dgv_Ign_Time1, 3, 0, 8)
                            ' File > import > injection time No.2 while No.1 is shown, as
                            ' proImport_Click and proImportFile do once the dialog gave the file.
+                           proToolStrip2(.tspBtnOilTime1, .TspNo1)
                            proImpDgvTo(.Dgv_Oil_Time2)
                            __ReadFileString(f)
                            FileVer = ReadFileVer()
@@ -141,6 +142,7 @@ Public Class FileTests
                            .Dgv_Oil_Time2.Item(3, 2).Value = old(1)
                            .Dgv_Ign_Time1.Item(3, 0).Value = old(2)
                        End With
+                       proToolStrip2(old(3), old(4))
                    End Sub)
             File.Delete(f)
         End Try
