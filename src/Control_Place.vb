@@ -158,7 +158,9 @@ Module Control_Place
         End If
 
         ' The height of one line of Font_Tab, used by proGroupBoxHeight as the row step.
-        InfoTop = FrmMain.CreateGraphics.MeasureString("88888", Font_Tab).Height
+        Using g As Graphics = FrmMain.CreateGraphics
+            InfoTop = g.MeasureString("88888", Font_Tab).Height
+        End Using
 
         With FrmMain
             ' The order of these calls matters. Each group is placed below the bottom of the group
@@ -633,13 +635,15 @@ Module Control_Place
         Dim g As Graphics
 
         g = FrmMain.CreateGraphics
-        ' "88888" serves as a typical five-digit value width. The font fits when that string is no
-        ' wider than i pixels.
-        If g.MeasureString("88888", myFont).Width <= i - 0 Then
-            Return True
-        Else
-            Return False
-        End If
+        Using g
+            ' "88888" serves as a typical five-digit value width. The font fits when that string is
+            ' no wider than i pixels.
+            If g.MeasureString("88888", myFont).Width <= i - 0 Then
+                Return True
+            Else
+                Return False
+            End If
+        End Using
 
     End Function
     ''' <summary>
@@ -649,7 +653,9 @@ Module Control_Place
         Dim g As Graphics
 
         g = FrmMain.CreateGraphics
-        Return g.MeasureString(iString, myFont).Width
+        Using g
+            Return g.MeasureString(iString, myFont).Width
+        End Using
 
     End Function
     ''' <summary>

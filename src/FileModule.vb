@@ -207,9 +207,9 @@ Module FileModule
         ' Without text in InfoTxt(2), the name is the timestamp alone. Otherwise it is InfoTxt(2),
         ' "_", InfoTxt(3) and the timestamp.
         If InfoTxt(2).Text = "" Then
-            Return Format(Now, "yyyy-MM-dd hhmmss")
+            Return Format(Now, "yyyy-MM-dd HHmmss")
         Else
-            Return InfoTxt(2).Text & "_" & InfoTxt(3).Text & Format(Now, " yyyy-MM-dd hhmmss")
+            Return InfoTxt(2).Text & "_" & InfoTxt(3).Text & Format(Now, " yyyy-MM-dd HHmmss")
         End If
 
     End Function
@@ -600,15 +600,13 @@ Module FileModule
             .Filter = "ECU Data File (*.garleNix)|*.garleNix"
             ' Cancelling leaves FileString untouched. Import skips the owner check in OpenNewFile
             ' and reads the tables with False.
-            If .ShowDialog() = DialogResult.OK Then
-
-                __ReadFileString(.FileName)
-            Else
+            If .ShowDialog() <> DialogResult.OK Then
                 Exit Sub
             End If
         End With
 
         Try
+            __ReadFileString(FrmMain.OpenFileDialog2.FileName)
             FileVer = ReadFileVer()
 
             proReadFileToDgv(False)
@@ -628,20 +626,19 @@ Module FileModule
         ' A plain text file contains "EcuInfo". Without it, the file is taken as the xored format
         ' written by __SaveEcuFile, with four bytes per character.
         If proCheckString(1, "EcuInfo") = 0 Then
-            Dim oldFs = New FileStream(iPath, FileMode.Open, FileAccess.Read)
-            Dim br = New BinaryReader(oldFs)
+            Dim sBytes() As Byte
+            Using oldFs = New FileStream(iPath, FileMode.Open, FileAccess.Read), br = New BinaryReader(oldFs)
 
 
-            Dim length As Long = oldFs.Length / 4
-            Dim sBytes(length) As Byte
-            For i As Long = 0 To length - 1
-                ' Uses the same key as saving: Mod binds tighter than minus, so the key is 255 -
-                ' (i Mod 64).
-                sBytes(i) = CLng(br.ReadInt32.ToString) Xor 255 - i Mod 64
-            Next
+                Dim length As Long = oldFs.Length / 4
+                ReDim sBytes(length)
+                For i As Long = 0 To length - 1
+                    ' Uses the same key as saving: Mod binds tighter than minus, so the key is 255 -
+                    ' (i Mod 64).
+                    sBytes(i) = CLng(br.ReadInt32.ToString) Xor 255 - i Mod 64
+                Next
 
-            br.Close()
-            oldFs.Close()
+            End Using
 
             FileString = Encoding.UTF8.GetString(sBytes)
         Else

@@ -268,9 +268,10 @@ Module Initialise_Res1
                     Next
                 Else
                     .Columns(0).HeaderCell.Value = "RPM"
-                    ' RPM mode writes i * 1000 into every column, including column 15, which
-                    ' replaces "ALL".
-                    For i = 1 To (.ColumnCount - 1)
+                    ' RPM mode writes i * 1000 into columns 1 to 14, and column 15 shows "ALL" as in
+                    ' TPS mode.
+                    .Columns(15).HeaderCell.Value = "ALL"
+                    For i = 1 To (.ColumnCount - 2)
                         Dim ss As String = i * 1000
                         .Columns(i).HeaderCell.Value = ss
                     Next
@@ -296,13 +297,13 @@ Module Initialise_Res1
                 __PlaceExAdj_TpsOrRpm()
             Else
                 ' The check boxes are moved onto the form so they can sit above the group box's
-                ' top edge. The TPS box is offset using the RPM box's width.
+                ' top edge. The TPS box sits left of the RPM box, offset by its own width.
                 .chkExAdjTPS.Parent = FrmMain
                 .chkExAdjRPM.Parent = FrmMain
                 .chkExAdjTPS.Top = .GrpExAdj.Top - .chkExAdjTPS.Height + 2
                 .chkExAdjRPM.Top = .chkExAdjTPS.Top
                 .chkExAdjRPM.Left = .GrpExAdj.Width - .chkExAdjRPM.Width - 10
-                .chkExAdjTPS.Left = .chkExAdjRPM.Left - .chkExAdjRPM.Width - 10
+                .chkExAdjTPS.Left = .chkExAdjRPM.Left - .chkExAdjTPS.Width - 10
             End If
             .Dgv_EX_ADJ.Item(0, 0).Value = "Inj Adj[±PCT]"
             .Dgv_EX_ADJ.Item(0, 1).Value = "Ign Adj[±°]"

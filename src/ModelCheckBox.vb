@@ -35,14 +35,15 @@ Module ModelCheckBox
     End Function
     ''' <summary>
     ''' Maps 0 to 25 on screen onto 0 to 127 in the file. For example, 12.5 becomes 64, and 25
-    ''' becomes 128, which is capped at 127 and reads back as 25.
+    ''' becomes 128, which is capped at 127 and reads back as 24.8. Read back to one decimal, every
+    ''' stored value saves unchanged.
     ''' </summary>
     Public Function __100To128(ByVal Dat As Single, ByVal bPcToFile As Boolean) As Single
         If bPcToFile = True Then
             Dat = CInt(128 * Dat / 25)
             If Dat >= 128 Then Dat = 127
         Else
-            Dat = CInt(25 * Dat / 128)
+            Dat = Math.Round(25 * Dat / 128, 1)
             If Dat > 25 Then Dat = 25
         End If
         Return Dat

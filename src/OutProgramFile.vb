@@ -93,7 +93,7 @@ Module OutProgramFile
         For I = 0 To 12 : dat = CInt(I * 200 / 12)
             If I = 12 Then Wr5Number(Math.Round(dat), "};") Else Wr5Number(Math.Round(dat), ",")
         Next
-        AddStringFile("const u8  TAB_V_TPS[11] = " & AllString & vbCrLf)
+        AddStringFile("const u8  TAB_V_TPS[13] = " & AllString & vbCrLf)
     End Sub
     Public Sub Tab_Option_Pro()
         AllString = ""
@@ -143,7 +143,8 @@ Module OutProgramFile
     Public Sub Tab_AutoShift()
         Call Tab_Dgv_Start(____AddControls.Dgv_AutoShift(1), True)
         Dim I As Integer
-        For I = 1 To 4 : Call Tab_Dgv_Dat(____AddControls.Dgv_AutoShift(I)) : Next
+        For I = 1 To 4 : Call Tab_Dgv_Dat(____AddControls.Dgv_AutoShift(I)) : If Chk103K.Checked Then Exit For
+        Next
         Call Tab_Dgv_Stop()
         If Not Chk103K.Checked Then
             Call Tab_Dgv_Start(____AddControls.Dgv_Four_Spare(1), True)

@@ -78,8 +78,10 @@ Module TPS_Module
     End Sub
 
     ''' <summary>
-    ''' Walks the breakpoints in row 0 from column 1, pairing column i with grid row RowCount - i
-    ''' counted up from the bottom. It interpolates at the first breakpoint above curCnt.
+    ''' Walks the breakpoints in row 0 from column 1, pairing column i from 2 on with grid row RowCount - i
+    ''' counted up from the bottom. It interpolates at the first breakpoint above curCnt. Column 1,
+    ''' the idle point, shares row RowCount - 2 with column 2, so a reading off idle never lands on
+    ''' the idle row (the caller places the idle block itself).
     ''' </summary>
     Public Function proPictureTps(ByVal Obj As DataGridView, ByVal curCnt As Integer) As Integer
         With FrmMain
@@ -92,7 +94,7 @@ Module TPS_Module
                 pH2 = proReadDgvDat(.Dgv_Tps_Option, i, 0)
                 H2 = Obj.GetCellDisplayRectangle(0, Obj.RowCount - i, False).Y
                 If pH2 > curCnt Then
-                    Return Math.Round(proReckonA(pH, H1, pH2, H2, RT.TpsCnt))
+                    Return Math.Round(proReckonA(pH, H1, pH2, H2, curCnt))
                 End If
                 pH = pH2
                 H1 = H2

@@ -230,6 +230,9 @@ Module UartDatHandled
                                 Else
                                     f1 = nBuf
                                 End If
+                            Else
+                                ' The study TPS reply leaves the cells as they are.
+                                f1 = proReadDgvDat(Obj, ii, nRow - i)
                             End If
                         Case ObjName(.Dgv_Ign_Time1), ObjName(.Dgv_IAT_INJ)
                             f1 = Oil_EcuToPc(nBuf, True)

@@ -927,7 +927,7 @@ Module UartDatRx
             End If
 
             ReDim Dat(Ministry.BytesToRead - 1) '创建足够空间
-            n = Ministry.Read(Dat, 0, Ministry.BytesToRead)
+            n = Ministry.Read(Dat, 0, Dat.Length)
 
             If n = 0 Then Return 2
 

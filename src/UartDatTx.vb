@@ -10,8 +10,8 @@ Module UartDatTx
         UartTypeDef.Uart.timShow_vBt += 1
 
         ' The threshold scales with the timer interval so the voltage display refreshes about
-        ' every 300 ms. At 100 ms the threshold is 3, so the flag is set on every fourth tick.
-        If UartTypeDef.Uart.timShow_vBt > 300 / FrmMain.tmrTx100ms.Interval Then
+        ' every 300 ms. At 100 ms the threshold is 3, so the flag is set on every third tick.
+        If UartTypeDef.Uart.timShow_vBt >= 300 / FrmMain.tmrTx100ms.Interval Then
             UartTypeDef.Uart.timShow_vBt = 0
             UartTypeDef.Uart.B_SHOW_vBT = True
         End If

@@ -57,7 +57,8 @@ Module UartOther
                 proStatusBar("CHECK")
             End With
         Catch ex As Exception
-
+            ' A busy, missing or refused port shows as not connected.
+            proStatusBar("ERROR")
         End Try
 
     End Sub

@@ -144,7 +144,7 @@ Module ____A15_DrawAddControl
         ____A15DrawTypeDef.A15_SwCom = New ToolStripComboBox
         ____A15DrawTypeDef.A15_More_tsmi(1).DropDownItems.Add(____A15DrawTypeDef.A15_SwCom)
         ____A15DrawTypeDef.A15_SwCom.Width = 75
-        AddHandler ____A15DrawTypeDef.A15_SwCom.Click, AddressOf A15_SwCom_DisplayStyleChanged
+        AddHandler ____A15DrawTypeDef.A15_SwCom.SelectedIndexChanged, AddressOf A15_SwCom_DisplayStyleChanged
 
     End Sub
     ''' <summary>
@@ -248,10 +248,10 @@ Module ____A15_DrawAddControl
                     ____A15DrawTypeDef.A15_More_TALDAREN.ShowCheckMargin = False
                     ____A15DrawTypeDef.A15_More_TALDAREN.ShowImageMargin = False
                     ____A15DrawTypeDef.A15_More_TALDAREN.ForeColor = Color.White
-                    ' Top is placed below menu button 0, adding the title bar height plus 2 pixels
-                    ' so the strip opens under the button row.
-                    ____A15DrawTypeDef.A15_More_TALDAREN.Top = ____A15DrawTypeDef.__picMenu_A15(0).Top + ____A15DrawTypeDef.__picMenu_A15(0).Height + SystemInformation.CaptionHeight + 2
-                    ____A15DrawTypeDef.A15_More_TALDAREN.Left = ____A15DrawTypeDef.__picMenu_A15(0).Left
+                    ' The strip is a window of its own, placed in screen coordinates 2 pixels below
+                    ' menu button 0, so it opens under the button row.
+                    ____A15DrawTypeDef.A15_More_TALDAREN.Top = ____A15DrawTypeDef.__picMenu_A15(0).PointToScreen(Point.Empty).Y + ____A15DrawTypeDef.__picMenu_A15(0).Height + 2
+                    ____A15DrawTypeDef.A15_More_TALDAREN.Left = ____A15DrawTypeDef.__picMenu_A15(0).PointToScreen(Point.Empty).X
                     ____A15DrawTypeDef.A15_More_TALDAREN.BackColor = Color.FromArgb(35, 35, 35)
                     ____A15DrawTypeDef.A15_More_TALDAREN.Height = 88
 
@@ -457,7 +457,9 @@ Module ____A15_DrawAddControl
             .Image = New Bitmap(img, img.Width / iiBei, img.Height / iiBei)
             .BackgroundImageLayout = ImageLayout.Zoom
             .SizeMode = PictureBoxSizeMode.CenterImage
-            iPic.CreateGraphics.SmoothingMode = SmoothingMode.AntiAlias
+            Using g As Graphics = iPic.CreateGraphics
+                g.SmoothingMode = SmoothingMode.AntiAlias
+            End Using
         End With
     End Sub
     Public Sub __A15_PicB2(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
@@ -474,7 +476,9 @@ Module ____A15_DrawAddControl
             .Image = New Bitmap(img, img.Width / iiBei, img.Height / iiBei)
             .BackgroundImageLayout = ImageLayout.Zoom
             .SizeMode = PictureBoxSizeMode.CenterImage
-            iPic.CreateGraphics.SmoothingMode = SmoothingMode.AntiAlias
+            Using g As Graphics = iPic.CreateGraphics
+                g.SmoothingMode = SmoothingMode.AntiAlias
+            End Using
         End With
     End Sub
     Public Sub __A15_PicD(ByVal iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)

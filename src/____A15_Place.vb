@@ -34,7 +34,9 @@ Module ____A15_Place
     Public Function MatchFontSize_A15(iFont As Font, iWidth As Integer, iHeight As Integer) As Boolean
         Dim S As SizeF
         ' The fit is judged on lblFontTest's client size after the font is assigned.
-        S = FrmMain.CreateGraphics.MeasureString("88888", iFont)
+        Using g As Graphics = FrmMain.CreateGraphics
+            S = g.MeasureString("88888", iFont)
+        End Using
 
         Dim lblHeight, lblWidth As Integer
         With FrmMain.lblFontTest
@@ -130,10 +132,10 @@ Module ____A15_Place
             .chkExAdjTPS.Top = TspDownJpg.Height - .chkExAdjTPS.Height + 0
             .chkExAdjRPM.Top = .chkExAdjTPS.Top
 
-            ' RPM is right aligned with a 10 px margin, and TPS is placed to its left using RPM's
+            ' RPM is right aligned with a 10 px margin, and TPS is placed to its left using its own
             ' width plus 10 px.
             .chkExAdjRPM.Left = TspDownJpg.Width - .chkExAdjRPM.Width - 10
-            .chkExAdjTPS.Left = .chkExAdjRPM.Left - .chkExAdjRPM.Width - 10
+            .chkExAdjTPS.Left = .chkExAdjRPM.Left - .chkExAdjTPS.Width - 10
         End With
     End Sub
 

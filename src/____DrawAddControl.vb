@@ -25,7 +25,7 @@ Module ____DrawAddControl
     ''' </summary>
     Public Sub __PicAdd()
         picRT_Block = New PictureBox
-        FrmMain.Controls.Add(picAllBackSquare)
+        FrmMain.Controls.Add(picRT_Block)
         picRT_Block.Visible = False
         picBackLowest = New PictureBox
         FrmMain.Controls.Add(picBackLowest)
@@ -68,7 +68,7 @@ Module ____DrawAddControl
             chk_3Spare(i) = New CheckBox
             Call __Add_Control_Comm(chk_3Spare(i), GrpFourConfig(i), "chk_3Spare" & i, "Spare 3", True)
             chk_4Spare(i) = New CheckBox
-            Call __Add_Control_Comm(chk_4Spare(i), GrpFourConfig(i), "chk_4Spare" & i, "Spare 3", True)
+            Call __Add_Control_Comm(chk_4Spare(i), GrpFourConfig(i), "chk_4Spare" & i, "Spare 4", True)
             lbl_Spare(i) = New Label
             Call __Add_Control_Comm(lbl_Spare(i), GrpFourConfig(i), "lbl_Spare" & i, "lbl_Spare 3", True)
             ' Every control here and in __Add_AutoShift shares __AutoShift_Chk_Click. The handler

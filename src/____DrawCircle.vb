@@ -130,7 +130,9 @@ Module ____DrawCircle
         g.ResetTransform()
         g.TranslateTransform(JPG_HEIGHT / 2, JPG_HEIGHT / 2)
         If Not IsDat Then
-            Call DrawCircle(g, ZeroPoint, RadiusInstrument + 3, New SolidBrush(Customer.PicBackColor1))
+            Using backBrush As New SolidBrush(Customer.PicBackColor1)
+                Call DrawCircle(g, ZeroPoint, RadiusInstrument + 3, backBrush)
+            End Using
             ' While no serial port is open or the port list is being read, the face uses
             ' BackColorNoOpen instead of the dial's own colour.
             If (Uart.CurState = EuartCmdReply.uart_NoneRs232) Or (Uart.CurState = EuartCmdReply.uart_GetPortList) Then
@@ -161,7 +163,8 @@ Module ____DrawCircle
         Dim sf As New System.Drawing.StringFormat
         sf.LineAlignment = StringAlignment.Center
         sf.Alignment = StringAlignment.Center
-        e.DrawString(s, FontSize10, (New SolidBrush(Color.Red)), New Rectangle(X, Y - 10, 30, 20), sf)
+        e.DrawString(s, FontSize10, Brushes.Red, New Rectangle(X, Y - 10, 30, 20), sf)
+        sf.Dispose()
     End Sub
     ''' <summary>
     ''' The label is centred in a 100 by 20 box at myRadius - myLength from the centre.
@@ -173,6 +176,7 @@ Module ____DrawCircle
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
         e.DrawString(s, Font_Tab, Brush_STRING, New Rectangle(x1 - 50, y1 - 10, 100, 20), sf)
+        sf.Dispose()
     End Sub
 
     ''' <summary>
@@ -182,7 +186,8 @@ Module ____DrawCircle
         Dim sf As New System.Drawing.StringFormat
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
-        e.DrawString(s, Font_Tab, (New SolidBrush(Color.White)), New Rectangle(0, y, iWidth, 20), sf)
+        e.DrawString(s, Font_Tab, Brushes.White, New Rectangle(0, y, iWidth, 20), sf)
+        sf.Dispose()
     End Sub
     ''' <summary>
     ''' Resets the transform and shifts one pixel right, so y and iWidth are measured from the
@@ -194,7 +199,8 @@ Module ____DrawCircle
         e.TranslateTransform(1, 0)
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
-        e.DrawString(s, Font_Tab, (New SolidBrush(Color.White)), New Rectangle(0, y, iWidth, 20), sf)
+        e.DrawString(s, Font_Tab, Brushes.White, New Rectangle(0, y, iWidth, 20), sf)
+        sf.Dispose()
     End Sub
 
 End Module

@@ -352,6 +352,7 @@ Module ____DrawPlace
         ' Depends on picAllBackSquare.Width, which ___picAllBackSquareCom sets earlier in
         ' __DrawPlaceCom.
         picAllBackSquare.Image = imgMerge.MergeImages(I1, I2, I3, picAllBackSquare.Width)
+        I1.Dispose() : I2.Dispose() : I3.Dispose()
 
     End Sub
 
@@ -392,6 +393,7 @@ Module ____DrawPlace
             ' Measuring "8888" sizes a four-character value. iTmp is the x where values start, so
             ' they end near the panel's 93 px edge.
             Dim size As SizeF = g.MeasureString("8888", .Font)
+            g.Dispose()
             Dim iTmp As Integer = 93 - size.Width
             '支出这是显示的可以有多宽，字体也只支持小字体（包括第一个字体）
             Dim iTop As Integer = size.Height / 2

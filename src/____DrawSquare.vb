@@ -172,9 +172,10 @@ Module ____DrawSquare
         '绘制字符串 
         e.DrawString(s,
                 fontMain,
-                New SolidBrush(Color.White),                                    '文字颜色
+                Brushes.White,                                    '文字颜色
                 New Rectangle(0, y, SquareLenght, 20),    '文字定位线。
                  sf)
+        sf.Dispose()
     End Sub
 
     Public Sub __DrawRectangleStringBB(e As Graphics, y As Integer, s As String)
@@ -185,9 +186,10 @@ Module ____DrawSquare
         '绘制字符串 
         e.DrawString(s,
                 fontMain,
-                New SolidBrush(Color.White),                                    '文字颜色
+                Brushes.White,                                    '文字颜色
                 New Rectangle(0, y, SquareLenght, 20),    '文字定位线。
                  sf)
+        sf.Dispose()
     End Sub
     ''' <summary>
     ''' JPG专用。  绘制一个竖置的方格。最大值在顶部。最小值在底部。
@@ -206,13 +208,17 @@ Module ____DrawSquare
         ' Each layer covers the one before, so the fill order matters. Each inner layer is inset 1
         ' px further on each side.
         Dim ScaleRect As Rectangle = New Rectangle(1, 0, SquareLenght + 0, JPG_HEIGHT)       '最外面一层框。
-        e.FillRectangle(New SolidBrush(Customer.PicBackColor1), ScaleRect)            '（先填充背景），整个大的最外面的保护框。
+        Using backBrush As New SolidBrush(Customer.PicBackColor1)
+            e.FillRectangle(backBrush, ScaleRect)            '（先填充背景），整个大的最外面的保护框。
+        End Using
 
         ScaleRect = New Rectangle(2, 0, SquareLenght - 4, aaaHeight)               '第二层框， 红色月牙形状
         e.FillRectangle(TypeDef_Color.brush_REDa, ScaleRect)
 
         ScaleRect = New Rectangle(3, aaaHeight, SquareLenght - 6, JPG_HEIGHT)               '第三层框， 下部内嵌设置数字。
-        e.FillRectangle(New SolidBrush(Customer.PicBackColor), ScaleRect)
+        Using backBrush As New SolidBrush(Customer.PicBackColor)
+            e.FillRectangle(backBrush, ScaleRect)
+        End Using
 
         ' The ruler line sits at 55% of the gauge width. For example, a width of 60 puts it at x =
         ' 33.
@@ -243,8 +249,9 @@ Module ____DrawSquare
         ' The outline frame spans x+5 to x+17 and ends at aaaHeight - SquareTop. The pointer bar
         ' in __DrawJpgRectangleAbcAAAAAA is placed to sit inside its 1 px border.
         ScaleRect = New Rectangle(rectX_Yellow + 5, rectTopY, 12, rectBottomY - SquareTop)        '画一个空心大朋友
-        e.DrawRectangle(New Pen(Color.Black, 1), ScaleRect)
-
+        e.DrawRectangle(ScaleBack_1, ScaleRect)
+        ScaleBack_1.Dispose()
+        Pen_Y.Dispose()
 
     End Sub
 
@@ -262,7 +269,7 @@ Module ____DrawSquare
         Dim PointY As Integer = Int(Class1.proReckonA(unitMax, rectTopY + 1, unitMin, rectBottomY, Dat))
 
         Dim drawRect As Rectangle = New Rectangle(rectX_Yellow + 6, PointY, 10, rectBottomY - PointY)
-        e.FillRectangle(New SolidBrush(Color.Red), drawRect)
+        e.FillRectangle(Brushes.Red, drawRect)
     End Sub ' DrawRectangle
 
     '平铺型指针，数字不滚动，但是有单位和格子。
@@ -288,6 +295,7 @@ Module ____DrawSquare
             penStringRedleo,
             New Rectangle(0, barHeight - 10, rectX_Yellow, 20),
             sf)
+            sf.Dispose()
         Next
 
     End Sub

@@ -51,7 +51,9 @@ Module formSizeChange
             ' Font_Tab must already be matched to the grid. GrpStartTop is the caption band that
             ' later group heights and the password label depend on, for example a 20 px text
             ' height gives 22.
-            GrpStartTop = CInt(.CreateGraphics.MeasureString("88888", Font_Tab).Height * 1.1)
+            Using g As Graphics = .CreateGraphics
+                GrpStartTop = CInt(g.MeasureString("88888", Font_Tab).Height * 1.1)
+            End Using
             ResetGrp2(.GrpOtherOptions, .Dgv_Option, .Dgv_Option)
             __Reset_TspVoltage()
             ResetGrp_New(.GrpIdleLimit, Nothing, .Dgv_Idle_Limit1)
@@ -323,7 +325,7 @@ Module formSizeChange
             .Height = .RowCount * DGV_HIGHT + 4
             ' Columns repeat in threes: a flexible column and then the Width1 and Width2 columns.
             ' Example: width 600, 50 and 70 gives 200 - 120 = 80.
-            iW = Int(.Width / 3) - (Width1 + Width2)
+            iW = Int(.Width / 3) - Width1 - Width2
             For iCol = 0 To Obj.ColumnCount - 1
                 Select Case iCol Mod 3
                     Case 0

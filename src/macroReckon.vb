@@ -234,10 +234,10 @@ Module macroReckon
     '检查混合比
     Public Function proCheckAFR_Dat() As Boolean
         With FrmMain
-            If Not proCheckDgv(.Dgv_Ign_Time1) Then Return False
-            If Not proCheckDgv(.Dgv_Ign_Time2) Then Return False
-            If Not proCheckDgv(.Dgv_Ign_Time3) Then Return False
-            If Not proCheckDgv(.Dgv_Ign_Time4) Then Return False
+            If Not proCheckDgv(.Dgv_AFR_Dat1) Then Return False
+            If Not proCheckDgv(.Dgv_AFR_Dat2) Then Return False
+            If Not proCheckDgv(.Dgv_AFR_Dat3) Then Return False
+            If Not proCheckDgv(.Dgv_AFR_Dat4) Then Return False
             Return True
         End With
     End Function

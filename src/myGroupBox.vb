@@ -36,20 +36,25 @@ Public Class myGroupBox : Inherits GroupBox
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         Dim tSize As Size = TextRenderer.MeasureText(Text, Font)
-        Dim rect As Rectangle = e.ClipRectangle
+        ' The frame is laid out on the whole control, whatever part of it is being repainted.
+        Dim rect As Rectangle = ClientRectangle
         ' Drops the border to mid-caption height. With a caption 20 high, Y moves down 10 and the
         ' height shrinks by 10. CInt rounds half to even, so 7.5 becomes 8.
         rect.Y = CInt(rect.Y + tSize.Height / 2)
         rect.Height = CInt(rect.Height - tSize.Height / 2)
         ' Width - 1 and Height - 1 keep the right and bottom edges inside the control. The corner
         ' radius is 5.
-        Dim gPath As GraphicsPath = CreatePath(0, rect.Y, Width - 1, rect.Height - 1, 5, True, True, True, True)
-        e.Graphics.FillPath(New SolidBrush(ActualBackColor), gPath)
-        e.Graphics.DrawPath(New Pen(BackColor), gPath)
+        Using gPath As GraphicsPath = CreatePath(0, rect.Y, Width - 1, rect.Height - 1, 5, True, True, True, True),
+              fillBrush As New SolidBrush(ActualBackColor), borderPen As New Pen(BackColor)
+            e.Graphics.FillPath(fillBrush, gPath)
+            e.Graphics.DrawPath(borderPen, gPath)
+        End Using
         ' The caption starts 6 right of the left edge and 7 above the border line.
         rect.X += 6
         rect.Y -= 7
-        e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), rect)
+        Using textBrush As New SolidBrush(ForeColor)
+            e.Graphics.DrawString(Text, Font, textBrush, rect)
+        End Using
     End Sub
 
     ''' <summary>

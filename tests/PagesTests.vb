@@ -107,6 +107,19 @@ Public Class PagesTests
     End Sub
 
     <Fact>
+    Public Sub ExAdjByRpmNumbersItsColumnsAndKeepsAll()
+        Dim r = Ui.Run(Function()
+                           Dim m = Ui.Main
+                           Dim wasTps = m.chkExAdjTPS.Checked
+                           proExAdjChange(m.chkExAdjRPM)
+                           Dim h = m.Dgv_EX_ADJ.Columns.Cast(Of DataGridViewColumn).Select(Function(c) CStr(c.HeaderCell.Value)).ToArray
+                           proExAdjChange(If(wasTps, m.chkExAdjTPS, m.chkExAdjRPM))
+                           Return h
+                       End Function)
+        Assert.Equal({"RPM", "1000", "14000", "ALL"}, {r(0), r(1), r(14), r(15)})
+    End Sub
+
+    <Fact>
     Public Sub TrueDataConvertsTheFuelTableAndBack()
         Dim r = Ui.Run(Function()
                            Dim m = Ui.Main

@@ -122,6 +122,8 @@ Public Class TransferTests
     Public Sub WriteAllWalksEveryPageAndTheEcuKeepsTheValues()
         SetCell(Function() Ui.Main.Dgv_Ign_Time3, 3.52, 7)
         SetCell(Function() Ui.Main.Dgv_Oil_Time4, 6, 2, 3)
+        ' Option 11 (0 to 25 in steps of 25/128): 12.5 is stored as 64.
+        Ui.Run(Sub() WrDgvIdeLimit(Ui.Main.Dgv_Option, 11, 1, "12.5"))
         Dim ended = Later(Sub() Ui.Main.menuWrAll.PerformClick())
         Press("Yes")
         Assert.True(Done(ended))
@@ -130,11 +132,13 @@ Public Class TransferTests
         Assert.Equal("12 13 14 15 16 17 18 19 22 24 26 28 32 34 36 38 42 44 46 48 52 54 56 58 62 64 66 68 72 80 90 A0", String.Join(" ", pages))
         SetCell(Function() Ui.Main.Dgv_Ign_Time3, 0, 7)
         SetCell(Function() Ui.Main.Dgv_Oil_Time4, 0, 2, 3)
+        Ui.Run(Sub() WrDgvIdeLimit(Ui.Main.Dgv_Option, 11, 1, "0"))
         ended = Later(Sub() Ui.Main.tspBtnReadAll.PerformClick())
         Press("Yes")
         Assert.True(Done(ended))
         Assert.Equal(3.52F, Cell(Function() Ui.Main.Dgv_Ign_Time3, 7))
         Assert.Equal(6.0F, Cell(Function() Ui.Main.Dgv_Oil_Time4, 2, 3))
+        Assert.Equal(12.5F, Ui.Run(Function() CSng(proRdDgv3(Ui.Main.Dgv_Option, 11))))
     End Sub
 
     <Fact>
@@ -161,6 +165,7 @@ Public Class TransferTests
     <Fact>
     Public Sub StudyTpsUpdatesTheTpsOptionGrid()
         SetCell(Function() Ui.Main.Dgv_Tps_Option, 1, 14)
+        SetCell(Function() Ui.Main.Dgv_EX_ADJ, 7, 3)
         Assert.True(Ui.Run(Function()
                                Ui.Main.menuStudyTPS.PerformClick()
                                Return Application.OpenForms("frmStudyTps") IsNot Nothing AndAlso Not Ui.Main.MenuStrip.Enabled
@@ -168,6 +173,8 @@ Public Class TransferTests
         Assert.True(Ui.WaitFor(Function() Application.OpenForms("frmStudyTps") Is Nothing AndAlso Ui.Main.MenuStrip.Enabled))
         Assert.Equal(1, Ecu.Sent("77 77"))
         Assert.Equal(100.0F, Cell(Function() Ui.Main.Dgv_Tps_Option, 14))
+        ' The reply's EX ADJ block leaves the grid as it was.
+        Assert.Equal(7.0F, Cell(Function() Ui.Main.Dgv_EX_ADJ, 3))
     End Sub
 
     <Fact>
@@ -189,12 +196,16 @@ Public Class TransferTests
 
     <Fact>
     Public Sub WriteIsRefusedWithANonNumericCell()
-        SetCell(Function() Ui.Main.Dgv_Ign_Time3, "x", 4)
-        Dim ended = Later(Sub() Ui.Main.tspBtnSend.PerformClick())
-        Press("OK")
-        Assert.True(Ui.WaitFor(ended, 10))
-        Assert.Equal(0, Ecu.Sent("CD"))
-        Assert.True(Ui.Run(Function() Application.OpenForms("frmCOM") Is Nothing AndAlso Ui.Main.tspMain.Enabled))
+        For Each g As Func(Of DataGridView) In {Function() Ui.Main.Dgv_Ign_Time3, Function() Ui.Main.Dgv_AFR_Dat2}
+            Dim was = Ui.Run(Function() g()(4, 0).Value)
+            SetCell(g, "x", 4)
+            Dim ended = Later(Sub() Ui.Main.tspBtnSend.PerformClick())
+            Press("OK")
+            Assert.True(Ui.WaitFor(ended, 10))
+            Assert.Equal(0, Ecu.Sent("CD"))
+            Assert.True(Ui.Run(Function() Application.OpenForms("frmCOM") Is Nothing AndAlso Ui.Main.tspMain.Enabled))
+            SetCell(g, was, 4)
+        Next
     End Sub
 
     <Fact>
