@@ -78,10 +78,10 @@ Module TPS_Module
     End Sub
 
     ''' <summary>
-    ''' Walks the breakpoints in row 0 from column 1, pairing column i from 2 on with grid row RowCount - i
-    ''' counted up from the bottom. It interpolates at the first breakpoint above curCnt. Column 1,
-    ''' the idle point, shares row RowCount - 2 with column 2, so a reading off idle never lands on
-    ''' the idle row (the caller places the idle block itself).
+    ''' Walks the breakpoints in row 0 from column 1, pairing column i from 2 on with grid row
+    ''' RowCount - i counted up from the bottom. It interpolates at the first breakpoint above
+    ''' curCnt. Column 1, the idle point, shares row RowCount - 2 with column 2, so a reading off
+    ''' idle never lands on the idle row (the caller places the idle block itself).
     ''' </summary>
     Public Function proPictureTps(ByVal Obj As DataGridView, ByVal curCnt As Integer) As Integer
         With FrmMain

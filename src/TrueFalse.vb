@@ -155,8 +155,9 @@ Module TrueFalse
         Dim Dat As Single
         With FrmMain
             For i As Integer = 0 To Obj.RowCount - 1
-                ' Column 0 is skipped. Only the injection time and ignition angle grids (1 to 4 alike,
-                ' as ObjName drops the number) are rewritten; other grids are read but left as they are.
+                ' Column 0 is skipped. Only the injection time and ignition angle grids, 1 to 4 alike
+                ' (ObjName drops the number), are rewritten; other grids are read but left as they
+                ' are.
                 For k As Integer = 1 To Obj.ColumnCount - 1
                     Dat = Obj(k, i).Value
                     Select Case ObjName(Obj)
