@@ -132,7 +132,7 @@ Module DgvKeyMouse
         End Try
     End Sub
     ''' <summary>
-    ''' Finds the first selected data cell row by row and stores it in DgvResetMoude; returns False
+    ''' Finds the first selected data cell row by row and stores it in DgvResetModule; returns False
     ''' when nothing is selected.
     ''' </summary>
     Public Function nStartCheckDgv(ByVal sender As Object) As Boolean
@@ -142,8 +142,8 @@ Module DgvKeyMouse
         For Row = 0 To Obj.RowCount - 1
             For Column = 1 To Obj.ColumnCount - 1
                 If Obj.Item(Column, Row).Selected = True Then
-                    DgvResetMoude.nStartColumn = Column
-                    DgvResetMoude.nStartRow = Row
+                    DgvResetModule.nStartColumn = Column
+                    DgvResetModule.nStartRow = Row
                     Return True
                 End If
             Next Column
@@ -182,8 +182,8 @@ Module DgvKeyMouse
             Return False
         End If
         ' Must be set before proStopRow and proStopColumn, which read StartColumn and StartRow.
-        StartColumn = DgvResetMoude.nStartColumn
-        StartRow = DgvResetMoude.nStartRow
+        StartColumn = DgvResetModule.nStartColumn
+        StartRow = DgvResetModule.nStartRow
 
         StopRow = proStopRow(sender)
         StopColumn = proStopColumn(sender)

@@ -137,7 +137,7 @@ Module FileModule
             ' The header and checksum are put in front only now, because the sum is known only
             ' after every table was written.
             Dim s As String = vbNewLine + "#include  <System_def.H>" + vbNewLine + vbNewLine
-            s = s & "const u16 DGV_EVEN[1] = {" & Class1.DecToHex(EvenProgram) & "};" + vbNewLine
+            s = s & "const u16 DGV_EVEN[1] = {" & CommonModule.DecToHex(EvenProgram) & "};" + vbNewLine
             FileString = s & FileString
 
         End With
@@ -166,7 +166,7 @@ Module FileModule
 
             EvenProgram = EvenProgram Mod 65536
             Dim s As String = vbNewLine + "#include  <System_def.H>" + vbNewLine + vbNewLine
-            s = s & "const u16 DGV_EVEN[1] = {" & Class1.DecToHex(EvenProgram) & "};" + vbNewLine
+            s = s & "const u16 DGV_EVEN[1] = {" & CommonModule.DecToHex(EvenProgram) & "};" + vbNewLine
             FileString = s & FileString
         End With
         Dim Fs1 As New StreamWriter(path)

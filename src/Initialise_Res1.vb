@@ -506,7 +506,7 @@ Module Initialise_Res1
 
     Public Sub ___InfoPlace(ByVal iObj As Object, ByVal Row As Integer, ByVal iHeight As Integer, ByVal s As String)
         With iObj
-            .Height = TepyDeyModule.InfoTop
+            .Height = TypeDefModule.InfoTop
             ' Row is 1-based. Row 1 sits at GrpStartTop plus a tenth of iHeight.
             .Top = (TypeDef_My.GrpStartTop + (Row - 1) * iHeight) + iHeight * 0.1
             Select Case s

@@ -12,13 +12,13 @@ Module UartDat
             ' Four bytes from 35 to 38 are joined as hex text to form the ECU password.
             str = str & StringSwitch.String10To16(UartDatRx.RdByte1(35 + numPage))
         Next
-        ModlePassword.Password_ECU = str
+        ModelPassword.Password_ECU = str
         '====================================================================== 如果还发布 则仍然强制下线
-        If ModlePassword.Password_ECU <> ModlePassword.Password_PC Then
+        If ModelPassword.Password_ECU <> ModelPassword.Password_PC Then
             ' A mismatch while logged in forces logout. A mismatch while not logged in changes
             ' nothing.
-            If TepyDeyModule.BLogin = 1 Then
-                Class1.OverLogin(0)
+            If TypeDefModule.BLogin = 1 Then
+                CommonModule.OverLogin(0)
             End If
         End If
         '===================================================================================
@@ -29,7 +29,7 @@ Module UartDat
 
     Public Sub proLabel1()
         '===================================================================================
-        FrmMain.Label1.Text = ModlePassword.Password_ECU & " " & ModlePassword.Password_PC
+        FrmMain.Label1.Text = ModelPassword.Password_ECU & " " & ModelPassword.Password_PC
     End Sub
 
 
@@ -39,7 +39,7 @@ Module UartDat
         Dim StdForm As FrmMain = FrmMain
 
         '============================================================================
-        TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(ModelCheckBox.proCheckOnly())
+        TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(ModelCheckBox.proCheckOnly())
         For pgrnum = 1 To ____AddControls.Dgv_Spare_Built_in.ColumnCount - 1
             ' Only row 0 is read, and column 0 is skipped. A value of 1400 gives 280, which is
             ' sent as 255.
@@ -47,12 +47,12 @@ Module UartDat
             If OneEven > 255 Then
                 OneEven = 255
             End If
-            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(OneEven)
+            TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(OneEven)
         Next
         '======================================================================================
         StdForm = Nothing
         ' The password is appended last, after the table bytes.
-        ModlePassword.proUartPassword() '===========验证码 发送
+        ModelPassword.proUartPassword() '===========验证码 发送
     End Sub
 
 

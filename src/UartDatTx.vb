@@ -17,8 +17,8 @@ Module UartDatTx
         End If
 
         '======================================发送
-        If TepyDeyModule.RT.switchDelay <> 0 Then
-            TepyDeyModule.RT.switchDelay -= 1
+        If TypeDefModule.RT.switchDelay <> 0 Then
+            TypeDefModule.RT.switchDelay -= 1
         End If
 
         If UartTypeDef.Uart.B_READY_TX Then
@@ -30,7 +30,7 @@ Module UartDatTx
                 UartTypeDef.Uart.SwitchMode = False
             End If
 
-            UartDatRx.ComTxString(TepyDeyModule.TxString)
+            UartDatRx.ComTxString(TypeDefModule.TxString)
             ' Clearing the flag sends each built frame once. A new frame needs another
             ' proTxCommand call.
             UartTypeDef.Uart.B_READY_TX = False
@@ -50,50 +50,50 @@ Module UartDatTx
                 UartTypeDef.Uart.CurState = 105
             End If
             '=====================================================================
-            TepyDeyModule.txOneEven = 0
-            TepyDeyModule.TxString = ""
-            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode)
+            TypeDefModule.txOneEven = 0
+            TypeDefModule.TxString = ""
+            TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode)
             Select Case iMode
 
                 Case 105
 
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(UartDatRx.proSwithNum()) '功能选择
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(UartDatRx.proSwithNum()) '功能选择
                 Case 171
                     UartTypeDef.Uart.ComandEven = iMode
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) 'ECU告诉我密码
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) 'ECU告诉我密码
                 Case 154
                     UartTypeDef.Uart.ComandEven = UartDatRx.RetPageNumber() '去第几页
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(UartTypeDef.Uart.ComandEven)
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(UartTypeDef.Uart.ComandEven)
                 Case 139
                     UartTypeDef.Uart.ComandEven = iMode '读电子狗
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode)
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode)
                 Case 90
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) '停止测试喷油
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) '停止测试喷油
                 Case 220
                     ' Once tTEST_INJ passes Sum_Test_Inj, a 0 is sent to end the trial injection.
                     ' Otherwise the next count, Sum_Test_Inj + 1, is sent.
-                    If TepyDeyModule.tTEST_INJ > TepyDeyModule.Sum_Test_Inj Then
-                        TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(0) '结束试喷
+                    If TypeDefModule.tTEST_INJ > TypeDefModule.Sum_Test_Inj Then
+                        TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(0) '结束试喷
                     Else
-                        TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(TepyDeyModule.Sum_Test_Inj + 1) '增加试喷
+                        TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(TypeDefModule.Sum_Test_Inj + 1) '增加试喷
                     End If
                 Case 72, 119
-                    TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iMode) '长通 测试喷油
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) '长通 测试喷油
                 Case Else
                     ' SwitchMode and CurStateTem are already set at this point, but the frame is
                     ' never marked ready.
                     Return False 'ERROR
             End Select
             '====================================求反码 和尾码
-            Dim iEven As Integer = TepyDeyModule.txOneEven Mod 256
+            Dim iEven As Integer = TypeDefModule.txOneEven Mod 256
             ' The complement goes first, then the checksum. For a checksum of 60 this appends 195
             ' and then 60.
-            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(255 - iEven)
-            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(iEven)
+            TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(255 - iEven)
+            TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iEven)
 
             '====================================帧头
-            Dim Mylen As Integer = Int((TepyDeyModule.TxString.Length + 1) / 3 + 1) Mod 256
-            TepyDeyModule.TxString = TepyDeyModule.TxString & UartDatRx.to1HEX(Mylen)
+            Dim Mylen As Integer = Int((TypeDefModule.TxString.Length + 1) / 3 + 1) Mod 256
+            TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(Mylen)
 
             '=====================================可以发送
             UartTypeDef.Uart.B_READY_TX = True
@@ -118,7 +118,7 @@ Module UartDatTx
             Exit Sub
         End If
 
-        If ModlePassword.ifCheckNeedPassword() = False Then
+        If ModelPassword.ifCheckNeedPassword() = False Then
             Exit Sub
         End If
 

@@ -20,7 +20,7 @@ Module ____A15_DrawAddControl
             ' There are 11 menu buttons. Index 0 opens the More menu, index 10 opens the Help
             ' menu, and the rest forward to FrmMain toolbar buttons.
             ____A15DrawTypeDef.__picMenu_A15(I) = New PictureBox
-            ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.__picMenu_A15(I))
+            ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.__picMenu_A15(I))
             ' Each control's Name comes from the enum member with value I, with underscores turned
             ' into spaces. The click handlers below tell buttons apart only by Name, so the enum
             ' members must stay distinct and in the same order as the array indexes.
@@ -30,14 +30,14 @@ Module ____A15_DrawAddControl
         Next
 
         ____A15DrawTypeDef.__picCode_A15 = New PictureBox
-        ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.__picCode_A15)
+        ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.__picCode_A15)
         AddHandler ____A15DrawTypeDef.__picCode_A15.Click, AddressOf ____picCode_Click_A15
         ' The code button is created hidden.
         ____A15DrawTypeDef.__picCode_A15.Visible = False
 
         For I = 0 To 5
             ____A15DrawTypeDef.A15_CircleBack(I) = New PictureBox
-            ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_CircleBack(I))
+            ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_CircleBack(I))
             ____A15DrawTypeDef.A15_CircleBack(I).Name = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumCircleA15), I).ToString.Replace("_"c, " "c)
             ____A15DrawTypeDef.A15_CircleBack(I).Visible = True
 
@@ -53,7 +53,7 @@ Module ____A15_DrawAddControl
 
         For I = 0 To 11
             ____A15DrawTypeDef.A15_FunBtn(I) = New PictureBox
-            ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_FunBtn(I))
+            ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_FunBtn(I))
             ____A15DrawTypeDef.A15_FunBtn(I).Visible = True
             ____A15DrawTypeDef.A15_FunBtn(I).Name = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumFunBtn_A15), I).ToString
             AddHandler ____A15DrawTypeDef.A15_FunBtn(I).Click, AddressOf A15_FunBtn_Click
@@ -69,7 +69,7 @@ Module ____A15_DrawAddControl
 
         For I = 0 To 3
             ____A15DrawTypeDef.A15_Number(I) = New PictureBox
-            ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_Number(I))
+            ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_Number(I))
             ____A15DrawTypeDef.A15_Number(I).Visible = True
             ____A15DrawTypeDef.A15_Number(I).Name = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumNumberA15), I).ToString
             AddHandler ____A15DrawTypeDef.A15_Number(I).Click, AddressOf A15_Number_Click
@@ -77,7 +77,7 @@ Module ____A15_DrawAddControl
 
         For I = 0 To 2
             ____A15DrawTypeDef.A15_SquareBack(I) = New PictureBox
-            ____DrawTypeDef2.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_SquareBack(I))
+            ____DrawTypeDef.picBackLowest.Controls.Add(____A15DrawTypeDef.A15_SquareBack(I))
             ____A15DrawTypeDef.A15_SquareBack(I).Visible = True
             ____A15DrawTypeDef.A15_Square(I) = New PictureBox
             ____A15DrawTypeDef.A15_SquareBack(I).Controls.Add(____A15DrawTypeDef.A15_Square(I))
@@ -378,8 +378,8 @@ Module ____A15_DrawAddControl
             __A15_ComBack(____A15DrawTypeDef.A15_Circle(I), ____A15DrawTypeDef.A15_CircleBack(I))
         Next
 
-        ____DrawTypeDef2.picBackCircle.Visible = False
-        ____DrawTypeDef2.picAllBackSquare.Visible = False
+        ____DrawTypeDef.picBackCircle.Visible = False
+        ____DrawTypeDef.picAllBackSquare.Visible = False
 
         ' The original toolbars are hidden because these pictures replace them. Clicks still reach
         ' their items through PerformClick.

@@ -90,10 +90,10 @@ Module ____A15_Place
 
     Public Sub __A15_tspAddSub_AFR_Place()
         With FrmMain
-            .tspAddSub.Parent = ____DrawTypeDef2.picBackLowest
+            .tspAddSub.Parent = ____DrawTypeDef.picBackLowest
             '往上移动，盖在A15A层上面 
 
-            .tspAFR_Tab.Parent = ____DrawTypeDef2.picBackLowest
+            .tspAFR_Tab.Parent = ____DrawTypeDef.picBackLowest
 
 
             ' AutoSize is set before Height and Width are read for placement.
@@ -102,7 +102,7 @@ Module ____A15_Place
             ' Both strips sit 2 px above the function buttons; tspAFR_Tab is centred over button
             ' 4, the value of EnumFunBtn_A15.AFR.
             .tspAddSub.Top = A15_FunBtn(0).Top - .tspAddSub.Height - 2
-            .tspAddSub.Left = (TepyDeyModule.myWidth - .tspAddSub.Width) / 2
+            .tspAddSub.Left = (TypeDefModule.myWidth - .tspAddSub.Width) / 2
 
             .tspAFR_Tab.Top = A15_FunBtn(0).Top - .tspAFR_Tab.Height - 2
             .tspAFR_Tab.Left = A15_FunBtn(4).Left + (A15_FunBtn(4).Width - .tspAFR_Tab.Width) / 2

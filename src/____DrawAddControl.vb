@@ -3,19 +3,19 @@ Module ____DrawAddControl
     ''' Called with a plain index in __AddSquareControl. ToString gives the enum member's name, or
     ''' the number as text when no member has that value.
     ''' </summary>
-    Function NameSquareBack(ByVal test As ____DrawTypeDef2.SquareBack) As String
+    Function NameSquareBack(ByVal test As ____DrawTypeDef.SquareBack) As String
         NameSquareBack = test.ToString
     End Function
-    Function NameSquareRt(ByVal test As ____DrawTypeDef2.SquareRt) As String
+    Function NameSquareRt(ByVal test As ____DrawTypeDef.SquareRt) As String
         NameSquareRt = test.ToString
     End Function
-    Function NameSquareRtNo(ByVal test As ____DrawTypeDef2.SquareRtNo) As String
+    Function NameSquareRtNo(ByVal test As ____DrawTypeDef.SquareRtNo) As String
         NameSquareRtNo = test.ToString
     End Function
-    Function NameCircleBack(ByVal test As ____DrawTypeDef2.CircleBack) As String
+    Function NameCircleBack(ByVal test As ____DrawTypeDef.CircleBack) As String
         NameCircleBack = test.ToString
     End Function
-    Function NameCircleRt(ByVal iCircleRt As ____DrawTypeDef2.CircleRt) As String
+    Function NameCircleRt(ByVal iCircleRt As ____DrawTypeDef.CircleRt) As String
         NameCircleRt = iCircleRt.ToString
     End Function
 

@@ -266,7 +266,7 @@ Module ____DrawSquare
 
         ' unitMax is paired with the top and unitMin with the bottom, so the bar grows upward from
         ' rectBottomY.
-        Dim PointY As Integer = Int(Class1.proReckonA(unitMax, rectTopY + 1, unitMin, rectBottomY, Dat))
+        Dim PointY As Integer = Int(CommonModule.proReckonA(unitMax, rectTopY + 1, unitMin, rectBottomY, Dat))
 
         Dim drawRect As Rectangle = New Rectangle(rectX_Yellow + 6, PointY, 10, rectBottomY - PointY)
         e.FillRectangle(Brushes.Red, drawRect)
@@ -282,8 +282,8 @@ Module ____DrawSquare
         For i As Integer = 0 To 4
             ' i = 0 is paired with 0.872·JPG_HEIGHT and unitMin, and i = 4 with 0.264·JPG_HEIGHT
             ' and unitMax, so larger numbers sit higher.
-            Dim barHeight As Integer = Class1.proReckonA(0, 0.872 * JPG_HEIGHT, 4, 0.264 * JPG_HEIGHT, i)
-            Dim barNumber As Single = Class1.proReckonA(0, unitMin, 4, unitMax, i)
+            Dim barHeight As Integer = CommonModule.proReckonA(0, 0.872 * JPG_HEIGHT, 4, 0.264 * JPG_HEIGHT, i)
+            Dim barNumber As Single = CommonModule.proReckonA(0, unitMin, 4, unitMax, i)
             '标尺的位置的数字。
             Dim sf As StringFormat = New StringFormat()
             sf.LineAlignment = StringAlignment.Center

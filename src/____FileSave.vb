@@ -12,12 +12,12 @@ Module ____FileSave
         With FrmMain
 
             FileString = ""
-            Dim s As String = Class1.ReturnVersions()
+            Dim s As String = CommonModule.ReturnVersions()
 
             ' Two header lines (version and guest name) come before the config, password and grid
             ' sections.
-            Class1.AddStringFile("garleNix Pro Ver  " + s + vbCrLf)
-            Class1.AddStringFile("Guest:" + Customer.Name + vbCrLf)
+            CommonModule.AddStringFile("garleNix Pro Ver  " + s + vbCrLf)
+            CommonModule.AddStringFile("Guest:" + Customer.Name + vbCrLf)
 
             proWriteChk()
 
@@ -56,7 +56,7 @@ Module ____FileSave
             Dim s1 As Single
 
             ' The grid name is written on its own line ahead of that grid's values.
-            Class1.AddStringFile(Obj.Name + vbCrLf)
+            CommonModule.AddStringFile(Obj.Name + vbCrLf)
 
             If ObjName(Obj) = ObjName(.Dgv_Option) OrElse ObjName(Obj) = ObjName(.Dgv_Idle_Limit1) Then
 
@@ -64,9 +64,9 @@ Module ____FileSave
                     s1 = CSng(RdSetupDgvB(CByte(n), Obj))
                     ' Each value is "&" plus its first 5 characters, space padded, with no closing
                     ' marker. For example, 1.5 gives "&1.5  " and 123.45 gives "&123.4".
-                    Class1.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
+                    CommonModule.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
                 Next
-                Class1.AddStringFile(vbCrLf)
+                CommonModule.AddStringFile(vbCrLf)
 
             Else
                 For nRow = 0 To (Obj.RowCount - 1)
@@ -84,9 +84,9 @@ Module ____FileSave
                         End Select
 
                         s1 = CSng(Math.Round(CDbl(s1), 2))
-                        Class1.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
+                        CommonModule.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
                     Next
-                    Class1.AddStringFile(vbCrLf)
+                    CommonModule.AddStringFile(vbCrLf)
                 Next
             End If
         End With

@@ -8,7 +8,7 @@ Module ____iniFile
     Public Sub __ReadIniConfig()
 
         Try
-            Dim srtring As New System.IO.StreamReader(ModlePassword.iniConfigPath)
+            Dim srtring As New System.IO.StreamReader(ModelPassword.iniConfigPath)
             FileString = srtring.ReadToEnd()
             srtring.Close()
 
@@ -41,7 +41,7 @@ Module ____iniFile
     Public Sub __SaveIniConfig()
 
         FileString = ""
-        Class1.AddStringFile("Lang:  &" + CStr(iniLng) + "*" + vbCrLf)
+        CommonModule.AddStringFile("Lang:  &" + CStr(iniLng) + "*" + vbCrLf)
 
 
         For nRow = 0 To 3
@@ -49,26 +49,26 @@ Module ____iniFile
                 Case 0
                     ' Label lines hold no '&', so the reader skips straight past them to the next
                     ' value.
-                    Class1.AddStringFile("ColorHeadersBack" + vbCrLf)
+                    CommonModule.AddStringFile("ColorHeadersBack" + vbCrLf)
                 Case 1
-                    Class1.AddStringFile("ColorHeadersFore" + vbCrLf)
+                    CommonModule.AddStringFile("ColorHeadersFore" + vbCrLf)
                 Case 2
-                    Class1.AddStringFile("ColorDgvBack" + vbCrLf)
+                    CommonModule.AddStringFile("ColorDgvBack" + vbCrLf)
                 Case 3
-                    Class1.AddStringFile("ColorDgvFore" + vbCrLf)
+                    CommonModule.AddStringFile("ColorDgvFore" + vbCrLf)
             End Select
 
             For nCol = 0 To nColorSetup - 1
                 Dim nuMusst As Double = TypeDef_ColorSetup.__ColorArray(nRow, nCol)
                 ' Each colour becomes a 16-character field. For example, -14869219 gives
                 ' "&-14869219*" plus five spaces.
-                Class1.AddStringFile(Left("&" + nuMusst.ToString() + "*                ", 16))
+                CommonModule.AddStringFile(Left("&" + nuMusst.ToString() + "*                ", 16))
             Next
-            Class1.AddStringFile(vbCrLf)
+            CommonModule.AddStringFile(vbCrLf)
         Next
 
 
-        Dim writer As New System.IO.StreamWriter(ModlePassword.iniConfigPath)
+        Dim writer As New System.IO.StreamWriter(ModelPassword.iniConfigPath)
         writer.Write(FileString)
         writer.Close()
         Exit Sub
@@ -100,7 +100,7 @@ Module ____iniFile
     Public Sub CheckSOLRIVIA_Path()
 
         ' The configuration file is always looked for in the application's startup folder.
-        ModlePassword.iniConfigPath = Application.StartupPath & "\" & "TeltariaConfig.dll"
+        ModelPassword.iniConfigPath = Application.StartupPath & "\" & "TeltariaConfig.dll"
         Exit Sub
     End Sub
     ''' <summary>

@@ -289,7 +289,7 @@ Module formSizeChange
                     iDgv.Columns(ICol).HeaderCell.Value = "MAP"
                     iDgv.Item(0, 0).Value = "Motor(±STEP)"
                 Else
-                    iDgv.Columns(ICol).HeaderCell.Value = Math.Round(Class1.proReckon(1, 0, 11, 120, ICol), 0).ToString & " KPa"
+                    iDgv.Columns(ICol).HeaderCell.Value = Math.Round(CommonModule.proReckon(1, 0, 11, 120, ICol), 0).ToString & " KPa"
                 End If
             Next
         End With

@@ -1,5 +1,5 @@
-Imports norteRen.Class1
-Imports norteRen.TepyDeyModule
+Imports norteRen.CommonModule
+Imports norteRen.TypeDefModule
 Imports norteRen.ModelDgvSetup
 
 Module macroReckon
@@ -47,7 +47,7 @@ Module macroReckon
             For n = 2 To .Dgv_vMAP.ColumnCount - 1
                 MapVoltage = .Dgv_vMAP.Item(n, 0).Value
                 If i <= .Dgv_vMAP.Item(n, 0).Value Then
-                    Return (Class1.proReckonA(.Dgv_vMAP.Item(n - 1, 0).Value, (n - 2) * Map_Step, .Dgv_vMAP.Item(n, 0).Value, (n - 1) * Map_Step, i))
+                    Return (CommonModule.proReckonA(.Dgv_vMAP.Item(n - 1, 0).Value, (n - 2) * Map_Step, .Dgv_vMAP.Item(n, 0).Value, (n - 1) * Map_Step, i))
                 End If
             Next
 

@@ -1,4 +1,4 @@
-Module LoginMoude
+Module LoginModule
     ''' <summary>
     ''' b enables or disables the No.1-4 labels for the ECU mode; Obj is the number that is then
     ''' shown (No.2 for a PC ECU, No.1 for OEM, the current one for the four-data modes).

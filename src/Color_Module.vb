@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Keyboard entry into the grids and their colours.
 ''' </summary>
-Module Color_Moude
+Module Color_Module
     ''' <summary>
     ''' Digits go into sInput and each one writes it to the selected cells; Enter or any other key
     ''' ends the entry (Enter itself sends the page through FrmMain's KeyDown). F1-F6 and A/Z/S/X/D/C

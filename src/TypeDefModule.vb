@@ -1,5 +1,5 @@
 Imports TeltariaDll
-Module TepyDeyModule
+Module TypeDefModule
     Public Enum LOGIN
         Guest
         GuestLogin

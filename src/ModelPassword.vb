@@ -1,5 +1,5 @@
 Imports System.Security.Cryptography
-Module ModlePassword
+Module ModelPassword
     Public Enum myPassword
         NoDat
         Wrong

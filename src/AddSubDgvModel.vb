@@ -27,7 +27,7 @@ Module AddSubDgvModel
                         Else
                             Value_after = Math.Round(Value_Dgv - IAddSub, 2)
                         End If
-                        Color_Moude.proDgvMov(Obj, j, i, Value_after)
+                        Color_Module.proDgvMov(Obj, j, i, Value_after)
                     End If
                 End If
             Next

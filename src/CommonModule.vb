@@ -1,6 +1,6 @@
 Imports System.IO
 
-Module Class1
+Module CommonModule
 
     Public Function ReturnVersions() As String
         Dim s As String = My.Application.Info.Version.ToString

@@ -47,7 +47,7 @@ Module ____ControlsEvent
 
     '加入所有 DataGridView 控件的事件處理的程式碼
     Public Sub iDgv_KeyDown(sender As Object, e As KeyEventArgs)
-        Color_Moude.proKeyIn(CType(sender, DataGridView), e)
+        Color_Module.proKeyIn(CType(sender, DataGridView), e)
     End Sub
     '加入所有 DataGridView 控件的事件處理的程式碼
     Public Sub iDgv_MouseMove(sender As Object, e As MouseEventArgs)

@@ -1,6 +1,6 @@
 Imports norteRen.____DrawReset
 
-Module ____DrawTypeDef2
+Module ____DrawTypeDef
 
     '-----COMMON DEFINITION----------------------------------------------------
     Public picBackLowest As PictureBox

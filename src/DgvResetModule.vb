@@ -1,6 +1,6 @@
 Imports System.Math
 
-Module DgvResetMoude
+Module DgvResetModule
     Public ColumnDgv As Integer
     Public RowDgv As Integer
     Public Const MaxOilAngle As Integer = 420
@@ -157,7 +157,7 @@ Module DgvResetMoude
     Public Sub proAutoReckonEight()   ' For Evvirio auto
         With FrmMain
             ' Without true data it shows a message and exits before any table changes.
-            If B_True = False Then LanguageModle.proMsgBox("Please select true data.") : Exit Sub
+            If B_True = False Then LanguageModule.proMsgBox("Please select true data.") : Exit Sub
             ' Tables 2 to 4 get offsets that rise in equal steps: 0.1, 0.2 and 0.3 here; 0.03,
             ' 0.06 and 0.09 for ignition time; 1, 2 and 3 for angle.
             proAddNum(.Dgv_Oil_Time2, 0.1F, False) ''dtr

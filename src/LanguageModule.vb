@@ -1,4 +1,4 @@
-Module LanguageModle
+Module LanguageModule
     Public Const MODE_PC1_CN As String = "电脑版"
     Public Const MODE_PC1_EN As String = "PC ECU"
     Public Const MODE_PC8_CN As String = "电脑版(四数据)"
@@ -33,15 +33,15 @@ Module LanguageModle
         With FrmMain
             Select Case ECU_MODE
                 Case 1  '电脑版
-                    LoginMoude.proNoEnable(False, .TspNo2)
+                    LoginModule.proNoEnable(False, .TspNo2)
                 Case 2, 3, 5, 6 '四数据，电脑外接四数据
 
-                    LoginMoude.proNoEnable(True, SwObjNumber)
+                    LoginModule.proNoEnable(True, SwObjNumber)
                 Case 4  '原装
-                    LoginMoude.proNoEnable(False, .TspNo1)
+                    LoginModule.proNoEnable(False, .TspNo1)
                 ' Mode 7 and any value outside 1 to 6 take the same path as mode 1.
                 Case Else
-                    LoginMoude.proNoEnable(False, .TspNo2)
+                    LoginModule.proNoEnable(False, .TspNo2)
             End Select
         End With
     End Sub
