@@ -1,7 +1,6 @@
 Imports norteRen.AddControlsTypeDef
 Imports norteRen.LanguageSetup
 Module AddMenus
-    Public ImpInjTimeaaaa(4) As ToolStripMenuItem
 
 
     Public Sub proImpDgvTo(ByVal iDgv As DataGridView)

@@ -1,14 +1,14 @@
 Module AfrRecord_Model
     ''' <summary>
     ''' Three samples in a row must stay within this many volts of each other, otherwise
-    ''' CheckV_Change1V treats them as a transient.
+    ''' CheckTransient treats them as a transient.
     ''' </summary>
     Private Const RecV_Change As Single = 0.5 'AFR测量等待时间
     Public bIdle(3) As Boolean
     Public vLast(3) As Single
     ''' <summary>
     ''' UP/TPS and DOWN/RPM share values 0 and 1. They are read as two separate flags in
-    ''' proReckonEEE, not as one set.
+    ''' proReckonAfrAtBreakpoint, not as one set.
     ''' </summary>
     Enum Record
         UP = 0
@@ -94,7 +94,7 @@ Module AfrRecord_Model
     'iTps:= 1~12  iRpm:= 0~29
     'UP_DOWN：= "0" up data  UP_DOWN:= "1" down data
     'TPS_RPM：= "0" tps pass    "1" rpm pass
-    Function proReckonEEE(ByVal iTps As Byte, ByVal iRpm As Byte, ByVal UP_DOWN As Byte, ByVal TPS_RPM As Byte) As Single
+    Function proReckonAfrAtBreakpoint(ByVal iTps As Byte, ByVal iRpm As Byte, ByVal UP_DOWN As Byte, ByVal TPS_RPM As Byte) As Single
         Dim new_iTps As Byte
         Dim new_iRpm As Byte
         Dim iAFR As Single
@@ -143,12 +143,12 @@ Module AfrRecord_Model
             newAfr = proReckon(tpsV1, iAFR, tpsV2, afr1, pro_nCnt(iTps))
         Else
             ' The RPM breakpoint of a cell is (iRpm + 1) * 500. For example, iRpm 3 gives 2000.
-            newAfr = proReckon(rpm1, iAFR, rpm2, afr1, (iRpm + 1) * 500)
+            newAfr = proReckon(rpm1, iAFR, rpm2, afr1, (iRpm + 1) * SPEED_STEP)
         End If
         Return newAfr
     End Function
     '两次测量的电压值之差大于一定值或拨片状态改变返回真
-    Function CheckV_Change1V(ByVal n As Integer) As Boolean
+    Function CheckTransient(ByVal n As Integer) As Boolean
         ' Shift registers holding the last three calls. They advance on every call, including
         ' calls that return True, and are shared across all four sample slots n.
         bIdle(2) = bIdle(1)
@@ -175,20 +175,20 @@ Module AfrRecord_Model
         If nTps = 0 Then
             iAFR = meanAfr(nTps, nRpm)
         ElseIf nTps = 1 Then
-            iAFR = proReckonEEE(nTps, nRpm, Record.UP, Record.TPS)
+            iAFR = proReckonAfrAtBreakpoint(nTps, nRpm, Record.UP, Record.TPS)
         ElseIf nTps = 13 Then
-            iAFR = proReckonEEE(nTps, nRpm, Record.DOWN, Record.TPS)
+            iAFR = proReckonAfrAtBreakpoint(nTps, nRpm, Record.DOWN, Record.TPS)
         Else
             If meanTps(nTps, nRpm) > pro_nCnt(nTps) Then
-                iAFR = proReckonEEE(nTps, nRpm, Record.DOWN, Record.TPS)
+                iAFR = proReckonAfrAtBreakpoint(nTps, nRpm, Record.DOWN, Record.TPS)
             Else
-                iAFR = proReckonEEE(nTps, nRpm, Record.UP, Record.TPS)
+                iAFR = proReckonAfrAtBreakpoint(nTps, nRpm, Record.UP, Record.TPS)
             End If
         End If
-        If meanRpm(nTps, nRpm) > (nRpm + 1) * 500 Then 'rpm>(nRpm+1)*500
-            rpmAfr = proReckonEEE(nTps, nRpm, Record.DOWN, Record.RPM)
+        If meanRpm(nTps, nRpm) > (nRpm + 1) * SPEED_STEP Then 'rpm>(nRpm+1)*500
+            rpmAfr = proReckonAfrAtBreakpoint(nTps, nRpm, Record.DOWN, Record.RPM)
         Else
-            rpmAfr = proReckonEEE(nTps, nRpm, Record.UP, Record.RPM)
+            rpmAfr = proReckonAfrAtBreakpoint(nTps, nRpm, Record.UP, Record.RPM)
         End If
         ' Both axis estimates are still sensor voltages. They are averaged first and converted to
         ' AFR afterwards.
@@ -207,7 +207,7 @@ Module AfrRecord_Model
         Dim nRpm As Byte                    '转速量 0~30
         Dim Add As Integer                  '添加数量
         ' Samples taken while throttle or idle state is changing are dropped entirely.
-        If Not CheckV_Change1V(n) Then
+        If Not CheckTransient(n) Then
             tRpm = RecRpm(n)
             tTps = Tps_V_To_Cnt(RecTpsV(n))
             tAFR = RecAfr(n)
@@ -215,7 +215,7 @@ Module AfrRecord_Model
             nRpm = proN_RPM(RecRpm(n))
             Add = nAfrAdd(nTps, nRpm)
             ' A cell stops updating after 10000 samples and its means stay frozen.
-            If Add < 10000 Then
+            If Add < MAX_ADD_NUMBER Then
                 sumTps(nTps, nRpm) += tTps
                 sumRpm(nTps, nRpm) += tRpm
                 sumAfr(nTps, nRpm) += tAFR
@@ -428,8 +428,8 @@ Module AfrRecord_Model
                     Obj1.Item(C, R).Value += (-CacheData)
                 End If
                 AfrPoorCache(R, C - 1) = AfrDat
-                Dim BeforData As Single = Obj1.Item(C, R).Value
-                Obj1.Item(C, R).Value = Math.Round(BeforData + AfrDat, 2)
+                Dim BeforeData As Single = Obj1.Item(C, R).Value
+                Obj1.Item(C, R).Value = Math.Round(BeforeData + AfrDat, 2)
             Next
         Next
     End Sub

@@ -23,7 +23,7 @@ Partial Module Afr_Record_Define
     Public RecAfr_StartNo As Byte
     Public idle_Byte As Byte
     Public REC As AfrRecordDefine
-    Public frm As frmfrm
+    Public FrmLastState As FormWindowStates
     ''' <summary>
     ''' One AFR record sample: RPM, TPS voltage and AFR.
     ''' </summary>
@@ -32,7 +32,7 @@ Partial Module Afr_Record_Define
         Public TpsV As Single
         Public Afr As Single
     End Structure
-    Public Structure frmfrm
+    Public Structure FormWindowStates
         Public frmMain As Byte
         Public frmAfrRecord As Byte
         Public frmAfrPoor As Byte

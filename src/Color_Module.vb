@@ -100,7 +100,7 @@ Module Color_Module
         __CellColor(dgv, iCol, iRow, __ColorMax(dgv))
     End Sub
 
-    Public Sub proDgv_Color_B(ByVal dgv As DataGridView)
+    Public Sub proDgv_ColorAll(ByVal dgv As DataGridView)
         Dim Max As Single = __ColorMax(dgv)
         For i As Integer = 0 To dgv.RowCount - 1
             For j As Integer = 1 To dgv.ColumnCount - 1

@@ -37,7 +37,7 @@ Module CommonModule
     ''' Read-only mode also hides the 103K box and the code button. lbl_Open_vFan is only ever shown
     ''' here, never hidden.
     ''' </summary>
-    Public Sub abcaaaa(ByVal bReadOnly As Boolean, ByVal bOnlyTeltariaSolrivia As Boolean, ByVal ifLogin As Boolean)
+    Public Sub proSetLoginRights(ByVal bReadOnly As Boolean, ByVal bOnlyTeltariaSolrivia As Boolean, ByVal ifLogin As Boolean)
         For i As Integer = 1 To N_INFO_LABEL
             InfoTxt(i).ReadOnly = bReadOnly
         Next
@@ -105,7 +105,7 @@ Module CommonModule
 
     Public Sub OverLogin(ByVal i As Byte)
         ' BLogin is set first because every routine below reads it. Levels 0 to 3 step up from
-        ' read-only without login menus to fully editable. Other values skip abcaaaa.
+        ' read-only without login menus to fully editable. Other values skip proSetLoginRights.
         BLogin = i
         '实时显示按钮
         If BLogin = 0 Then
@@ -132,17 +132,17 @@ Module CommonModule
             Call proShowInfoLbl()
             Select Case BLogin
                 Case 0
-                    Call abcaaaa(True, False, False)
+                    Call proSetLoginRights(True, False, False)
                 Case 1
-                    Call abcaaaa(True, False, True)
+                    Call proSetLoginRights(True, False, True)
                 Case 2
-                    Call abcaaaa(True, True, True)
+                    Call proSetLoginRights(True, True, True)
                 Case 3
-                    Call abcaaaa(False, True, True)
+                    Call proSetLoginRights(False, True, True)
             End Select
 
             proNumEight()
-            If iiiiiiiii Then __DrawPlaceReset()
+            If FrmMain_Reset_Over Then __DrawPlaceReset()
         End With
     End Sub
 

@@ -1,5 +1,5 @@
 Module Control_Place
-    Public iiiiiiiii As Boolean = False
+    Public FrmMain_Reset_Over As Boolean = False
     Public FrmMain_Load_Over As Boolean = False
     Public FrmAfrRecord_Load_Over As Boolean = False
     Public FrmAfrPoor_Load_Over As Boolean = False
@@ -90,15 +90,15 @@ Module Control_Place
             If BLogin = 3 Then
                 iDgv.Columns(1).Visible = True
                 nColumns = 1
-                B = __RowWidthReckon(iDgv, 0)
+                B = __ColumnWidthReckon(iDgv, 0)
             Else
                 iDgv.Columns(1).Visible = False
                 nColumns = 2
-                B = __RowWidthReckon(iDgv, 1)
+                B = __ColumnWidthReckon(iDgv, 1)
             End If
         Else
             nColumns = 1
-            B = __RowWidthReckon(iDgv, 0)
+            B = __ColumnWidthReckon(iDgv, 0)
         End If
 
         e = 0
@@ -118,7 +118,7 @@ Module Control_Place
         Next
 
     End Sub
-    Public Function __RowWidthReckon(iDgv As DataGridView, iSub As Integer) As Integer
+    Public Function __ColumnWidthReckon(iDgv As DataGridView, iSub As Integer) As Integer
         Dim nColunm As Integer = iDgv.ColumnCount - iSub
         ' Keeps the divisor at 1 or more, so a grid with no columns beyond iSub does not divide by
         ' zero.
@@ -210,7 +210,7 @@ Module Control_Place
         End If
 
     End Sub
-    Public Sub proPlaceChkAA(iObj As Object, nRow As Single, nColumn As Single)
+    Public Sub proPlaceConfigChk(iObj As Object, nRow As Single, nColumn As Single)
         ' The group is split into sixths, and each control is centred on the line at nColumn
         ' sixths.
         Dim nWidth As Integer = (GrpFourConfig(1).Width / 6)
@@ -333,7 +333,7 @@ Module Control_Place
                         iGrp.BackColor = A15_HeadersBackcolor
                     End If
 
-                    __InfoNeedPasssword_Place()
+                    __InfoNeedPassword_Place()
 
                     ' Nine rows in all. Labels 1 to 3 use rows 1 to 3, labels 4 to 6 use rows 6 to
                     ' 8, and labels from 7 on use row i - 3. Check boxes always use row i.
@@ -355,21 +355,21 @@ Module Control_Place
                 Case ObjName(GrpFourConfig(1))
                     For i = 1 To 4
                         If __IsA15() Then
-                            proPlaceChkAA(rdoLimitInj(i), 1.5, 2.5)
-                            proPlaceChkAA(rdoLimitIgn(i), 1.5, 3.5)
+                            proPlaceConfigChk(rdoLimitInj(i), 1.5, 2.5)
+                            proPlaceConfigChk(rdoLimitIgn(i), 1.5, 3.5)
 
-                            proPlaceChkAA(chk_1Spare(i), 6, 2)
-                            proPlaceChkAA(chk_2Spare(i), 6, 3)
-                            proPlaceChkAA(chk_3Spare(i), 6, 4)
-                            proPlaceChkAA(chk_4Spare(i), 6, 5)
+                            proPlaceConfigChk(chk_1Spare(i), 6, 2)
+                            proPlaceConfigChk(chk_2Spare(i), 6, 3)
+                            proPlaceConfigChk(chk_3Spare(i), 6, 4)
+                            proPlaceConfigChk(chk_4Spare(i), 6, 5)
                         Else
-                            proPlaceChkAA(rdoLimitInj(i), 1, 1)
-                            proPlaceChkAA(rdoLimitIgn(i), 2, 1)
+                            proPlaceConfigChk(rdoLimitInj(i), 1, 1)
+                            proPlaceConfigChk(rdoLimitIgn(i), 2, 1)
 
-                            proPlaceChkAA(chk_1Spare(i), 1.5, 2)
-                            proPlaceChkAA(chk_2Spare(i), 1.5, 3)
-                            proPlaceChkAA(chk_3Spare(i), 1.5, 4)
-                            proPlaceChkAA(chk_4Spare(i), 1.5, 5)
+                            proPlaceConfigChk(chk_1Spare(i), 1.5, 2)
+                            proPlaceConfigChk(chk_2Spare(i), 1.5, 3)
+                            proPlaceConfigChk(chk_3Spare(i), 1.5, 4)
+                            proPlaceConfigChk(chk_4Spare(i), 1.5, 5)
                         End If
                     Next
 
@@ -454,10 +454,10 @@ Module Control_Place
 
 
         With FrmMain
-            ResTspAddSubAB(.txtInput, 50, 33)
-            ResTspAddSubAB(.tspSub, CSng(.tspSub.Width), 33)
-            ResTspAddSubAB(.tspAdd, CSng(.tspAdd.Width), 33)
-            ResTspAddSubAB(.cboUnit, 50, 35)
+            ResFixedSize(.txtInput, 50, 33)
+            ResFixedSize(.tspSub, CSng(.tspSub.Width), 33)
+            ResFixedSize(.tspAdd, CSng(.tspAdd.Width), 33)
+            ResFixedSize(.cboUnit, 50, 35)
 
             Dim j As Integer = 0, i As Integer, nCheck As Boolean = False, nB As Integer
             ' Simulates the toolbar wrapping items 0 to 11 at the form width. When it wraps, j
@@ -504,11 +504,11 @@ Module Control_Place
         ' picSecond is positioned from tspNumber, and picFirst from picSecond, so this order and
         ' the line above must come first.
         With FrmMain
-            __TwimComSetup(.picSecond)
-            __TwimComSetup(.picFirst)
+            __TwinComSetup(.picSecond)
+            __TwinComSetup(.picFirst)
         End With
     End Sub
-    Public Sub __TwimComSetup(Obj As PictureBox)
+    Public Sub __TwinComSetup(Obj As PictureBox)
         With Obj
             Dim nWidth As Integer = 40
 
@@ -530,7 +530,7 @@ Module Control_Place
     ''' </summary>
     Public Sub __Twin(i As Integer)
         With FrmMain
-            iTwim = i
+            iTwin = i
             If i = 1 Then
                 .picFirst.BackgroundImage = My.Resources.Twin1Yes
                 .picSecond.BackgroundImage = My.Resources.Twin2No

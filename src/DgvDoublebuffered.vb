@@ -28,7 +28,7 @@ Module DgvDoublebuffered
             Obj.Dock = DockStyle.None
         End If
     End Sub
-    Sub proAAA_Double(Obj As Object)
+    Sub proSetDoubleBuffered(Obj As Object)
         Dim mytype As Type = Obj.GetType()
         ' DoubleBuffered is a protected member of Control, so it can only be set from here by
         ' reflection with NonPublic. Obj must be a Control; otherwise GetProperty returns Nothing
@@ -37,25 +37,25 @@ Module DgvDoublebuffered
         pi.SetValue(Obj, True, Nothing)
     End Sub
     Sub proDgvDoublebuffered()
-        proAAA_Double(FrmMain)
-        proAAA_Double(frmAfrRecord)
-        proAAA_Double(frmAfrPoor)
-        proAAA_Double(frmColorSetup)
+        proSetDoubleBuffered(FrmMain)
+        proSetDoubleBuffered(frmAfrRecord)
+        proSetDoubleBuffered(frmAfrPoor)
+        proSetDoubleBuffered(frmColorSetup)
         ' Only top-level controls and grids one level inside a GroupBox are reached. The two grids
         ' on the other forms are set one by one below.
         For Each oControl In FrmMain.Controls
             If TypeOf oControl Is DataGridView Then
-                proAAA_Double(oControl)
+                proSetDoubleBuffered(oControl)
             ElseIf TypeOf oControl Is GroupBox Then
-                proAAA_Double(oControl)
+                proSetDoubleBuffered(oControl)
                 For Each DgvControl In oControl.Controls
                     If TypeOf DgvControl Is DataGridView Then
-                        proAAA_Double(DgvControl)
+                        proSetDoubleBuffered(DgvControl)
                     End If
                 Next
             End If
         Next
-        proAAA_Double(frmAfrRecord.Dgv_AFR_Record)
-        proAAA_Double(frmAfrPoor.Dgv_AFR_Poor)
+        proSetDoubleBuffered(frmAfrRecord.Dgv_AFR_Record)
+        proSetDoubleBuffered(frmAfrPoor.Dgv_AFR_Poor)
     End Sub
 End Module

@@ -69,7 +69,7 @@ Module FileModule
             Tab_Dgv_Dat(.Dgv_Map_Motor)
             addString("\" + vbNewLine + "  ")
 
-            programAutoCluthPWD()
+            programAutoClutchPWD()
         End With
         Tab_Dgv_Stop()
     End Sub
@@ -183,7 +183,7 @@ Module FileModule
         End If
     End Sub
 
-    Public Sub proTxtWrByte(B As Boolean)
+    Public Sub proTxtWrBool(B As Boolean)
         If B = True Then
             AddStringFile("&" & Left("1      ", 5))
         Else
@@ -193,7 +193,7 @@ Module FileModule
 
     Public Sub proFrmFileIfShow(B As Boolean, bTimer As Integer, s As String)
         If B = True Then
-            CloseMainKey(False)
+            EnableMainKey(False)
             bFileExit = False
             frmFile.Show()
         Else
@@ -238,7 +238,7 @@ Module FileModule
         proEctVoltage(FrmMain.Dgv_Option.Item(OpenFs_Column, OpenFs_Row).Value)
     End Sub
     Public Function ReadFileVer() As Single
-        If proCheckString(1, "garleNix Pro Ver") = False Then Return 0
+        If proCheckString(1, VER_DATA) = False Then Return 0
         If proCheckString(NumberStart, vbNewLine) = False Then Return 0
         Dim LEN As Integer
         ' The number is taken from just after the marker up to the first line break after it. A
@@ -267,7 +267,7 @@ Module FileModule
             proDgv_Color()
 
             OverLogin(BLogin)
-            proFrmFileIfShow(False, 400, "OPEN")
+            proFrmFileIfShow(False, TimeOpen, "OPEN")
         Catch ex As Exception
             proOpenFileError()
             Exit Sub
@@ -283,7 +283,7 @@ Module FileModule
         ' The always-on-top wait window closes first, so the message is not hidden behind it.
         frmFile.Close()
         response = MsgBox(Lng(98), style, sTitle)
-        CloseMainKey(True)
+        EnableMainKey(True)
         FrmMain.Show()
     End Sub
 
@@ -518,7 +518,7 @@ Module FileModule
                 proTxtWrChk(InfoChk(i))
             Next
 
-            proTxtWrByte(B_AFR_CONTROL_NO)
+            proTxtWrBool(B_AFR_CONTROL_NO)
 
             proTxtWrChk(.ChkOnlyAngle)
             proTxtWrChk(.ChkNoMap)
@@ -542,7 +542,6 @@ Module FileModule
     '-----------------------------------------------------------------------
     Public Sub proReadOldOther_3(s As String)
         Dim nAdc(17) As Single
-        Dim ProgramVmmmodel As Integer
 
         Try
             If proCheckString(1, s) = False Then Exit Sub
@@ -584,9 +583,7 @@ Module FileModule
                 .Dgv_Option.Item(7, 7).Value = "0"
                 .Dgv_Ect_Motor.Item(12, 0).Value = nAdc(16)
             End With
-            ProgramVmmmodel = 0
         Catch ex As Exception
-            ProgramVmmmodel = 2
             Exit Sub
         End Try
 

@@ -5,9 +5,9 @@ Public Class FrmMain
 
     Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call Reset_FrmMain()
-        iiiiiiiii = True
+        FrmMain_Reset_Over = True
         Call proChangeSize()
-        Call proToolStrip2(SwObjFun, SwObjNumber)
+        Call proToolStripPage(SwObjFun, SwObjNumber)
     End Sub
 
     Private Sub FrmMain_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
@@ -19,7 +19,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub FrmMain_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
-        Call proLogin(e, Me)
+        Call proFormKeyDown(e, Me)
     End Sub
 
     '---------- ECU link: timers and the ECU button ----------
@@ -34,7 +34,7 @@ Public Class FrmMain
 
     Private Sub tspBtnOpenClose_Click(sender As Object, e As EventArgs) Handles tspBtnOpenClose.Click
         If ESP.IsOpen Then
-            Uart.CurState = 0
+            Uart.CurState = COM_UART.Mode.CLOSE
             Call ComOpenClose("CLOSE")
         Else
             Call ComOpenClose("OPEN")
@@ -56,7 +56,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub tspBtnSendAll_Click(sender As Object, e As EventArgs) Handles tspBtnSendAll.Click
-        Call proKeyWriterAll()
+        Call proKeyWriteAll()
     End Sub
 
     Private Sub tspBtnReset_Click(sender As Object, e As EventArgs) Handles tspBtnReset.Click
@@ -91,25 +91,25 @@ Public Class FrmMain
     Private Sub menuStudyTPS_Click(sender As Object, e As EventArgs) Handles menuStudyTPS.Click
         ' RxShuDat case 119 or the form's cancel picture gives the main window back.
         If Not proComNormal() Then Exit Sub
-        proTxCommand(&H77)
-        CloseMainKey(False)
+        proTxCommand(COM_UART.Mode.STUDY_TPS)
+        EnableMainKey(False)
         frmStudyTps.Show()
     End Sub
 
     Private Sub menuTestInj_Click(sender As Object, e As EventArgs) Handles menuTestInj.Click
         If Not proComNormal() Then Exit Sub
-        CloseMainKey(False)
+        EnableMainKey(False)
         frmTestInj.Show()
     End Sub
 
     '---------- Pages, gauges and switches ----------
 
     Private Sub tspBtnFun_Click(sender As Object, e As EventArgs) Handles tspBtnOilTime1.Click, tspBtnOilAngle2.Click, tspBtnIgnAngle3.Click, tspBtnIgnTime4.Click, tspBtnAFR5.Click, tspBtnIdleLimit6.Click, tspBtnCompEctInj7.Click, tspBtnCompEctIgn8.Click, tspBtnCompMap9.Click, tspBtnOptionA.Click, tspBtnParameterA.Click, tspBtnInfoA.Click
-        Call proToolStrip2(sender, SwObjNumber)
+        Call proToolStripPage(sender, SwObjNumber)
     End Sub
 
     Private Sub TspNo_Click(sender As Object, e As EventArgs) Handles TspNo1.Click, TspNo2.Click, TspNo3.Click, TspNo4.Click
-        Call proToolStrip2(SwObjFun, sender)
+        Call proToolStripPage(SwObjFun, sender)
     End Sub
 
     Private Sub ChkTpsVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkTpsVoltage.CheckedChanged
@@ -126,7 +126,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub ChkA_FVoltage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkA_FVoltage.CheckedChanged
-        Call __DrawRefrsh()
+        Call __DrawRefresh()
     End Sub
 
     Private Sub Chk_Color_CheckedChanged(sender As Object, e As EventArgs) Handles Chk_Color.CheckedChanged
@@ -347,7 +347,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub MnuClolorSetup_Click(sender As Object, e As EventArgs) Handles MnuClolorSetup.Click
-        CloseMainKey(False)
+        EnableMainKey(False)
         frmColorSetup.Show()
     End Sub
 

@@ -105,7 +105,7 @@ Module GuestIcon
         End If
     End Sub
     '=========================
-    Sub __TspBackImageBBBB()
+    Sub __TspBackImageAll()
         ' Only ToolStripLabel items get a background; other item types in either strip are
         ' skipped.
         For Each Item In FrmMain.tspFunction.Items
@@ -134,7 +134,7 @@ Module GuestIcon
         ' with an invalid cast.
         __TspBackImage(sender)
     End Sub
-    Sub proSelect3(sender As Object, IsShow As Boolean)
+    Sub proSelectNumberLabel(sender As Object, IsShow As Boolean)
         ' Under the Evvirio theme the text stays in the unselected colour, and only the background
         ' image shows the state.
         If __IsEvvirio() Then

@@ -18,17 +18,17 @@ Module Initialise_Dgv
         ' recoloured; for any other function nothing is repainted.
         With FrmMain
             If SwObjFun.name = .tspBtnOilTime1.Name Then
-                Color_Module.proDgv_Color_B(.Dgv_Oil_Time1)
-                Color_Module.proDgv_Color_B(.Dgv_Oil_Time2)
-                Color_Module.proDgv_Color_B(.Dgv_Oil_Time3)
-                Color_Module.proDgv_Color_B(.Dgv_Oil_Time4)
+                Color_Module.proDgv_ColorAll(.Dgv_Oil_Time1)
+                Color_Module.proDgv_ColorAll(.Dgv_Oil_Time2)
+                Color_Module.proDgv_ColorAll(.Dgv_Oil_Time3)
+                Color_Module.proDgv_ColorAll(.Dgv_Oil_Time4)
             End If
 
             If SwObjFun.name = .tspBtnIgnAngle3.Name Then
-                Color_Module.proDgv_Color_B(.Dgv_Ign_Angle1)
-                Color_Module.proDgv_Color_B(.Dgv_Ign_Angle2)
-                Color_Module.proDgv_Color_B(.Dgv_Ign_Angle3)
-                Color_Module.proDgv_Color_B(.Dgv_Ign_Angle4)
+                Color_Module.proDgv_ColorAll(.Dgv_Ign_Angle1)
+                Color_Module.proDgv_ColorAll(.Dgv_Ign_Angle2)
+                Color_Module.proDgv_ColorAll(.Dgv_Ign_Angle3)
+                Color_Module.proDgv_ColorAll(.Dgv_Ign_Angle4)
             End If
         End With
     End Sub
@@ -36,7 +36,7 @@ Module Initialise_Dgv
     ''' <summary>
     ''' 初始化所有数据表格
     ''' </summary>
-    Public Sub proInilitizeDataGridView()
+    Public Sub proInitializeDataGridView()
         ' The page references are set first, and every grid is built here before the setup calls
         ' below, which write to its columns and cells.
         With FrmMain
@@ -122,12 +122,12 @@ Module Initialise_Dgv
                 Obj.Columns(jj).HeaderCell.Value = "Name"
                 Obj.Item(0, 0).Value = "Dat"
             Else '对其他列
-                Obj.Columns(jj).HeaderCell.Value = ((jj + 1) * 500).ToString()
+                Obj.Columns(jj).HeaderCell.Value = ((jj + 1) * SPEED_STEP).ToString()
             End If
         Next
     End Sub
     '显示/隐藏相应的数据，更新菜单栏，更新当前操作的表格
-    Public Sub aaaaOilTime(ByVal obj, ByVal obj2)
+    Public Sub __tspFunOilTime(ByVal obj, ByVal obj2)
         ' obj is the button just clicked and obj2 this function's button. On a match, the
         ' injection time grid for the current page becomes ShowDgv; otherwise only this button is
         ' deselected and the grids are left as they are.
@@ -138,7 +138,7 @@ Module Initialise_Dgv
                 Obj_if_Show(.Dgv_Oil_Time3, .TspNo3)
                 Obj_if_Show(.Dgv_Oil_Time4, .TspNo4)
                 Call proSelect(obj2, True)
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 For i As Integer = 1 To 4
                     ImpInjTime(i).Visible = True
                 Next
@@ -164,13 +164,13 @@ Module Initialise_Dgv
         End If
     End Sub
 
-    Public Sub aaaaIdleLimit(ByVal obj, ByVal obj2)
+    Public Sub __tspFunIdleLimit(ByVal obj, ByVal obj2)
         ' This function never assigns ShowDgv, so the previously shown grid stays current. When
         ' another function is chosen, every group shown here is hidden, including the four-spare
         ' group whether or not it was shown.
         With FrmMain
             If obj.Name = obj2.Name Then
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 Call proSelect(obj2, True)
                 ' The four-spare group is shown only when __IsA15() returns False, yet its four
                 ' grids below are still shown or hidden by page.
@@ -224,7 +224,7 @@ Module Initialise_Dgv
         End With
     End Sub
     '喷油角度
-    Public Sub aaaaOilAngle(ByVal obj, ByVal obj2)
+    Public Sub __tspFunOilAngle(ByVal obj, ByVal obj2)
         With FrmMain
             If obj.Name = obj2.Name Then
 
@@ -233,7 +233,7 @@ Module Initialise_Dgv
                 Obj_if_Show(.Dgv_Oil_Angle3, .TspNo3)
                 Obj_if_Show(.Dgv_Oil_Angle4, .TspNo4)
                 Call proSelect(obj2, True)
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 For i As Integer = 1 To 4
                     ImpInjAngle(i).Visible = True
                 Next
@@ -243,11 +243,11 @@ Module Initialise_Dgv
         End With
     End Sub
     '点火角度
-    Public Sub aaaaIgnAngle(ByVal obj, ByVal obj2)
+    Public Sub __tspFunIgnAngle(ByVal obj, ByVal obj2)
         With FrmMain
             If obj.Name = obj2.Name Then
                 Call proSelect(obj2, True)
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 Obj_if_Show(.Dgv_Ign_Angle1, .TspNo1)
                 Obj_if_Show(.Dgv_Ign_Angle2, .TspNo2)
                 Obj_if_Show(.Dgv_Ign_Angle3, .TspNo3)
@@ -261,11 +261,11 @@ Module Initialise_Dgv
         End With
     End Sub
     '点火时间
-    Public Sub aaaaIgnTime(ByVal obj, ByVal obj2)
+    Public Sub __tspFunIgnTime(ByVal obj, ByVal obj2)
         With FrmMain
             If obj.Name = obj2.Name Then
                 Call proSelect(obj2, True)
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 Obj_if_Show(.Dgv_Ign_Time1, .TspNo1)
                 Obj_if_Show(.Dgv_Ign_Time2, .TspNo2)
                 Obj_if_Show(.Dgv_Ign_Time3, .TspNo3)
@@ -282,7 +282,7 @@ Module Initialise_Dgv
         With FrmMain
             If obj.Name = obj2.Name Then
                 Call proSelect(obj2, True)
-                Call AllNoShow(True)
+                Call AllNumberShow(True)
                 Obj_if_Show(.Dgv_AFR_Dat1, .TspNo1)
                 Obj_if_Show(.Dgv_AFR_Dat2, .TspNo2)
                 Obj_if_Show(.Dgv_AFR_Dat3, .TspNo3)

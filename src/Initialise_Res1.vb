@@ -11,11 +11,11 @@ Module Initialise_Res1
         If iForm.WindowState = FormWindowState.Minimized Then
             Select Case iForm.Name
                 Case FrmMain.Name
-                    iForm.WindowState = CType(frm.frmMain, FormWindowState)
+                    iForm.WindowState = CType(FrmLastState.frmMain, FormWindowState)
                 Case frmAfrRecord.Name
-                    iForm.WindowState = CType(frm.frmAfrRecord, FormWindowState)
+                    iForm.WindowState = CType(FrmLastState.frmAfrRecord, FormWindowState)
                 Case frmAfrPoor.Name
-                    iForm.WindowState = CType(frm.frmAfrPoor, FormWindowState)
+                    iForm.WindowState = CType(FrmLastState.frmAfrPoor, FormWindowState)
             End Select
         End If
     End Sub
@@ -76,7 +76,7 @@ Module Initialise_Res1
         End With
     End Sub
 
-    Public Sub CloseMainKey(ByVal IsEnable As Boolean)
+    Public Sub EnableMainKey(ByVal IsEnable As Boolean)
         ' Only grids, menus and tool strips placed directly on the form change, plus grids
         ' directly inside a group box. Controls nested deeper are left as they are.
         For Each obj As Object In FrmMain.Controls
@@ -238,7 +238,7 @@ Module Initialise_Res1
                     For iColumn = 1 To (.ColumnCount - 1)
                         ' Every row gets the same values: column 1 is 500, column 2 is 1000, and
                         ' so on.
-                        .Item(iColumn, iRow%).Value = iColumn * 500
+                        .Item(iColumn, iRow%).Value = iColumn * SPEED_STEP
                     Next
                 Next
             End With
@@ -324,7 +324,7 @@ Module Initialise_Res1
                     .Dgv_vECT.Columns(0).HeaderCell.Value = "ECT TEMP"
                     .Dgv_vECT.Item(0, 0).Value = "Voltage"
                 Else
-                    .Dgv_vECT.Columns(iColumn).HeaderCell.Value = CInt(HowMachNumberEct(iColumn - 1)).ToString & " ℃"
+                    .Dgv_vECT.Columns(iColumn).HeaderCell.Value = CInt(HowMuchEct(iColumn - 1)).ToString & " ℃"
                 End If
             Next
         End With
@@ -559,7 +559,7 @@ Module Initialise_Res1
                     ' This is the same temperature as the vECT header for column 11 - i, but it is
                     ' not passed through CInt here, so the text can carry decimals the header
                     ' lacks.
-                    sv = HowMachNumberEct(11 - i - 1)
+                    sv = HowMuchEct(11 - i - 1)
                     s1 = sv.ToString & "℃"
                 End If
                 .Dgv_ECT_INJ.Item(0, i).Value = s1

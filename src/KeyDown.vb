@@ -84,7 +84,7 @@ Module KeyDown
     ''' Only the form named "FrmMain" gets the read/write shortcuts; every other form gets only the
     ''' table-switch keys.
     ''' </summary>
-    Public Sub proLogin(ByVal e As System.Windows.Forms.KeyEventArgs, ByVal iForm As Form)
+    Public Sub proFormKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs, ByVal iForm As Form)
         If iForm.Name = "FrmMain" Then
             proFrmMainKey(e)
         Else
@@ -112,19 +112,19 @@ Module KeyDown
         ' Guards run in order: port, then password, then confirmation. Level 3 skips the
         ' confirmation. Nothing is sent if any guard fails.
         If BLogin <> 3 Then If proIfOk(Lng(110)) = False Then Exit Sub
-        proTxCommand(&HAB)
-        isLoaded()
+        proTxCommand(COM_UART.Mode.RdAll)
+        proShowComForm()
     End Sub
 
-    Public Sub proKeyWriterAll()
+    Public Sub proKeyWriteAll()
         If Not proComNormal() Then Exit Sub
         ' The table data is checked before the password is asked for.
         If Not proCheckData() Then Exit Sub
         If Not ifCheckNeedPassword() Then Exit Sub
         If BLogin <> 3 Then If proIfOk(Lng(108)) = False Then Exit Sub
         ' ECU_MODE 1 uses 20; every other mode below 4 uses 18; 4 and above go to proVerNoUart.
-        If ECU_MODE < 4 Then
-            If ECU_MODE = 1 Then
+        If ECU_MODE < ecuMode.ECU_OEM Then
+            If ECU_MODE = ecuMode.ECU_PC1 Then
                 INJ_UP_DOWN = False
                 proDgvEnter(False, 20)
             Else
@@ -141,14 +141,14 @@ Module KeyDown
         ' Unlike read-all, this also needs proCheckPc to pass.
         If Not proCheckPc() Then Exit Sub
         If Not ifCheckNeedPassword() Then Exit Sub
-        proTxCommand(&H9A)
-        isLoaded()
+        proTxCommand(COM_UART.Mode.Rd)
+        proShowComForm()
     End Sub
 
     Public Sub proKeyWrCur()
         ' The guards of write-all; proDgvEnter checks the data and the password itself.
         If Not proComNormal() Then Exit Sub
-        If ECU_MODE >= 4 Then
+        If ECU_MODE >= ecuMode.ECU_OEM Then
             proVerNoUart()
             Exit Sub
         End If
@@ -160,8 +160,8 @@ Module KeyDown
         If Not proComNormal() Then Exit Sub
         If Not ifCheckNeedPassword() Then Exit Sub
         If BLogin <> 3 Then If proIfOk(Lng(109)) = False Then Exit Sub
-        proTxCommand(&H8B)
-        isLoaded()
+        proTxCommand(COM_UART.Mode.RESET)
+        proShowComForm()
     End Sub
 
     ''' <summary>

@@ -32,12 +32,12 @@ Module LanguageModule
     Public Sub proNumEight()
         With FrmMain
             Select Case ECU_MODE
-                Case 1  '电脑版
+                Case ecuMode.ECU_PC1  '电脑版
                     LoginModule.proNoEnable(False, .TspNo2)
-                Case 2, 3, 5, 6 '四数据，电脑外接四数据
+                Case ecuMode.ECU_PC4, ecuMode.ECU_exPC4, ecuMode.ECU_Eight, ecuMode.ECU_exEight '四数据，电脑外接四数据
 
                     LoginModule.proNoEnable(True, SwObjNumber)
-                Case 4  '原装
+                Case ecuMode.ECU_OEM  '原装
                     LoginModule.proNoEnable(False, .TspNo1)
                 ' Mode 7 and any value outside 1 to 6 take the same path as mode 1.
                 Case Else
@@ -59,37 +59,37 @@ Module LanguageModule
         Else
             Select Case s
                 Case MODE_PC1_CN, MODE_PC1_EN
-                    i = 1
+                    i = ecuMode.ECU_PC1
                 Case MODE_PC8_CN, MODE_PC8_EN, MODE_PC8_CN7, MODE_PC8_EN7
-                    i = 2
+                    i = ecuMode.ECU_PC4
                 Case MODE_PCex8_CN, MODE_PCex8_EN, MODE_PCex8_CN7, MODE_PCex8_EN7
-                    i = 3
+                    i = ecuMode.ECU_exPC4
                 Case MODE_EIGHT_CN, MODE_EIGHT_EN, MODE_EIGHT_CN7, MODE_EIGHT_EN7
-                    i = 5
+                    i = ecuMode.ECU_Eight
                 Case MODE_COMEIGHT_CN, MODE_COMEIGHT_EN, MODE_COMEIGHT_CN7, MODE_COMEIGHT_EN7
-                    i = 6
+                    i = ecuMode.ECU_exEight
                 Case MODE_Refit_CN, MODE_Refit_EN
-                    i = 7
+                    i = ecuMode.ECU_Refit
                 Case Else
-                    i = 4
+                    i = ecuMode.ECU_OEM
             End Select
         End If
         ' The label is always set to the English name, so prolanguage reading it back gives the
         ' same mode. For example, mode 2 shows "PC Four", which maps back to 2.
         Select Case (i)
-            Case 1
+            Case ecuMode.ECU_PC1
                 OutLanguage(InfoTxt(3), MODE_PC1_EN)
-            Case 2
+            Case ecuMode.ECU_PC4
                 OutLanguage(InfoTxt(3), MODE_PC8_EN)
-            Case 3
+            Case ecuMode.ECU_exPC4
                 OutLanguage(InfoTxt(3), MODE_PCex8_EN)
-            Case 4
+            Case ecuMode.ECU_OEM
                 OutLanguage(InfoTxt(3), MODE_OEM_EN)
-            Case 5
+            Case ecuMode.ECU_Eight
                 OutLanguage(InfoTxt(3), MODE_EIGHT_EN)
-            Case 6
+            Case ecuMode.ECU_exEight
                 OutLanguage(InfoTxt(3), MODE_COMEIGHT_EN)
-            Case 7
+            Case ecuMode.ECU_Refit
                 OutLanguage(InfoTxt(3), MODE_Refit_EN)
         End Select
         ' ECU_MODE must be set before proNumEight, which branches on it.
@@ -103,7 +103,7 @@ Module LanguageModule
     ''' </summary>
     Public Function proCheckPc() As Boolean
         Select Case ECU_MODE
-            Case 1, 2, 3
+            Case ecuMode.ECU_PC1, ecuMode.ECU_PC4, ecuMode.ECU_exPC4
                 Return True
             Case Else
 

@@ -10,7 +10,7 @@ Module LoginModule
             .TspNo3.Enabled = b
             .TspNo4.Enabled = b
         End With
-        If SwObjNumber.Name <> Obj.Name Then proToolStrip2(SwObjFun, Obj)
+        If SwObjNumber.Name <> Obj.Name Then proToolStripPage(SwObjFun, Obj)
     End Sub
 
     Public Sub pro_mnuLoginExitName()
@@ -25,7 +25,7 @@ Module LoginModule
     Public Sub proCheckSOLRIVIA()
         ' F12: the factory password, checked by TeltariaDll alone.
         Dim s As String = InputBox("Factory password", "F12")
-        If IsSys.IsFtcPassword(s) = True Then OverLogin(3)
+        If SysPc.IsFtcPassword(s) = True Then OverLogin(3)
     End Sub
 
     Public Sub proReckonPassword()

@@ -64,7 +64,7 @@ Module ModelCheckBox
     ''' Writes the config byte, then the values from row 0 divided by 5, then four zero fields (7 to
     ''' 10).
     ''' </summary>
-    Public Sub programAutoCluthPWD()
+    Public Sub programAutoClutchPWD()
         With FrmMain
             addString(TabDgvName("AutoPWD"))
             Wr5Number(proCheckOnly, ",")

@@ -86,7 +86,7 @@ Module ModelPassword
         End If
     End Function
     ''' <summary>
-    ''' Returns 0 on failure, 1 for the ECU password, and 2 or 3 for the IsSys checks. Those checks
+    ''' Returns 0 on failure, 1 for the ECU password, and 2 or 3 for the SysPc checks. Those checks
     ''' run even when the guest check failed for lack of a connection, and PasswordError keeps the
     ''' guest result.
     ''' </summary>
@@ -94,14 +94,14 @@ Module ModelPassword
         PasswordError = CheckGuestPassword(s)
         If PasswordError = myPassword.OK Then
             Return 1
-        ElseIf IsSys.IsNaitoPassword(s) = True Then
+        ElseIf SysPc.IsNaitoPassword(s) = True Then
             Return 2
-        ElseIf IsSys.IsFtcPassword(s) = True Then
+        ElseIf SysPc.IsFtcPassword(s) = True Then
             Return 3
         End If
         Return 0
     End Function
-    Public Sub proPassworkModify()
+    Public Sub proPasswordModify()
         Dim s As String
         With frmChangePassword
             s = .TextBox1.Text.ToString
@@ -141,7 +141,7 @@ Module ModelPassword
             If pro_if_Connect() Then
                 PasswordEcuToPc()
             End If
-            CloseMainKey(True)
+            EnableMainKey(True)
             frmLogin.Close()
         End If
     End Sub
@@ -168,7 +168,7 @@ Module ModelPassword
     End Sub
 
     Public Sub proCloseFrm(iForm As Form)
-        CloseMainKey(True)
+        EnableMainKey(True)
         iForm.Close()
     End Sub
 End Module

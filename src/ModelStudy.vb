@@ -1,7 +1,7 @@
 Module ModelStudy
 
 
-    Structure AAA_STUDY
+    Structure STUDY_STATE
         Dim nMin As Integer
         Dim nMax As Integer
         Dim jam As Integer
@@ -14,12 +14,12 @@ Module ModelStudy
         Dim lastMaxMin As Boolean
     End Structure
     ''' <summary>
-    ''' Names for lastMaxMin values; a freshly created AAA_STUDY holds False, which reads as Max.
+    ''' Names for lastMaxMin values; a freshly created STUDY_STATE holds False, which reads as Max.
     ''' </summary>
     Const Max As Boolean = False
     Const Min As Boolean = True
     Const STUDY_OK_SUM As Byte = 2
 
-    Public Study As AAA_STUDY
+    Public Study As STUDY_STATE
 
 End Module

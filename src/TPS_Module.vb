@@ -37,13 +37,13 @@ Module TPS_Module
                 Case 0
                     ' Switches only when the target is not already the current number. Index 3 or
                     ' more selects TspNo4.
-                    If SwObjNumber.name <> .TspNo1.Name Then proToolStrip2(SwObjFun, .TspNo1)
+                    If SwObjNumber.name <> .TspNo1.Name Then proToolStripPage(SwObjFun, .TspNo1)
                 Case 1
-                    If SwObjNumber.name <> .TspNo2.Name Then proToolStrip2(SwObjFun, .TspNo2)
+                    If SwObjNumber.name <> .TspNo2.Name Then proToolStripPage(SwObjFun, .TspNo2)
                 Case 2
-                    If SwObjNumber.name <> .TspNo3.Name Then proToolStrip2(SwObjFun, .TspNo3)
+                    If SwObjNumber.name <> .TspNo3.Name Then proToolStripPage(SwObjFun, .TspNo3)
                 Case Else
-                    If SwObjNumber.name <> .TspNo4.Name Then proToolStrip2(SwObjFun, .TspNo4)
+                    If SwObjNumber.name <> .TspNo4.Name Then proToolStripPage(SwObjFun, .TspNo4)
             End Select
         End With
     End Sub
@@ -57,7 +57,7 @@ Module TPS_Module
         End If
     End Function
 
-    Public Sub proAbcabc()
+    Public Sub proSetupOpenFanLabel()
         With FrmMain
             .lbl_Open_vFan.Parent = .Dgv_Option
             .lbl_Open_vFan.Text = " "
@@ -66,14 +66,10 @@ Module TPS_Module
 
     Public Sub proShowEctV()
         With FrmMain
-            ' Int(...) gives 1, so RowV = 4. GetCellDisplayRectangle takes the column first, so
-            ' this is column 4, row 1.
-            Dim RowV As Byte = Int(1.1666666666666667) * 3 + 1
-            Dim ColV As Byte = 1
-            ' Places the label just left of that cell with a 1 px gap, centred in a row of
+            ' Places the label just left of the fan-on cell with a 1 px gap, centred in a row of
             ' DGV_HIGHT.
-            .lbl_Open_vFan.Left = .Dgv_Option.GetCellDisplayRectangle(RowV, ColV, False).X - .lbl_Open_vFan.Width - 1
-            .lbl_Open_vFan.Top = .Dgv_Option.GetCellDisplayRectangle(RowV, ColV, False).Y + (DGV_HIGHT - .lbl_Open_vFan.Height) / 2
+            .lbl_Open_vFan.Left = .Dgv_Option.GetCellDisplayRectangle(OpenFs_Column, OpenFs_Row, False).X - .lbl_Open_vFan.Width - 1
+            .lbl_Open_vFan.Top = .Dgv_Option.GetCellDisplayRectangle(OpenFs_Column, OpenFs_Row, False).Y + (DGV_HIGHT - .lbl_Open_vFan.Height) / 2
         End With
     End Sub
 

@@ -3,11 +3,11 @@ Module TrueFalse
     ''' Converts only when the current and target flags differ. Equal flags return Dat unchanged.
     ''' True to False scales by 50/64 (6.4 → 5); False to True scales by 64/50.
     ''' </summary>
-    Public Function Time_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalase As Boolean) As Single
+    Public Function Time_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
         If NowTrueOrFalse Then
-            If AimTrueOrFalase = False Then Dat = Oil_TrueFalse(Dat, False)
+            If AimTrueOrFalse = False Then Dat = Oil_TrueFalse(Dat, False)
         Else
-            If AimTrueOrFalase Then Dat = Oil_TrueFalse(Dat, True)
+            If AimTrueOrFalse Then Dat = Oil_TrueFalse(Dat, True)
         End If
         Time_TrueOrFalse = Dat
     End Function
@@ -19,11 +19,11 @@ Module TrueFalse
             Ign_TrueFalse = Math.Round(Dat * 256 / 360, 1)
         End If
     End Function
-    Public Function Ign_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalase As Boolean) As Single
+    Public Function Ign_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
         If NowTrueOrFalse Then
-            If AimTrueOrFalase = False Then Dat = Ign_TrueFalse(Dat, False)
+            If AimTrueOrFalse = False Then Dat = Ign_TrueFalse(Dat, False)
         Else
-            If AimTrueOrFalase Then Dat = Ign_TrueFalse(Dat, True)
+            If AimTrueOrFalse Then Dat = Ign_TrueFalse(Dat, True)
         End If
         ' Results of 100 or more become whole numbers, and CInt rounds halves to even (100.5 →
         ' 100). Smaller results keep two decimals.
@@ -39,11 +39,11 @@ Module TrueFalse
         If B Then Dat = Dat * 50 / 64 Else Dat = Dat / 50 * 64
         EctInj_TrueFalse = CInt(Dat)
     End Function
-    Public Function PCT_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalase As Boolean) As Single
+    Public Function PCT_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
         If NowTrueOrFalse Then
-            If AimTrueOrFalase = False Then Dat = EctInj_TrueFalse(Dat, False)
+            If AimTrueOrFalse = False Then Dat = EctInj_TrueFalse(Dat, False)
         Else
-            If AimTrueOrFalase Then Dat = EctInj_TrueFalse(Dat, True)
+            If AimTrueOrFalse Then Dat = EctInj_TrueFalse(Dat, True)
         End If
         PCT_TrueOrFalse = Dat
     End Function
@@ -72,11 +72,11 @@ Module TrueFalse
         End If
         __Datum_Switch = Dat
     End Function
-    Public Function OilAngle_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalase As Boolean) As Single
+    Public Function OilAngle_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
         If NowTrueOrFalse Then
-            If AimTrueOrFalase = False Then Dat = OilAngle_TrueFalse(Dat, False)
+            If AimTrueOrFalse = False Then Dat = OilAngle_TrueFalse(Dat, False)
         Else
-            If AimTrueOrFalase Then Dat = OilAngle_TrueFalse(Dat, True)
+            If AimTrueOrFalse Then Dat = OilAngle_TrueFalse(Dat, True)
         End If
         If Dat >= 100 Then
             OilAngle_TrueOrFalse = CInt(Dat)

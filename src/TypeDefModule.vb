@@ -10,7 +10,7 @@ Module TypeDefModule
     ''' These are declared without As, so they are Object and every member call on them is
     ''' late-bound. A wrong member name fails only at run time.
     ''' </summary>
-    Public IsSys = New Dll_SysPc
+    Public SysPc = New Dll_SysPc
     Public Const B_CLOSE_SETUP As Boolean = False                  '  0: KHOA DONG TEST SETUP ( Thoat tu dong )
     Public TDEA = New Dll_3Des
     Public imgMerge = New Dll_imgMerge

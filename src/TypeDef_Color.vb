@@ -35,7 +35,7 @@ Module TypeDef_Color
     Public FontColorSelect As Color = Color.Red
     Public FontColorUnSelect As Color = Color.Honeydew
 
-    Public penScaleMmmmm As Pen = New Pen(Color.LightSalmon, 2)
+    Public penScaleNumber As Pen = New Pen(Color.LightSalmon, 2)
     Public penStringRedleo As SolidBrush = New SolidBrush(Color.FromArgb(240, 240, 240))
     Public penScaleShort2 As Pen = New Pen(Color.LightSalmon, 2)
     Public penScaleLong2 As Pen = New Pen(Color.LightSalmon, 4)
@@ -46,7 +46,7 @@ Module TypeDef_Color
     Public Brush_STRING As Brush = New SolidBrush(Color.Snow)
     Public Brush_STRINGRed As Brush = New SolidBrush(Color.Red)
     Public Brush_RED As Brush = New SolidBrush(Color.Red)
-    Public Brush_REDa As Brush = New SolidBrush(Color.White)
+    Public Brush_ScaleFace As Brush = New SolidBrush(Color.White)
     Public Brush_White As Brush = New SolidBrush(Color.White)
     Public PenExCircle As Pen = New Pen(Color.WhiteSmoke, 3)
 End Module

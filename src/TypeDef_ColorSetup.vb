@@ -15,10 +15,10 @@ Module TypeDef_ColorSetup
     End Enum
     Public nColorSetup As Byte = 12
     ''' <summary>
-    ''' Sized once from the initial 12: 5 by 13, covering the EnumColorArraw and ColorSetup indexes.
+    ''' Sized once from the initial 12: 5 by 13, covering the EnumColorArray and ColorSetup indexes.
     ''' </summary>
     Public __ColorArray(4, nColorSetup) As Single
-    Public Enum EnumColorArraw
+    Public Enum EnumColorArray
         HeadersBack
         HeadersFore
         DgvBack

@@ -11,5 +11,5 @@ Module TypeDef_My
     ''' <summary>
     ''' The twin unit picked with picFirst/picSecond (1 or 2).
     ''' </summary>
-    Public iTwim As Integer = 1
+    Public iTwin As Integer = 1
 End Module

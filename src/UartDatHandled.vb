@@ -10,7 +10,7 @@ Module UartDatHandled
                 ' Each table read continues from the shared position Uart.nByte, so this call
                 ' order is the reply layout. Here the reply is grouped by table type: all four
                 ' sets of one type come before the next type.
-                Case &HAE   ''读全部
+                Case COM_UART.Mode.NoSpiRd   ''读全部
                     Uart.nByte = 1
                     proUartToDgvOther()
                     proUartToDgvComp()
@@ -48,7 +48,7 @@ Module UartDatHandled
                     proUartToDgvExAdjChg()
                 ' These replies are grouped by set instead: every table of set 1, then set 2, and
                 ' so on. The two layouts cannot share one call sequence.
-                Case &HAB, &H8B   ''只读1
+                Case COM_UART.Mode.RdAll, COM_UART.Mode.RESET   ''只读1
                     Uart.nByte = 1
                     proUartToDgvOther()
                     proUartToDgvComp()
@@ -93,7 +93,7 @@ Module UartDatHandled
                 Case Else
                     Uart.nByte = 1
                     ''EX ADJ 与电量汇总
-                    If Int(nCmd / 16) = 10 Or nCmd = &H77 Then
+                    If Int(nCmd / 16) = 10 Or nCmd = COM_UART.Mode.STUDY_TPS Then
                         proUartToDgvOther()
                         proUartToDgvExAdjChg()
                     Else
@@ -220,7 +220,7 @@ Module UartDatHandled
                             ' places.
                             f1 = Math.Round(NumberToVoltage(nBuf) * 4, 2)
                         Case ObjName(.Dgv_EX_ADJ)
-                            If (Uart.CurState <> &H77) Then
+                            If (Uart.CurState <> COM_UART.Mode.STUDY_TPS) Then
 
                                 ' Values are centred on 128, and row 1 is shown as a percent. For
                                 ' example, 192 gives 64, then 64 / 128 * 100 = 50.

@@ -22,7 +22,7 @@ Module UartDatRx
 
     Public Function pro_if_Connect() As Boolean
         ' CurState 0 means the port is closed. proUartTim sets it when proUartDat reports 0.
-        If Uart.CurState = 0 Then
+        If Uart.CurState = COM_UART.Mode.CLOSE Then
             Return False
         End If
         Return True
@@ -33,7 +33,7 @@ Module UartDatRx
     End Sub
 
     Function proComNormal() As Boolean
-        If Uart.CurState = 0 Then
+        If Uart.CurState = COM_UART.Mode.CLOSE Then
             TiShiNoConnect()
             Return False
         End If
@@ -340,7 +340,7 @@ Module UartDatRx
 
         ' An identity frame starts with 90. Bytes 1-16 hold the name, and only the text before the
         ' first "-" is shown.
-        If UartByte1(0) <> 90 Then Return False
+        If UartByte1(0) <> COM_UART.Mode.Online Then Return False
         If Not proGuestOk() Then Return False
         Dim s0 As String, c As Integer
 
@@ -441,7 +441,7 @@ Module UartDatRx
         RetPage = n
     End Function
 
-    Function proSwithNum() As Integer
+    Function proSwitchNum() As Integer
         Dim N As Integer = Convert.ToInt32(Mid(SwObjNumber.name, SwObjNumber.name.length))
         ' AFR record mode moves the number up by 128.
         If B_AFR_Record Then
@@ -552,7 +552,7 @@ Module UartDatRx
         ' byte.
         txOneEven = 0
         TxString = ""
-        TxString = TxString & to1HEX(205)
+        TxString = TxString & to1HEX(COM_UART.Mode.Wr)
         TxString = TxString & to1HEX(s)
         With FrmMain
             Select Case sendPageNo
@@ -774,12 +774,12 @@ Module UartDatRx
     ''' </summary>
     Function TimToAngle(t As Integer, Column As Integer) As Single
         Dim a As Single
-        a = RpmToUs((Column + 1) * 500) / 360
+        a = RpmToUs((Column + 1) * SPEED_STEP) / 360
         TimToAngle = (t - 3000) / a
     End Function
 
     Function AngleToTim(i As Single, Column As Integer) As Integer
-        AngleToTim = 3000 + RpmToUs((Column + 1) * 500) / 360 * i
+        AngleToTim = 3000 + RpmToUs((Column + 1) * SPEED_STEP) / 360 * i
     End Function
 
     Function ObjName(Obj As Object) As String
@@ -840,7 +840,7 @@ Module UartDatRx
 
     Sub proEcuToDgvOption(Obj As DataGridView)
         ' In state 154 a hidden idle-limit grid is not filled.
-        If Uart.CurState = 154 Then
+        If Uart.CurState = COM_UART.Mode.Rd Then
             If ObjName(FrmMain.Dgv_Idle_Limit1) = ObjName(Obj) Then
                 If Not Obj.Visible Then Exit Sub
             End If
@@ -877,7 +877,7 @@ Module UartDatRx
             Uart.lastLength1 = i
             Return True
         Else
-            If Uart.CurState <> 105 Then
+            If Uart.CurState <> COM_UART.Mode.RT Then
                 If Uart.lastLength2 <> i Then
                     Uart.lastLength2 = i
                     Return True
@@ -896,12 +896,12 @@ Module UartDatRx
         Dim ck As Byte
         Dim Dat() As Byte
         Dim n As Integer, czBuf As Integer
-        Dim Ministry As System.IO.Ports.SerialPort
+        Dim ComPort As System.IO.Ports.SerialPort
 
         Try
-            Ministry = FrmMain.ESP
+            ComPort = FrmMain.ESP
 
-            If Ministry.IsOpen = False Then
+            If ComPort.IsOpen = False Then
                 Uart.lastLength1 = 0
                 Return 0
             End If
@@ -909,7 +909,7 @@ Module UartDatRx
 
             ' A frame is read only after BytesToRead shows the same count on three polls in a row.
             ' A growing count returns 3 (still arriving).
-            czBuf = Ministry.BytesToRead
+            czBuf = ComPort.BytesToRead
 
             If czBuf = 0 Then
                 Uart.lastLength1 = 0
@@ -926,8 +926,8 @@ Module UartDatRx
                 Return 3
             End If
 
-            ReDim Dat(Ministry.BytesToRead - 1) '创建足够空间
-            n = Ministry.Read(Dat, 0, Dat.Length)
+            ReDim Dat(ComPort.BytesToRead - 1) '创建足够空间
+            n = ComPort.Read(Dat, 0, Dat.Length)
 
             If n = 0 Then Return 2
 
@@ -941,7 +941,7 @@ Module UartDatRx
             Uart.lastLength1 = 0
             Uart.lastLength2 = 0
             ' Bytes arriving after the read are dropped along with the buffer.
-            Ministry.DiscardInBuffer()
+            ComPort.DiscardInBuffer()
             Return 1
         Catch
             Return 0
@@ -1021,13 +1021,13 @@ Module UartDatRx
             ' live frames.
             If Uart.Dat.Length / 3 < 20 Then Return False
             Dat_length = CInt(Uart.Dat.Length / 3)
-            If Uart.CurState = 119 Then
-                If RdByte1(0) <> &H77 Then Return False
+            If Uart.CurState = COM_UART.Mode.STUDY_TPS Then
+                If RdByte1(0) <> COM_UART.Mode.STUDY_TPS Then Return False
             End If
             If RdByte1(0) + RdByte1(Dat_length - 1) <> &HFF Then Return False
-            If Uart.CurState = 154 Then
+            If Uart.CurState = COM_UART.Mode.Rd Then
                 If Uart.ComandEven <> RdByte1(0) Then Return False
-            ElseIf Uart.CurState = 171 Or Uart.CurState = 139 Then
+            ElseIf Uart.CurState = COM_UART.Mode.RdAll Or Uart.CurState = COM_UART.Mode.RESET Then
                 sign = RdByte1(0)
                 ' A full read is 9958 bytes below version 10.3 and 9966 from 10.3 on.
                 If myEcuVer < 10.3 Then
@@ -1039,7 +1039,7 @@ Module UartDatRx
 
 
                 ' Rejected only when the first byte matches neither the command nor 174.
-                If sign <> Uart.ComandEven And RdByte1(0) <> 174 Then Return False
+                If sign <> Uart.ComandEven And RdByte1(0) <> COM_UART.Mode.NoSpiRd Then Return False
             End If
 
             EvenAndCheck = 0
@@ -1050,7 +1050,7 @@ Module UartDatRx
             If EvenAndCheck <> RdByte1(Dat_length - 2) Then Return False
 
             ' An AFR record reply must be 3364 bytes.
-            If Uart.CurState = 72 Then
+            If Uart.CurState = COM_UART.Mode.Rd_AfrRecord Then
                 If Dat_length <> 3364 Then Return False
                 ReadAfrRecord()
             End If
@@ -1071,7 +1071,7 @@ Module UartDatRx
 
         Dat_length = CInt(Uart.Dat.Length / 3)
         ' Write acknowledgement: 0xCD followed by the page-number byte that was sent.
-        If RdByte1(Dat_length - 2) = &HCD And RdByte1(Dat_length - 1) = Uart.WrNumPage Then
+        If RdByte1(Dat_length - 2) = COM_UART.Mode.Wr And RdByte1(Dat_length - 1) = Uart.WrNumPage Then
             Return True
         Else
             Return False
@@ -1080,43 +1080,43 @@ Module UartDatRx
 
     Sub RxShuDat()
         Dim b As Integer
-        If Uart.CurState <> 105 Then B_EX_RECORD_OVER = 88
+        If Uart.CurState <> COM_UART.Mode.RT Then B_EX_RECORD_OVER = 88
         Select Case Uart.CurState
 
-            Case 0, 1, 90
+            Case COM_UART.Mode.CLOSE, COM_UART.Mode.OPEN, COM_UART.Mode.Online
                 If proRxOnLine() Then
-                    Uart.CurState = 105
+                    Uart.CurState = COM_UART.Mode.RT
                     Uart.nNoRT = 0
                     proStatusBar("NORM")
-                    Call proTxCommand(105)
+                    Call proTxCommand(COM_UART.Mode.RT)
                 End If
 
 
-            Case 105
+            Case COM_UART.Mode.RT
                 Uart.nNoRT = 0
                 If proRTuart() Then
                     If Not Uart.SwitchMode Then
                         If ECU_ID <> ECU_ID_PC Then
                             ComOpenClose("OPEN")
                         Else
-                            Call proTxCommand(105)
+                            Call proTxCommand(COM_UART.Mode.RT)
                         End If
-                        __DrawRefrsh()
+                        __DrawRefresh()
                     End If
 
                 End If
 
 
-            Case 220
+            Case COM_UART.Mode.TEST_INJ
                 Uart.nNoRT = 0
                 ' As in case 105, a command queued meanwhile (stop: 0x5A) is not overwritten.
-                If proRTuart() Then If Not Uart.SwitchMode Then Call proTxCommand(220)
+                If proRTuart() Then If Not Uart.SwitchMode Then Call proTxCommand(COM_UART.Mode.TEST_INJ)
 
 
-            Case 72, 139, 154, 171
+            Case COM_UART.Mode.Rd_AfrRecord, COM_UART.Mode.RESET, COM_UART.Mode.Rd, COM_UART.Mode.RdAll
                 If CheckData() Then Uart.BOK = True
 
-            Case 119
+            Case COM_UART.Mode.STUDY_TPS
                 If CheckData() Then
                     Uart.BOK = False
                     proUartRxDat()
@@ -1124,11 +1124,11 @@ Module UartDatRx
                     proDgv_Color()
                     OverLogin(BLogin)
                     frmStudyTps.Close()
-                    CloseMainKey(True)
+                    EnableMainKey(True)
                     proIntoRT()
                 End If
 
-            Case &HCD
+            Case COM_UART.Mode.Wr
                 If RxWrOkOrErr() Then
                     ' After the first half of a fuel time page is acknowledged, the odd half goes
                     ' out next.
@@ -1141,7 +1141,7 @@ Module UartDatRx
                 End If
 
 
-            Case &HBC
+            Case COM_UART.Mode.WrAll
                 If RxWrOkOrErr()  Then
                     Dim t1 As Integer, t2 As Integer
                     t1 = Int(Uart.WrNumPage / 16)
@@ -1157,7 +1157,7 @@ Module UartDatRx
                     ' example, 0x15 becomes 0x24. Other modes step page 1 by 1 and later pages by
                     ' 2, wrapping at 10 to number 2 of the next page. For example, 0x28 becomes
                     ' 0x32.
-                    If ECU_MODE = 1 Then
+                    If ECU_MODE = ecuMode.ECU_PC1 Then
                         t2 += 1
                         If t1 = 1 And t2 <= 5 Then
                         Else
@@ -1197,17 +1197,17 @@ lp1:
             Else
                 proResetNoUart()
                 Select Case Uart.CurState
-                    Case 0, 1, 90
+                    Case COM_UART.Mode.CLOSE, COM_UART.Mode.OPEN, COM_UART.Mode.Online
                         proIntoOnline()
 
-                    Case 105
+                    Case COM_UART.Mode.RT
                         Uart.nNoRT += 1
                         ' One missed live frame is retried. A second in a row goes back to
                         ' searching.
                         If Uart.nNoRT >= 2 Then
                             proIntoOnline()
                         Else
-                            proTxCommand(105)
+                            proTxCommand(COM_UART.Mode.RT)
                         End If
 
                 End Select
@@ -1216,10 +1216,10 @@ lp1:
     End Sub
 
     Sub proIntoOnline()
-        Uart.CurState = 1
+        Uart.CurState = COM_UART.Mode.OPEN
         proStatusBar("CHECK")
         ResetRT()
-        proTxCommand(90)
+        proTxCommand(COM_UART.Mode.Online)
     End Sub
 
     Function proFirmware() As Single
@@ -1244,8 +1244,8 @@ lp1:
                 proResetNoUart()
                 RxShuDat()
             Case 0                     '串口未连接
-                If Uart.CurState <> 0 Then
-                    Uart.CurState = 0
+                If Uart.CurState <> COM_UART.Mode.CLOSE Then
+                    Uart.CurState = COM_UART.Mode.CLOSE
                     proStatusBar("ERROR")
                 End If
             Case 2               '无数据可读

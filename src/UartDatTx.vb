@@ -1,7 +1,7 @@
 Module UartDatTx
 
     Public Sub proIntoRT()
-        proTxCommand(105)
+        proTxCommand(COM_UART.Mode.RT)
     End Sub
 
     '==定时函数发送串口数据到ECU
@@ -43,11 +43,11 @@ Module UartDatTx
     Public Function proTxCommand(ByVal iMode As Integer) As Boolean
         Try
             '=====================================================================
-            If iMode <> 105 Then
+            If iMode <> COM_UART.Mode.RT Then
                 UartTypeDef.Uart.SwitchMode = True
                 UartTypeDef.Uart.CurStateTem = iMode
             Else
-                UartTypeDef.Uart.CurState = 105
+                UartTypeDef.Uart.CurState = COM_UART.Mode.RT
             End If
             '=====================================================================
             TypeDefModule.txOneEven = 0
@@ -55,21 +55,21 @@ Module UartDatTx
             TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode)
             Select Case iMode
 
-                Case 105
+                Case COM_UART.Mode.RT
 
-                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(UartDatRx.proSwithNum()) '功能选择
-                Case 171
+                    TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(UartDatRx.proSwitchNum()) '功能选择
+                Case COM_UART.Mode.RdAll
                     UartTypeDef.Uart.ComandEven = iMode
                     TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) 'ECU告诉我密码
-                Case 154
+                Case COM_UART.Mode.Rd
                     UartTypeDef.Uart.ComandEven = UartDatRx.RetPageNumber() '去第几页
                     TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(UartTypeDef.Uart.ComandEven)
-                Case 139
+                Case COM_UART.Mode.RESET
                     UartTypeDef.Uart.ComandEven = iMode '读电子狗
                     TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode)
-                Case 90
+                Case COM_UART.Mode.Online
                     TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) '停止测试喷油
-                Case 220
+                Case COM_UART.Mode.TEST_INJ
                     ' Once tTEST_INJ passes Sum_Test_Inj, a 0 is sent to end the trial injection.
                     ' Otherwise the next count, Sum_Test_Inj + 1, is sent.
                     If TypeDefModule.tTEST_INJ > TypeDefModule.Sum_Test_Inj Then
@@ -77,7 +77,7 @@ Module UartDatTx
                     Else
                         TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(TypeDefModule.Sum_Test_Inj + 1) '增加试喷
                     End If
-                Case 72, 119
+                Case COM_UART.Mode.Rd_AfrRecord, COM_UART.Mode.STUDY_TPS
                     TypeDefModule.TxString = TypeDefModule.TxString & UartDatRx.to1HEX(iMode) '长通 测试喷油
                 Case Else
                     ' SwitchMode and CurStateTem are already set at this point, but the frame is
@@ -128,13 +128,13 @@ Module UartDatTx
         ' 205 selects the current page and 188 selects the other one. Either value only takes
         ' effect when proTx100ms next sends a ready frame.
         If IfCur = True Then
-            UartTypeDef.Uart.CurStateTem = 205
+            UartTypeDef.Uart.CurStateTem = COM_UART.Mode.Wr
         Else
-            UartTypeDef.Uart.CurStateTem = 188
+            UartTypeDef.Uart.CurStateTem = COM_UART.Mode.WrAll
         End If
 
         UartTypeDef.Uart.SwitchMode = True
-        UartOther.isLoaded()
+        UartOther.proShowComForm()
         UartTypeDef.Uart.BOK = False
         UartDatRx.proUartSendToEcu(UartTypeDef.Uart.WrNumPage)
     End Sub

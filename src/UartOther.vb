@@ -1,10 +1,10 @@
 Imports System.IO.Ports
 Module UartOther
-    Public Sub isLoaded()
+    Public Sub proShowComForm()
         ' This only acts while the port form is hidden, and Uart.BOK is cleared before the form is
         ' shown.
         If frmCOM.Visible = False Then
-            CloseMainKey(False)
+            EnableMainKey(False)
             Uart.BOK = False
             ResfrmCOM()
             frmCOM.Show()
@@ -44,7 +44,7 @@ Module UartOther
                 .PortName = strName
                 ' The framing is 38400 baud, even parity, 8 data bits and two stop bits; the
                 ' controller must use the same.
-                .BaudRate = 38400
+                .BaudRate = UART_BAUD
                 .Parity = Parity.Even
                 .DataBits = 8
                 .StopBits = StopBits.Two
@@ -53,7 +53,7 @@ Module UartOther
                 .RtsEnable = True
                 Call System.Threading.Thread.Sleep(10)
                 .Open()
-                proTxCommand(&H5A)
+                proTxCommand(COM_UART.Mode.Online)
                 proStatusBar("CHECK")
             End With
         Catch ex As Exception

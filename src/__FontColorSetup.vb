@@ -63,7 +63,7 @@ Module __FontColorSetup
             proTitleTextFont(.GrpTpsOption)
             For i As Integer = 1 To 4
                 If __IsA15() Then
-                    __A15_Font_B(____AddControls.GrpFourConfig(i))
+                    __A15_SetTabFont(____AddControls.GrpFourConfig(i))
                 Else
                     proTitleTextFont(____AddControls.GrpFourConfig(i))
                 End If

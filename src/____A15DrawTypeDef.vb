@@ -117,7 +117,7 @@ Module ____A15DrawTypeDef
         About  '关于
     End Enum
 
-    Public Enum EnumTALDAREN11_A15
+    Public Enum EnumTALDAREN_More_A15
         Data '数据
         Serial_Port '串口
         Copy_Current_Data_To '复制当前数到

@@ -101,8 +101,8 @@ Module ____A15_DrawAddControl
         For I = 0 To 4
             ____A15DrawTypeDef.A15_More_tsmi(I) = New ToolStripMenuItem
             ____A15DrawTypeDef.A15_More_TALDAREN.Items.Add(____A15DrawTypeDef.A15_More_tsmi(I))
-            ____A15DrawTypeDef.A15_More_tsmi(I).Text = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumTALDAREN11_A15), I).ToString.Replace("_"c, " "c)
-            ____A15DrawTypeDef.A15_More_tsmi(I).Name = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumTALDAREN11_A15), I).ToString
+            ____A15DrawTypeDef.A15_More_tsmi(I).Text = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumTALDAREN_More_A15), I).ToString.Replace("_"c, " "c)
+            ____A15DrawTypeDef.A15_More_tsmi(I).Name = System.Enum.Parse(GetType(____A15DrawTypeDef.EnumTALDAREN_More_A15), I).ToString
         Next
 
         For I = 0 To 4
@@ -144,7 +144,7 @@ Module ____A15_DrawAddControl
         ____A15DrawTypeDef.A15_SwCom = New ToolStripComboBox
         ____A15DrawTypeDef.A15_More_tsmi(1).DropDownItems.Add(____A15DrawTypeDef.A15_SwCom)
         ____A15DrawTypeDef.A15_SwCom.Width = 75
-        AddHandler ____A15DrawTypeDef.A15_SwCom.SelectedIndexChanged, AddressOf A15_SwCom_DisplayStyleChanged
+        AddHandler ____A15DrawTypeDef.A15_SwCom.SelectedIndexChanged, AddressOf A15_SwCom_SelectedIndexChanged
 
     End Sub
     ''' <summary>
@@ -173,7 +173,7 @@ Module ____A15_DrawAddControl
 
         End With
     End Sub
-    Private Sub A15_SwCom_DisplayStyleChanged(sender As Object, e As System.EventArgs)
+    Private Sub A15_SwCom_SelectedIndexChanged(sender As Object, e As System.EventArgs)
         With FrmMain.SwCom
             ' The combo box is copied only when it differs, so FrmMain.SwCom sees an index change
             ' only for a real new selection.
@@ -286,10 +286,10 @@ Module ____A15_DrawAddControl
         With FrmMain
             Select Case sender.name
                 ' Each number picture forwards the matching TspNo label.
-                Case ____A15DrawTypeDef.A15_Number(0).Name : proToolBar.proToolStrip2(SwObjFun, .TspNo1)
-                Case ____A15DrawTypeDef.A15_Number(1).Name : proToolBar.proToolStrip2(SwObjFun, .TspNo2)
-                Case ____A15DrawTypeDef.A15_Number(2).Name : proToolBar.proToolStrip2(SwObjFun, .TspNo3)
-                Case ____A15DrawTypeDef.A15_Number(3).Name : proToolBar.proToolStrip2(SwObjFun, .TspNo4)
+                Case ____A15DrawTypeDef.A15_Number(0).Name : proToolBar.proToolStripPage(SwObjFun, .TspNo1)
+                Case ____A15DrawTypeDef.A15_Number(1).Name : proToolBar.proToolStripPage(SwObjFun, .TspNo2)
+                Case ____A15DrawTypeDef.A15_Number(2).Name : proToolBar.proToolStripPage(SwObjFun, .TspNo3)
+                Case ____A15DrawTypeDef.A15_Number(3).Name : proToolBar.proToolStripPage(SwObjFun, .TspNo4)
             End Select
         End With
     End Sub
@@ -300,64 +300,64 @@ Module ____A15_DrawAddControl
         iLeft = 0
         ' The top-row height is taken from the More image and later divided by iiBei.
         iHeight = My.Resources.A15_Menu_More.Height
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(0), My.Resources.A15_Menu_More, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(1), My.Resources.A15_Menu_Open, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(2), My.Resources.A15_Menu_Save, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(3), My.Resources.A15_Menu_SaveAs, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(4), My.Resources.A15_Menu_Downdoad, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(5), My.Resources.A15_Menu_Upload, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(6), My.Resources.A15_Menu_DownLoadAll, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(7), My.Resources.A15_Menu_UploadAll, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(8), My.Resources.A15_Menu_Reset, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(9), My.Resources.A15_Menu_COM_OFF, False)
-        __A15_Pic(____A15DrawTypeDef.__picMenu_A15(10), My.Resources.A15_Menu_Help, True)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(0), My.Resources.A15_Menu_More, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(1), My.Resources.A15_Menu_Open, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(2), My.Resources.A15_Menu_Save, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(3), My.Resources.A15_Menu_SaveAs, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(4), My.Resources.A15_Menu_Downdoad, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(5), My.Resources.A15_Menu_Upload, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(6), My.Resources.A15_Menu_DownLoadAll, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(7), My.Resources.A15_Menu_UploadAll, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(8), My.Resources.A15_Menu_Reset, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(9), My.Resources.A15_Menu_COM_OFF, False)
+        __A15_PlaceMenuBtn(____A15DrawTypeDef.__picMenu_A15(10), My.Resources.A15_Menu_Help, True)
 
         iLeft = 0
         iTop = iHeight + 20
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(0), My.Resources.A15_Fun_InjVE, 0)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(1), My.Resources.A15_Fun_InjAngle, 1)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(2), My.Resources.A15_Fun_IgnAngle, 2)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(3), My.Resources.A15_Fun_IgnTime, 3)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(4), My.Resources.A15_Fun_AFR, 4)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(5), My.Resources.A15_Fun_EctInj, 5)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(6), My.Resources.A15_Fun_EctIgn, 6)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(7), My.Resources.A15_Fun_Map, 7)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(8), My.Resources.A15_Fun_Idle, 8)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(9), My.Resources.A15_Fun_Option, 9)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(10), My.Resources.A15_Fun_Parameter, 10)
-        __A15_PicB(____A15DrawTypeDef.A15_FunBtn(11), My.Resources.A15_Fun_Info, 11)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(0), My.Resources.A15_Fun_InjVE, 0)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(1), My.Resources.A15_Fun_InjAngle, 1)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(2), My.Resources.A15_Fun_IgnAngle, 2)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(3), My.Resources.A15_Fun_IgnTime, 3)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(4), My.Resources.A15_Fun_AFR, 4)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(5), My.Resources.A15_Fun_EctInj, 5)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(6), My.Resources.A15_Fun_EctIgn, 6)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(7), My.Resources.A15_Fun_Map, 7)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(8), My.Resources.A15_Fun_Idle, 8)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(9), My.Resources.A15_Fun_Option, 9)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(10), My.Resources.A15_Fun_Parameter, 10)
+        __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(11), My.Resources.A15_Fun_Info, 11)
 
-        ' This call must stay before the dials at 324, because __ResetCirleBackA15 reads
+        ' This call must stay before the dials at 324, because __ResetCircleBackA15 reads
         ' FrmMain.tspAddSub.Top and Height to centre them.
         ____A15_Place.__A15_tspAddSub_AFR_Place()
 
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(0), My.Resources.A15_EctMotor, 0)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(1), My.Resources.A15_StrtAdd, 1)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(2), My.Resources.A15_IatInj, 2)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(3), My.Resources.A15_MapMotor, 3)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(4), My.Resources.A15_ExAdj, 4)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(5), My.Resources.A15_txtTps, 5)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(6), My.Resources.A15_txtRpm, 6)
-        __A15_PicB2(TypeDef_ControlsName.TspBtnDownJpg(7), My.Resources.A15_txtCharge, 7)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(0), My.Resources.A15_EctMotor, 0)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(1), My.Resources.A15_StrtAdd, 1)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(2), My.Resources.A15_IatInj, 2)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(3), My.Resources.A15_MapMotor, 3)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(4), My.Resources.A15_ExAdj, 4)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(5), My.Resources.A15_txtTps, 5)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(6), My.Resources.A15_txtRpm, 6)
+        __A15_PlaceDownBtn(TypeDef_ControlsName.TspBtnDownJpg(7), My.Resources.A15_txtCharge, 7)
 
         iLeft = 0
         iTop = iHeight + 20
         ' The last argument counts widths back from the right edge, so Number(0) is leftmost. With
         ' myWidth 1000 and a width of 50, argument 4 gives Left 790 and argument 1 gives Left 940.
-        __A15_PicC(____A15DrawTypeDef.A15_Number(0), My.Resources.A15_Number_1, 4)
-        __A15_PicC(____A15DrawTypeDef.A15_Number(1), My.Resources.A15_Number_2, 3)
-        __A15_PicC(____A15DrawTypeDef.A15_Number(2), My.Resources.A15_Number_3, 2)
-        __A15_PicC(____A15DrawTypeDef.A15_Number(3), My.Resources.A15_Number_4, 1)
+        __A15_PlaceNumber(____A15DrawTypeDef.A15_Number(0), My.Resources.A15_Number_1, 4)
+        __A15_PlaceNumber(____A15DrawTypeDef.A15_Number(1), My.Resources.A15_Number_2, 3)
+        __A15_PlaceNumber(____A15DrawTypeDef.A15_Number(2), My.Resources.A15_Number_3, 2)
+        __A15_PlaceNumber(____A15DrawTypeDef.A15_Number(3), My.Resources.A15_Number_4, 1)
 
-        ' These must come after the number buttons, because __A15_PicD stacks the squares upward
+        ' These must come after the number buttons, because __A15_PlaceSquareBack stacks the squares upward
         ' from A15_Number(0).Top.
-        __A15_PicD(____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_TspBack_ECT, 0)
-        __A15_PicD(____A15DrawTypeDef.A15_SquareBack(1), My.Resources.A15_TspBack_INJ, 1)
-        __A15_PicD(____A15DrawTypeDef.A15_SquareBack(2), My.Resources.A15_TspBack_BT, 2)
+        __A15_PlaceSquareBack(____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_TspBack_ECT, 0)
+        __A15_PlaceSquareBack(____A15DrawTypeDef.A15_SquareBack(1), My.Resources.A15_TspBack_INJ, 1)
+        __A15_PlaceSquareBack(____A15DrawTypeDef.A15_SquareBack(2), My.Resources.A15_TspBack_BT, 2)
 
-        __A15_PicE(____A15DrawTypeDef.A15_Square(0), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_ECT)
-        __A15_PicE(____A15DrawTypeDef.A15_Square(1), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_INJ)
-        __A15_PicE(____A15DrawTypeDef.A15_Square(2), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_BT)
+        __A15_PlaceSquare(____A15DrawTypeDef.A15_Square(0), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_ECT)
+        __A15_PlaceSquare(____A15DrawTypeDef.A15_Square(1), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_INJ)
+        __A15_PlaceSquare(____A15DrawTypeDef.A15_Square(2), ____A15DrawTypeDef.A15_SquareBack(0), My.Resources.A15_Tsp_BT)
 
 
         iLeft = 0
@@ -365,17 +365,17 @@ Module ____A15_DrawAddControl
         iHeight = iHeight + 10 + My.Resources.A15_Tsp_RPM.Height
 
         ' Every dial uses the RPM image's width as both width and height, so all six are equal
-        ' squares. This must be set before __ResetCirleBackA15 reads it.
+        ' squares. This must be set before __ResetCircleBackA15 reads it.
         ____A15DrawTypeDef.CircleLength = My.Resources.A15_Tsp_RPM.Width / iiBei
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(0), My.Resources.A15_Tsp_RPM, 0)
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(1), My.Resources.A15_Tsp_TPS, 1)
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(2), My.Resources.A15_Tsp_AFR, 2)
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(3), My.Resources.A15_Tsp_IAT, 3)
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(4), My.Resources.A15_Tsp_MAP, 4)
-        __ResetCirleBackA15(____A15DrawTypeDef.A15_CircleBack(5), My.Resources.A15_Tsp_IGN, 5)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(0), My.Resources.A15_Tsp_RPM, 0)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(1), My.Resources.A15_Tsp_TPS, 1)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(2), My.Resources.A15_Tsp_AFR, 2)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(3), My.Resources.A15_Tsp_IAT, 3)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(4), My.Resources.A15_Tsp_MAP, 4)
+        __ResetCircleBackA15(____A15DrawTypeDef.A15_CircleBack(5), My.Resources.A15_Tsp_IGN, 5)
 
         For I = 0 To 5
-            __A15_ComBack(____A15DrawTypeDef.A15_Circle(I), ____A15DrawTypeDef.A15_CircleBack(I))
+            __A15_PlaceCircle(____A15DrawTypeDef.A15_Circle(I), ____A15DrawTypeDef.A15_CircleBack(I))
         Next
 
         ____DrawTypeDef.picBackCircle.Visible = False
@@ -387,7 +387,7 @@ Module ____A15_DrawAddControl
         FrmMain.tspNumber.Visible = False
 
     End Sub
-    Public Sub __A15_Pic(ByVal iPic As PictureBox, ByVal img As Image, ByVal iLast As Boolean)
+    Public Sub __A15_PlaceMenuBtn(ByVal iPic As PictureBox, ByVal img As Image, ByVal iLast As Boolean)
         With iPic
             .Top = 10
             ' The division yields a Double, and assigning it to an Integer rounds half to even, so
@@ -406,7 +406,7 @@ Module ____A15_DrawAddControl
         End With
 
     End Sub
-    Public Sub __ResetCirleBackA15(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
+    Public Sub __ResetCircleBackA15(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
         With iPic
             .Width = ____A15DrawTypeDef.CircleLength
             .Height = ____A15DrawTypeDef.CircleLength
@@ -427,7 +427,7 @@ Module ____A15_DrawAddControl
             .SizeMode = PictureBoxSizeMode.CenterImage
         End With
     End Sub
-    Public Sub __A15_ComBack(iPic As PictureBox, ByVal iPicBack As PictureBox)
+    Public Sub __A15_PlaceCircle(iPic As PictureBox, ByVal iPicBack As PictureBox)
         Dim iColor As Object
         With iPic
             .Top = 0
@@ -438,7 +438,7 @@ Module ____A15_DrawAddControl
             .BackColor = iColor
         End With
     End Sub
-    Public Sub __A15_PicB(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
+    Public Sub __A15_PlaceFunBtn(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
         With iPic
             Dim i1 As Integer = My.Resources.A15_Fun_Bak.Width / iiBei
             Dim i2 As Integer = My.Resources.A15_Fun_Bak.Height / iiBei
@@ -452,7 +452,7 @@ Module ____A15_DrawAddControl
             .Width = i1
             ' The height is one pixel short of the slot.
             .Height = i2 - 1
-            ' The icon is drawn as Image over the BackgroundImage, which __A15BtnBBB swaps between
+            ' The icon is drawn as Image over the BackgroundImage, which __A15FunBtnBack swaps between
             ' A15_Fun_Bak and A15_Fun_BakSW.
             .Image = New Bitmap(img, img.Width / iiBei, img.Height / iiBei)
             .BackgroundImageLayout = ImageLayout.Zoom
@@ -462,7 +462,7 @@ Module ____A15_DrawAddControl
             End Using
         End With
     End Sub
-    Public Sub __A15_PicB2(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
+    Public Sub __A15_PlaceDownBtn(iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
 
         With iPic
             Dim i1 As Integer = My.Resources.A15_Fun_Bak.Width / iiBei
@@ -481,7 +481,7 @@ Module ____A15_DrawAddControl
             End Using
         End With
     End Sub
-    Public Sub __A15_PicD(ByVal iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
+    Public Sub __A15_PlaceSquareBack(ByVal iPic As PictureBox, ByVal img As Image, ByVal iNumber As Integer)
         Dim i2 As Image = My.Resources.A15_Fun_Bak
         With iPic
             ' The index is reversed so that index 2 sits nearest the number row. With an image
@@ -499,7 +499,7 @@ Module ____A15_DrawAddControl
             .BackgroundImage = New Bitmap(img, img.Width / iiBei, img.Height / iiBei)
         End With
     End Sub
-    Public Sub __A15_PicE(ByVal iPic As PictureBox, ByVal iPic2 As PictureBox, ByVal img As Image)
+    Public Sub __A15_PlaceSquare(ByVal iPic As PictureBox, ByVal iPic2 As PictureBox, ByVal img As Image)
         With iPic
             .Visible = True
             .Width = iPic2.Width
@@ -510,7 +510,7 @@ Module ____A15_DrawAddControl
             .Image = New Bitmap(img, iPic2.Width, iPic2.Height)
         End With
     End Sub
-    Public Sub __A15_PicC(iPic As PictureBox, img As Image, ByVal iNumer As Integer)
+    Public Sub __A15_PlaceNumber(iPic As PictureBox, img As Image, ByVal iNumer As Integer)
         With iPic
             Dim i As Image = My.Resources.A15_Number_Bak
             Dim iWidth As Integer = i.Width / iiBei
@@ -528,7 +528,7 @@ Module ____A15_DrawAddControl
         End With
 
     End Sub
-    Public Sub __A15BtnBBB(Obj As PictureBox, Obj2 As ToolStripLabel)
+    Public Sub __A15FunBtnBack(Obj As PictureBox, Obj2 As ToolStripLabel)
 
         ' The highlight mirrors the toolstrip label's colour, so this must be called after the
         ' label's ForeColor has changed.
@@ -543,49 +543,49 @@ Module ____A15_DrawAddControl
     Public Sub __A15Btn(Obj As ToolStripLabel)
         With FrmMain
             Select Case Obj.Name
-                Case .tspBtnOilTime1.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(0), Obj)
-                Case .tspBtnOilAngle2.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(1), Obj)
-                Case .tspBtnIgnAngle3.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(2), Obj)
-                Case .tspBtnIgnTime4.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(3), Obj)
-                Case .tspBtnAFR5.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(4), Obj)
-                Case .tspBtnCompEctInj7.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(5), Obj)
-                Case .tspBtnCompEctIgn8.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(6), Obj)
-                Case .tspBtnCompMap9.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(7), Obj)
-                Case .tspBtnIdleLimit6.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(8), Obj)
-                Case .tspBtnOptionA.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(9), Obj)
-                Case .tspBtnParameterA.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(10), Obj)
-                Case .tspBtnInfoA.Name : __A15BtnBBB(____A15DrawTypeDef.A15_FunBtn(11), Obj)
+                Case .tspBtnOilTime1.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(0), Obj)
+                Case .tspBtnOilAngle2.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(1), Obj)
+                Case .tspBtnIgnAngle3.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(2), Obj)
+                Case .tspBtnIgnTime4.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(3), Obj)
+                Case .tspBtnAFR5.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(4), Obj)
+                Case .tspBtnCompEctInj7.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(5), Obj)
+                Case .tspBtnCompEctIgn8.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(6), Obj)
+                Case .tspBtnCompMap9.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(7), Obj)
+                Case .tspBtnIdleLimit6.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(8), Obj)
+                Case .tspBtnOptionA.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(9), Obj)
+                Case .tspBtnParameterA.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(10), Obj)
+                Case .tspBtnInfoA.Name : __A15FunBtnBack(____A15DrawTypeDef.A15_FunBtn(11), Obj)
             End Select
 
             ' This block is separate from the first one, so a name is checked against both lists.
             Select Case Obj.Name
-                Case TypeDef_ControlsName.TspBtnDown(0).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(0), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(1).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(1), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(2).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(2), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(3).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(3), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(4).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(4), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(5).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(5), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(6).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(6), Obj)
-                Case TypeDef_ControlsName.TspBtnDown(7).Name : __A15BtnBBB(TypeDef_ControlsName.TspBtnDownJpg(7), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(0).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(0), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(1).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(1), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(2).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(2), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(3).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(3), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(4).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(4), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(5).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(5), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(6).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(6), Obj)
+                Case TypeDef_ControlsName.TspBtnDown(7).Name : __A15FunBtnBack(TypeDef_ControlsName.TspBtnDownJpg(7), Obj)
             End Select
         End With
     End Sub
     ''' <summary>
-    ''' Obj is untyped. It must be a ToolStripLabel, or the call to __A15NumberBBB fails at run
+    ''' Obj is untyped. It must be a ToolStripLabel, or the call to __A15NumberBack fails at run
     ''' time.
     ''' </summary>
     Public Sub __A15_ShowNumber(Obj)
         With FrmMain
             Select Case Obj.Name
-                Case .TspNo1.Name : __A15NumberBBB(____A15DrawTypeDef.A15_Number(0), Obj)
-                Case .TspNo2.Name : __A15NumberBBB(____A15DrawTypeDef.A15_Number(1), Obj)
-                Case .TspNo3.Name : __A15NumberBBB(____A15DrawTypeDef.A15_Number(2), Obj)
-                Case .TspNo4.Name : __A15NumberBBB(____A15DrawTypeDef.A15_Number(3), Obj)
+                Case .TspNo1.Name : __A15NumberBack(____A15DrawTypeDef.A15_Number(0), Obj)
+                Case .TspNo2.Name : __A15NumberBack(____A15DrawTypeDef.A15_Number(1), Obj)
+                Case .TspNo3.Name : __A15NumberBack(____A15DrawTypeDef.A15_Number(2), Obj)
+                Case .TspNo4.Name : __A15NumberBack(____A15DrawTypeDef.A15_Number(3), Obj)
 
             End Select
         End With
     End Sub
-    Public Sub __A15NumberBBB(Obj As PictureBox, Obj2 As ToolStripLabel)
+    Public Sub __A15NumberBack(Obj As PictureBox, Obj2 As ToolStripLabel)
         If Obj2.ForeColor = TypeDef_Color.FontColorSelect Then
 
             Obj.BackgroundImage = My.Resources.A15_Number_BakSW

@@ -52,9 +52,9 @@ Module ____A15_Place
         Return False
     End Function
 
-    Public Sub __A15_Place_lbl_CenerA(lbl As Label, iDgv As Object)
+    Public Sub __A15_Place_lbl_CenterA(lbl As Label, iDgv As Object)
         ' Font and AutoSize are set first so Width and Height read below reflect the new font.
-        __A15_Font_B(lbl)
+        __A15_SetTabFont(lbl)
         lbl.AutoSize = True
         lbl.BackColor = Color.Transparent
 
@@ -65,24 +65,24 @@ Module ____A15_Place
         lbl.Top = DGV_HIGHT - lbl.Height - 0
     End Sub
 
-    Public Sub __A15_Font_B(iObj As Object)
+    Public Sub __A15_SetTabFont(iObj As Object)
         iObj.Font = TypeDef_Font.Font_Tab
         iObj.ForeColor = Color.White
     End Sub
 
-    Public Sub __A15_Place_lbl_Cener()
+    Public Sub __A15_Place_lbl_Center()
         With FrmMain
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_vAFR, .GrpVAFR)
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_vEct, .GrpVEct)
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_vIat, .GrpVIat)
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_vMap, .GrpVMap)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_vAFR, .GrpVAFR)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_vEct, .GrpVEct)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_vIat, .GrpVIat)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_vMap, .GrpVMap)
 
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_AutoClutch, GrpAutoShift)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_AutoClutch, GrpAutoShift)
 
-            __A15_Place_lbl_CenerA(____AddControls.A15_lbl_Back, Grp_Four_Spare)
+            __A15_Place_lbl_CenterA(____AddControls.A15_lbl_Back, Grp_Four_Spare)
 
             For I = 1 To 4
-                __A15_Place_lbl_CenerA(lbl_Spare(I), GrpFourConfig(I))
+                __A15_Place_lbl_CenterA(lbl_Spare(I), GrpFourConfig(I))
             Next I
 
         End With

@@ -2,19 +2,19 @@ Module ____Color_Setup
 #Region "dgv color factory run setup"
     ''' <summary>
     ''' Runs every palette index once; each index recolors its own set of controls. A new index
-    ''' needs both this loop bound and a matching Case in __whichDgvColor_SetupBB.
+    ''' needs both this loop bound and a matching Case in __whichDgvColor_SetupIndex.
     ''' </summary>
     Public Sub __DgvColor_Setup()
         Dim i As Integer 'index color
         For i = 0 To 11
-            __whichDgvColor_SetupBB(CByte(i))
+            __whichDgvColor_SetupIndex(CByte(i))
         Next
     End Sub
     ''' <summary>
     ''' Only 105 to 145 inclusive gives False, by falling off the end to the Boolean default.
     ''' Anything outside that band counts as far enough from mid-grey.
     ''' </summary>
-    Public Function __Is125(i As Byte) As Boolean
+    Public Function __IsOffMidGrey(i As Byte) As Boolean
         If i < 105 Or i > 145 Then Return True
     End Function
     ''' <summary>
@@ -23,7 +23,7 @@ Module ____Color_Setup
     ''' step 45 becomes (165,165,165).
     ''' </summary>
     Public Function __BackColorOpp(iColor As Color, iStep As Integer) As Color
-        If __Is125(iColor.R) = True Or __Is125(iColor.G) = True Or __Is125(iColor.B) = True Then
+        If __IsOffMidGrey(iColor.R) = True Or __IsOffMidGrey(iColor.G) = True Or __IsOffMidGrey(iColor.B) = True Then
             Dim iR As Byte = 255 - iColor.R
             Dim iG As Byte = 255 - iColor.G
             Dim iB As Byte = (255 - iColor.B)
@@ -35,7 +35,7 @@ Module ____Color_Setup
         End If
     End Function
     Public Function __ForeColorOpp(iColor As Color, iStep As Integer) As Color
-        If __Is125(iColor.R) = True Or __Is125(iColor.G) = True Or __Is125(iColor.B) = True Then
+        If __IsOffMidGrey(iColor.R) = True Or __IsOffMidGrey(iColor.G) = True Or __IsOffMidGrey(iColor.B) = True Then
             ' Each channel is inverted and then skewed by a different share of iStep. For example
             ' (0,0,0) with step 10 gives (251,10,241).
             Dim iR As Byte = (512 - iColor.R - (iStep * 0.5)) Mod 256
@@ -192,7 +192,7 @@ Module ____Color_Setup
     ''' <summary>
     ''' Any nColor above 11 matches no Case and changes nothing.
     ''' </summary>
-    Public Sub __whichDgvColor_SetupBB(nColor As Byte)
+    Public Sub __whichDgvColor_SetupIndex(nColor As Byte)
         With FrmMain
             Select Case nColor
                 Case 0

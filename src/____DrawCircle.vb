@@ -155,7 +155,7 @@ Module ____DrawCircle
         e.DrawLine(myPen, x0, y0, x1, y1)
     End Sub
 
-    Public Sub __DrawAaaaaString(ByVal e As Graphics, ByVal myY As Integer, ByVal myPen As Pen, ByVal myRadius As Integer, ByVal s As Single)
+    Public Sub __DrawScaleNumber(ByVal e As Graphics, ByVal myY As Integer, ByVal myPen As Pen, ByVal myRadius As Integer, ByVal s As Single)
         s = Math.Round(s, 0)
         Dim X As Integer = 0
         Dim Y As Integer = myY

@@ -3,7 +3,7 @@ Imports System.Math
 
 Module ____DrawMain
 
-    Public Sub __DrawRefrsh()
+    Public Sub __DrawRefresh()
         With picBackLowest
             ' Only Evvirio gets the customer background image.
             If __IsEvvirio() Then

@@ -33,10 +33,10 @@ Module ____DrawPlace
                 Else
                     .Left = iLeft
                 End If
-                .Width = SquareLenght
+                .Width = SquareLength
             Else
                 .Left = iLeft + 1
-                .Width = SquareLenght
+                .Width = SquareLength
                 .BackColor = Color.Transparent
             End If
             .Height = JPG_HEIGHT
@@ -57,7 +57,7 @@ Module ____DrawPlace
         With Obj
             .Top = 0
             .Left = 0
-            .Width = SquareLenght
+            .Width = SquareLength
             .Height = JPG_HEIGHT
             .BackColor = Color.Transparent
             ' With Nothing, any image already on the control is left in place.
@@ -69,7 +69,7 @@ Module ____DrawPlace
         With Obj
             .Top = 0
             .Left = 0
-            .Width = SquareLenght + 0
+            .Width = SquareLength + 0
             .Height = JPG_HEIGHT
             .BackColor = Color.Transparent
         End With
@@ -80,7 +80,7 @@ Module ____DrawPlace
         With Obj
             .Top = 0
             .Left = 0
-            .Width = SquareLenght
+            .Width = SquareLength
             .Height = JPG_HEIGHT
             .BackColor = Color.Green
         End With
@@ -150,11 +150,11 @@ Module ____DrawPlace
         End With
 
         For i = 0 To 5
-            ' Squares step by SquareLenght - 3, so neighbours overlap by 3 px. With SquareLenght =
+            ' Squares step by SquareLength - 3, so neighbours overlap by 3 px. With SquareLength =
             ' 60, the lefts are 1, 58, 115 after the +1 in __SquareBackPlace.
-            Call __SquareBackPlace(picSquareBack(i), i * (SquareLenght - 3), Nothing)
+            Call __SquareBackPlace(picSquareBack(i), i * (SquareLength - 3), Nothing)
             Call __picSquareRtPlace(picSquareRt(i))
-            Call __picSquareRtNoPlace(picSquareRtNo(i), i * SquareLenght, Nothing)
+            Call __picSquareRtNoPlace(picSquareRtNo(i), i * SquareLength, Nothing)
         Next
 
         ''''以下仅通用模式
@@ -236,9 +236,9 @@ Module ____DrawPlace
 
         Dim i As Integer
         For i = 0 To 5
-            Call __SquareBackPlace(picSquareBack(i), i * SquareLenght, imgBackSquare)
+            Call __SquareBackPlace(picSquareBack(i), i * SquareLength, imgBackSquare)
             Call __picSquareRtPlace(picSquareRt(i))
-            Call __picSquareRtNoPlace(picSquareRtNo(i), i * SquareLenght, imgBackSquareNo)
+            Call __picSquareRtNoPlace(picSquareRtNo(i), i * SquareLength, imgBackSquareNo)
         Next
 
         With picLogo
@@ -299,7 +299,7 @@ Module ____DrawPlace
     ''' Rows 0 to 3 are always shown and rows 4 to 6 follow the flag, so NameRT and HowMuchRT need
     ''' at least 7 entries.
     ''' </summary>
-    Sub subShow456(ByVal i As Boolean)
+    Sub proShowRtRows4To6(ByVal i As Boolean)
         Dim k As Integer
         For k = 0 To 3
             NameRT(k).Visible = True

@@ -57,11 +57,11 @@ Module ____DrawReset
     Public Const MPH_START_ANGLE As Single = (360 - MPH_SUM_UNIT) / 2
     Public Const MPH_ABC As Single = 7.142857F
 
-    Public aaaHeight As Integer = JPG_HEIGHT - 40
-    Public SquareLenght As Byte = 68
+    Public SquareScaleHeight As Integer = JPG_HEIGHT - 40
+    Public SquareLength As Byte = 68
 
     Public ZeroPoint As New Point(0, 0)
-    Public Square_Width As Integer = SquareLenght * 6 + 2
+    Public Square_Width As Integer = SquareLength * 6 + 2
 
 
     ''' <summary>
@@ -92,25 +92,25 @@ Module ____DrawReset
         Circle_Width = JPG_HEIGHT * 3 + 2
 
         If GuestIcon.__IsEvvirio() Then
-            ' Must follow the JPG_HEIGHT update, because the scaled width becomes SquareLenght, a
+            ' Must follow the JPG_HEIGHT update, because the scaled width becomes SquareLength, a
             ' Byte that caps at 255.
             imgBackSquare = ___picZoom_JPG_HEIGHT(My.Resources.EvvirioImgSquareBack)
             imgBackSquareNo = ___picZoom_JPG_HEIGHT(My.Resources.EvvirioImgSquareRT)
 
-            SquareLenght = imgBackSquare.Width
+            SquareLength = imgBackSquare.Width
         Else
-            SquareLenght = 68
+            SquareLength = 68
         End If
 
         ' The conversion to Byte rounds: 142 * 0.45 = 63.9 becomes 64.
         RadiusInstrument = (((JPG_HEIGHT - 8) * 0.45))
         RadiusUnit = RadiusInstrument - 2
-        Square_Width = SquareLenght * 6 + 2
+        Square_Width = SquareLength * 6 + 2
 
         If (JPG_HEIGHT > MPH_LEISURE) Then
-            aaaHeight = JPG_HEIGHT - 40
+            SquareScaleHeight = JPG_HEIGHT - 40
         Else
-            aaaHeight = 40
+            SquareScaleHeight = 40
         End If
 
         ' This guard keeps CByte(RadiusUnit - 10) from getting a negative value.

@@ -5,12 +5,12 @@ Module ____DrawRtDat
     Public RtDgv_IsShow As Boolean
 
     Public Sub proDrawRtDat(ByVal g As Graphics)
-        formSizeChange.aabbcc += 1
+        formSizeChange.DrawRtDatCount += 1
     End Sub
 
 
     ''' <summary>
-    ''' Hidden while BLogin is 0. Rows 0 to 3 are always shown. subShow456 gets False only for the
+    ''' Hidden while BLogin is 0. Rows 0 to 3 are always shown. proShowRtRows4To6 gets False only for the
     ''' idle table, which fills four rows.
     ''' </summary>
     Public Sub __picRT_Dat()
@@ -28,7 +28,7 @@ Module ____DrawRtDat
                 Select Case UartDatRx.ObjName(HowMuchDgv)
                     Case UartDatRx.ObjName(FrmMain.Dgv_Ign_Angle1)
                         NameSumRt.Text = "Ignition"
-                        subShow456(True)
+                        proShowRtRows4To6(True)
                         NameRT(0).Text = "SUM:" : HowMuchRT(0).Text = To4String(RT.IgnAngle)
                         NameRT(1).Text = "TAB:" : HowMuchRT(1).Text = To4String(RT.IgnTab)
                         NameRT(2).Text = "ECT:" : HowMuchRT(2).Text = To4String(RT.IgnEct)
@@ -39,14 +39,14 @@ Module ____DrawRtDat
 
                     Case UartDatRx.ObjName(FrmMain.Dgv_Idle_Limit1)
                         NameSumRt.Text = "Idle Motor"
-                        subShow456(False)
+                        proShowRtRows4To6(False)
                         NameRT(0).Text = "SUM:" : HowMuchRT(0).Text = To4String(RT.MotorSum)
                         NameRT(1).Text = "ECT:" : HowMuchRT(1).Text = To4String(RT.MotorTab)
                         NameRT(2).Text = "AFR:" : HowMuchRT(2).Text = To4String(RT.MotorAuto)
                         NameRT(3).Text = "MAP:" : HowMuchRT(3).Text = To4String(RT.MotorMap)
                     Case Else
                         NameSumRt.Text = "Injection"
-                        subShow456(True)
+                        proShowRtRows4To6(True)
                         NameRT(0).Text = "SUM:" : HowMuchRT(0).Text = To4String(RT.OilSum)
                         NameRT(1).Text = "TAB:" : HowMuchRT(1).Text = To4String(RT.OilTab)
                         NameRT(2).Text = "ECT:" : HowMuchRT(2).Text = To4String(RT.OilEct)

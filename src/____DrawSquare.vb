@@ -7,7 +7,7 @@ Module ____DrawSquare
     Const xDatumCnt As Single = 0.55                                    '画方框的时候，基准线起始位置（相对于起始坐标的百分比）
     Const SquareTopCnt As Single = 0.06                                 '黄色文字框比例。
 
-    Public picEctSartX As Integer = (JPG_HEIGHT * 3) + 2               '背景方框右侧文字Jrt的现在比例D1
+    Public picEctStartX As Integer = (JPG_HEIGHT * 3) + 2               '背景方框右侧文字Jrt的现在比例D1
 
     Public Sub __SquareBackGroup(g As Graphics, iObjName As String)
         ' Clearing the transform first drops any offset left by an earlier gauge on the same
@@ -77,10 +77,10 @@ Module ____DrawSquare
             Case Else
                 Exit Sub
         End Select
-        ' The red top band is aaaHeight tall. The name goes in the 20-pixel row just below it, at
-        ' y = aaaHeight.
-        __DrawJpgRectangleAbc(g, yMin, yMax)                            '绘制方格指针表
-        __DrawRectangleStringBB(g, aaaHeight, RtNameStr)                                    '绘制黄色背景上的字符
+        ' The red top band is SquareScaleHeight tall. The name goes in the 20-pixel row just below it, at
+        ' y = SquareScaleHeight.
+        __DrawJpgSquareScale(g, yMin, yMax)                            '绘制方格指针表
+        __DrawSquareNameString(g, SquareScaleHeight, RtNameStr)                                    '绘制黄色背景上的字符
     End Sub
 
     Public Sub __SquareRtGroup(g As Graphics, Obj As String)
@@ -159,9 +159,9 @@ Module ____DrawSquare
         End Select
         ' This draws only the red bar with no background, so the gauge from __SquareBackGroup must
         ' already be on the surface.
-        __DrawJpgRectangleAbcAAAAAA(g, yMin, yMax, Tat)                            '绘制方格指针表
-        ' The value row starts at aaaHeight + 18, overlapping the name row by 2 pixels.
-        __DrawRectangleString(g, aaaHeight + 20 - 2, To4String(Dat) & UnitStr)         '绘制黄色背景上的字符
+        __DrawJpgSquareBar(g, yMin, yMax, Tat)                            '绘制方格指针表
+        ' The value row starts at SquareScaleHeight + 18, overlapping the name row by 2 pixels.
+        __DrawRectangleString(g, SquareScaleHeight + 20 - 2, To4String(Dat) & UnitStr)         '绘制黄色背景上的字符
     End Sub
 
     Public Sub __DrawRectangleString(e As Graphics, y As Integer, s As String)
@@ -173,12 +173,12 @@ Module ____DrawSquare
         e.DrawString(s,
                 fontMain,
                 Brushes.White,                                    '文字颜色
-                New Rectangle(0, y, SquareLenght, 20),    '文字定位线。
+                New Rectangle(0, y, SquareLength, 20),    '文字定位线。
                  sf)
         sf.Dispose()
     End Sub
 
-    Public Sub __DrawRectangleStringBB(e As Graphics, y As Integer, s As String)
+    Public Sub __DrawSquareNameString(e As Graphics, y As Integer, s As String)
         Dim sf As StringFormat = New StringFormat()
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
@@ -187,7 +187,7 @@ Module ____DrawSquare
         e.DrawString(s,
                 fontMain,
                 Brushes.White,                                    '文字颜色
-                New Rectangle(0, y, SquareLenght, 20),    '文字定位线。
+                New Rectangle(0, y, SquareLength, 20),    '文字定位线。
                  sf)
         sf.Dispose()
     End Sub
@@ -197,7 +197,7 @@ Module ____DrawSquare
     ''' <param name="e">绘图用的表面。例如父窗口的表面。</param>
     ''' <param name="unitMin">缩放后的数字下界。(相当于拉长或者压缩后的数字下界。)</param>
     ''' <param name="unitMax">缩放后的数字上届。</param>
-    Public Sub __DrawJpgRectangleAbc(e As Graphics, unitMin As Single, unitMax As Single)
+    Public Sub __DrawJpgSquareScale(e As Graphics, unitMin As Single, unitMax As Single)
         e.SmoothingMode = SmoothingMode.AntiAlias
 
         ' SquareTop is the margin above and below the scale. For example, a JPG_HEIGHT of 300
@@ -207,24 +207,24 @@ Module ____DrawSquare
         Dim Pen_Y As Pen = New Pen(Color.Red)
         ' Each layer covers the one before, so the fill order matters. Each inner layer is inset 1
         ' px further on each side.
-        Dim ScaleRect As Rectangle = New Rectangle(1, 0, SquareLenght + 0, JPG_HEIGHT)       '最外面一层框。
+        Dim ScaleRect As Rectangle = New Rectangle(1, 0, SquareLength + 0, JPG_HEIGHT)       '最外面一层框。
         Using backBrush As New SolidBrush(Customer.PicBackColor1)
             e.FillRectangle(backBrush, ScaleRect)            '（先填充背景），整个大的最外面的保护框。
         End Using
 
-        ScaleRect = New Rectangle(2, 0, SquareLenght - 4, aaaHeight)               '第二层框， 红色月牙形状
-        e.FillRectangle(TypeDef_Color.brush_REDa, ScaleRect)
+        ScaleRect = New Rectangle(2, 0, SquareLength - 4, SquareScaleHeight)               '第二层框， 红色月牙形状
+        e.FillRectangle(TypeDef_Color.Brush_ScaleFace, ScaleRect)
 
-        ScaleRect = New Rectangle(3, aaaHeight, SquareLenght - 6, JPG_HEIGHT)               '第三层框， 下部内嵌设置数字。
+        ScaleRect = New Rectangle(3, SquareScaleHeight, SquareLength - 6, JPG_HEIGHT)               '第三层框， 下部内嵌设置数字。
         Using backBrush As New SolidBrush(Customer.PicBackColor)
             e.FillRectangle(backBrush, ScaleRect)
         End Using
 
         ' The ruler line sits at 55% of the gauge width. For example, a width of 60 puts it at x =
         ' 33.
-        Dim rectX_Yellow As Integer = SquareLenght * xDatumCnt          '每个小方格的X坐标位置。
+        Dim rectX_Yellow As Integer = SquareLength * xDatumCnt          '每个小方格的X坐标位置。
         Dim rectTopY As Integer = SquareTop                             '矩形表框的上界Y坐标
-        Dim rectBottomY As Integer = aaaHeight - SquareTop              '矩形表框的下界Y坐标
+        Dim rectBottomY As Integer = SquareScaleHeight - SquareTop              '矩形表框的下界Y坐标
 
         e.DrawLine(ScaleBack_1, rectX_Yellow, rectTopY, rectX_Yellow, rectBottomY)        '竖线坐标画标尺（五个值一个长竖线）
 
@@ -233,21 +233,21 @@ Module ____DrawSquare
         For i As Integer = 0 To 20
             ' Ticks split the span between the two SquareTop margins into 20 equal steps, rounded
             ' to whole pixels.
-            Dim barHeight As Single = CInt(i * (aaaHeight - SquareTop * 2) / 20)
+            Dim barHeight As Single = CInt(i * (SquareScaleHeight - SquareTop * 2) / 20)
             If i Mod 5 = 0 Then                                         '整数数的长线。
                 ' The long tick reaches 8 px left of the ruler and the short one 5 px. The label
                 ' formula puts unitMax at i = 0 and unitMin at i = 20. For ECT (-14 to 126) the
                 ' labels are 126, 91, 56, 21 and -14.
                 e.DrawLine(ScaleBack_1, rectX_Yellow, rectTopY + barHeight, rectX_Yellow - 10 + 2, rectTopY + barHeight)  '五的倍数，画一个长一些的横边框
                 '标尺的位置的数字。
-                __DrawAaaaaString(e, rectTopY + barHeight, TypeDef_Color.penScaleMmmmm, RadiusUnit, unitMin + (unitMax - unitMin) / 4 * (4 - i / 5))
+                __DrawScaleNumber(e, rectTopY + barHeight, TypeDef_Color.penScaleNumber, RadiusUnit, unitMin + (unitMax - unitMin) / 4 * (4 - i / 5))
             Else '长度较短的横格的写法。
                 e.DrawLine(ScaleBack_1, rectX_Yellow, rectTopY + barHeight, rectX_Yellow - 5 + 0, rectTopY + barHeight)
             End If
         Next
 
-        ' The outline frame spans x+5 to x+17 and ends at aaaHeight - SquareTop. The pointer bar
-        ' in __DrawJpgRectangleAbcAAAAAA is placed to sit inside its 1 px border.
+        ' The outline frame spans x+5 to x+17 and ends at SquareScaleHeight - SquareTop. The pointer bar
+        ' in __DrawJpgSquareBar is placed to sit inside its 1 px border.
         ScaleRect = New Rectangle(rectX_Yellow + 5, rectTopY, 12, rectBottomY - SquareTop)        '画一个空心大朋友
         e.DrawRectangle(ScaleBack_1, ScaleRect)
         ScaleBack_1.Dispose()
@@ -256,13 +256,13 @@ Module ____DrawSquare
     End Sub
 
     '指针型竖方格
-    Public Sub __DrawJpgRectangleAbcAAAAAA(e As Graphics, unitMin As Single, unitMax As Single, Dat As Single)
+    Public Sub __DrawJpgSquareBar(e As Graphics, unitMin As Single, unitMax As Single, Dat As Single)
         e.SmoothingMode = SmoothingMode.AntiAlias
         Dim SquareTop As Byte = JPG_HEIGHT * SquareTopCnt
-        Dim rectX_Yellow As Integer = SquareLenght * xDatumCnt          '每个小方格的X坐标位置。
+        Dim rectX_Yellow As Integer = SquareLength * xDatumCnt          '每个小方格的X坐标位置。
         Dim rectTopY As Integer = SquareTop                             '矩形表框的上界Y坐标
         ' The extra -1 keeps the bar's bottom edge above the frame's bottom line.
-        Dim rectBottomY As Integer = aaaHeight - SquareTop - 1      '矩形表框的下界Y坐标
+        Dim rectBottomY As Integer = SquareScaleHeight - SquareTop - 1      '矩形表框的下界Y坐标
 
         ' unitMax is paired with the top and unitMin with the bottom, so the bar grows upward from
         ' rectBottomY.
@@ -366,10 +366,10 @@ Module ____DrawSquare
         __DrawUnitSquareRedleo(g, yMin, yMax)       '绘制方格指针表 的标尺。
 
         '绘制参数名称
-        __DrawCenterStringRedleo(g, 0.045 * JPG_HEIGHT, SquareLenght, RtNameStr)
+        __DrawCenterStringRedleo(g, 0.045 * JPG_HEIGHT, SquareLength, RtNameStr)
 
         '绘制数值与单位
-        __DrawCenterStringRedleo(g, 0.132 * JPG_HEIGHT, SquareLenght, UnitStr)
+        __DrawCenterStringRedleo(g, 0.132 * JPG_HEIGHT, SquareLength, UnitStr)
 
     End Sub
 

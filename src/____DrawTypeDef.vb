@@ -84,9 +84,9 @@ Module ____DrawTypeDef
     ''' </summary>
     Public picCircleBack(3) As PictureBox
     Public picCircleRt(3) As PictureBox
-    Public Const SquareHightTop As Double = 0.264
-    Public Const SquareHightDown As Double = 0.872
-    Public Const SquareLableHeight As Double = 0.045
+    Public Const SquareHeightTop As Double = 0.264
+    Public Const SquareHeightDown As Double = 0.872
+    Public Const SquareLabelHeight As Double = 0.045
     Public Const SquareDatHeight As Double = 0.132
     ''' <summary>
     ''' Each line fraction below is 0.072 above the one before it. The generic set sits 0.04 lower

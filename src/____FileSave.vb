@@ -43,7 +43,7 @@ Module ____FileSave
         End With
 
         If ifShowSave = True Then
-            Call proFrmFileIfShow(False, 1000, "SAVE")
+            Call proFrmFileIfShow(False, tOpenSave, "SAVE")
         End If
 
         B_NO_CHECK_MOVE = False

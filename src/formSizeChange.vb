@@ -1,8 +1,8 @@
 Module formSizeChange
-    Public aabbcc As Integer = 0
+    Public DrawRtDatCount As Integer = 0
 
     Public Sub proChangeSize()
-        If Not (FrmMain_Load_Over And iiiiiiiii) Then Exit Sub
+        If Not (FrmMain_Load_Over And FrmMain_Reset_Over) Then Exit Sub
         With FrmMain
             ' Sizes taken from a minimized window would collapse the layout, so it waits for
             ' restore.
@@ -32,7 +32,7 @@ Module formSizeChange
             Next
         End With
         proShowEctV()
-        __TspBackImageBBBB()
+        __TspBackImageAll()
         picBackLowest.Refresh()
     End Sub
 
@@ -76,11 +76,11 @@ Module formSizeChange
                 End If
             Next
             __SetupDgvLimit()
-            __A15_Place_lbl_Cener()
+            __A15_Place_lbl_Center()
         End With
     End Sub
 
-    Public Sub __InfoNeedPasssword_Place()
+    Public Sub __InfoNeedPassword_Place()
         With FrmMain
             If __IsA15() Then
                 ' With A15 the label sits at the bottom of GrpInfo with a margin of a tenth of its
@@ -251,8 +251,8 @@ Module formSizeChange
                 Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 20
                 Dim LLL2 As Integer = LLL - AutoShift_ChkIgn(1).Width - 5
                 For i As Integer = 1 To 4
-                    __A15_Font_B(AutoShift_ChkIgn(i))
-                    __A15_Font_B(AutoShift_ChkInj(i))
+                    __A15_SetTabFont(AutoShift_ChkIgn(i))
+                    __A15_SetTabFont(AutoShift_ChkInj(i))
                     ' Box bottoms line up with the first DGV_HIGHT band.
                     AutoShift_ChkIgn(i).top = LL - AutoShift_ChkIgn(i).Height
                     AutoShift_ChkIgn(i).left = LLL

@@ -8,7 +8,7 @@ Public Class frmAfrPoor
     Private Sub frmAfrPoor_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' As frmAfrRecord: the state kept here is the one FrmShow restores from minimised.
         If Not FrmAfrPoor_Load_Over Or Me.WindowState = FormWindowState.Minimized Then Exit Sub
-        frm.frmAfrPoor = Me.WindowState
+        FrmLastState.frmAfrPoor = Me.WindowState
         proDgvSetup(Dgv_AFR_Poor, Me, Tsp)
     End Sub
 
@@ -21,7 +21,7 @@ Public Class frmAfrPoor
     End Sub
 
     Private Sub frmAfrPoor_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
-        proLogin(e, Me)
+        proFormKeyDown(e, Me)
     End Sub
 
     Private Sub tspBtnRun_Click(sender As Object, e As EventArgs) Handles tspBtnRun.Click

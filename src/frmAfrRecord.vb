@@ -6,10 +6,10 @@ Public Class frmAfrRecord
     End Sub
 
     Private Sub frmAfrRecord_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
-        ' Until start-up is over proInilitizeDataGridView sizes the grid. The state kept here is
+        ' Until start-up is over proInitializeDataGridView sizes the grid. The state kept here is
         ' the one FrmShow restores from minimised.
         If Not FrmAfrRecord_Load_Over Or Me.WindowState = FormWindowState.Minimized Then Exit Sub
-        frm.frmAfrRecord = Me.WindowState
+        FrmLastState.frmAfrRecord = Me.WindowState
         proDgvSetup(Dgv_AFR_Record, Me, Tsp)
     End Sub
 
@@ -23,7 +23,7 @@ Public Class frmAfrRecord
 
     Private Sub frmAfrRecord_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Pause Then proKeyRecordPause(e)
-        proLogin(e, Me)
+        proFormKeyDown(e, Me)
     End Sub
 
     Private Sub tspBtnRecond_Click(sender As Object, e As EventArgs) Handles tspBtnRecond.Click
@@ -32,8 +32,8 @@ Public Class frmAfrRecord
 
     Private Sub tspBtnReadAfrRecord_Click(sender As Object, e As EventArgs) Handles tspBtnReadAfrRecord.Click
         If Not proComNormal() Then Exit Sub
-        proTxCommand(&H48)
-        isLoaded()
+        proTxCommand(COM_UART.Mode.Rd_AfrRecord)
+        proShowComForm()
     End Sub
 
 End Class

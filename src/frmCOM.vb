@@ -1,7 +1,7 @@
 Public Class frmCOM
 
     Private Sub frmCOM_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' isLoaded has cleared Uart.BOK and disabled the main window before showing this.
+        ' proShowComForm has cleared Uart.BOK and disabled the main window before showing this.
         Label1.Font = FONT_FRM_COM
         Guage = 0
         tmrCom.Enabled = True
@@ -16,18 +16,18 @@ Public Class frmCOM
             Uart.BOK = False
             ' A read is taken into the grids while CurState still names it, as case 119 does.
             Select Case Uart.CurState
-                Case 154, 171, 139
+                Case COM_UART.Mode.Rd, COM_UART.Mode.RdAll, COM_UART.Mode.RESET
                     proUartRxDat()
                     AllRowHeader()
                     proDgv_Color()
                     OverLogin(BLogin)
             End Select
-            CloseMainKey(True)
+            EnableMainKey(True)
             Me.Close()
             proIntoRT()
         ElseIf Guage > 50 Then
             tmrCom.Enabled = False
-            CloseMainKey(True)
+            EnableMainKey(True)
             Me.Close()
             proIntoOnline()
             proMsgBox("The ECU does not answer.")

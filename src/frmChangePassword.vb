@@ -2,10 +2,10 @@ Public Class frmChangePassword
 
     Private Sub frmChangePassword_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' proCloseFrm gives the main window back.
-        CloseMainKey(False)
+        EnableMainKey(False)
     End Sub
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        proPassworkModify()
+        proPasswordModify()
     End Sub
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         proCloseFrm(Me)

@@ -15,7 +15,7 @@ Public Class frmColorSetup
         If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Me.Hide()
-            CloseMainKey(True)
+            EnableMainKey(True)
         End If
     End Sub
 
@@ -56,7 +56,7 @@ Public Class frmColorSetup
         Next
         Call __SaveIniConfig()
         For nCol As Integer = 0 To nColorSetup - 1
-            If bChanged(nCol) Then __whichDgvColor_SetupBB(nCol)
+            If bChanged(nCol) Then __whichDgvColor_SetupIndex(nCol)
         Next
         Me.Close()
     End Sub

@@ -26,7 +26,7 @@ Public Class frmFile
         nTick = nTick + 1
         If nTick >= timeFile Then
             tmrFile.Enabled = False
-            CloseMainKey(True)
+            EnableMainKey(True)
             Me.Close()
         End If
     End Sub

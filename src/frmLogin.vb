@@ -2,7 +2,7 @@ Public Class frmLogin
 
     Private Sub frmLogin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' frmLoginEnter and proCloseFrm give the main window back.
-        CloseMainKey(False)
+        EnableMainKey(False)
     End Sub
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         frmLoginEnter()

@@ -22,7 +22,7 @@ Public Class frmStudyTps
         Me.Opacity = 1
     End Sub
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        CloseMainKey(True)
+        EnableMainKey(True)
         Me.Close()
         proIntoRT()
     End Sub

@@ -7,13 +7,13 @@ Public Class frmTestInj
         ' With tTEST_INJ not past Sum_Test_Inj the frame asks for Sum_Test_Inj + 1; RxShuDat case
         ' 220 sends it again after each answer until stop.
         tTEST_INJ = 0
-        proTxCommand(&HDC)
+        proTxCommand(COM_UART.Mode.TEST_INJ)
         picState.Image = My.Resources.TEST_INJ_WORK
     End Sub
 
     Private Sub btnStop_Click(sender As Object, e As EventArgs) Handles btnStop.Click
         ' The ECU's identity answer to 0x5A brings back live data.
-        proTxCommand(90)
+        proTxCommand(COM_UART.Mode.Online)
         picState.Image = My.Resources.TEST_INJ_STOP
     End Sub
 
@@ -23,8 +23,8 @@ Public Class frmTestInj
 
     Private Sub frmTestInj_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Closing during a test stops it first.
-        If Uart.CurStateTem = 220 Then proTxCommand(90)
-        CloseMainKey(True)
+        If Uart.CurStateTem = COM_UART.Mode.TEST_INJ Then proTxCommand(COM_UART.Mode.Online)
+        EnableMainKey(True)
     End Sub
 
 End Class

@@ -3,13 +3,6 @@ Imports norteRen.TypeDefModule
 Imports norteRen.ModelDgvSetup
 
 Module macroReckon
-    Structure ECT_AAAA
-        Dim v As Single()
-        Dim idno As String
-        Dim name As String
-        Dim age As Integer
-        Dim memo As String
-    End Structure
     Public Const TPS_CNT100 = 100
     Public Const Ect_Step As Single = 14
 
@@ -33,11 +26,10 @@ Module macroReckon
     Public Const BtMin As Single = 0    '喷油下限
     Public Const BtMax As Single = 16    '喷油上限
 
-    Public Const MapMaxValtage = 14.0F
+    Public Const MapMaxVoltage = 14.0F
     Public Const MapMinValue = 0.0F
-    Public Const MapMinValtage As Single = 1.2F
+    Public Const MapMinVoltage As Single = 1.2F
 
-    Public Ect As ECT_AAAA
     Public Function proReckonMAP(i As Single) As Integer
         ' Row 0 holds sensor voltages, rising from column 1. Column n stands for (n - 1) *
         ' Map_Step, so column 1 is 0 and column 2 is 12. The first column whose voltage is at or
@@ -57,11 +49,11 @@ Module macroReckon
         End With
     End Function
     '把传感器电压转换成真实的MAP
-    Public Function MapToValtage(i As Single) As Single
-        Return (Math.Round(proReckonA(MapMinValue, MapMinValtage, Map_Step * 10, MapMaxValtage, i), 2))
+    Public Function MapToVoltage(i As Single) As Single
+        Return (Math.Round(proReckonA(MapMinValue, MapMinVoltage, Map_Step * 10, MapMaxVoltage, i), 2))
     End Function
 
-    Public Function HowMachNumberEct(i As Integer) As Single
+    Public Function HowMuchEct(i As Integer) As Single
         ' Maps a column offset to a temperature, for example 0 gives -14 and 10 gives 126
         ' (EctMax).
         Return (EctMin + (i * Ect_Step))
@@ -69,14 +61,14 @@ Module macroReckon
     '把传感器电压转换成真实的温度
     Public Function proEct_VoltageToTemp(i As Single) As Integer
         ' Voltages must fall from column to column, because the match is the first column at or
-        ' below the input. Column n stands for HowMachNumberEct(n - 1). Below every voltage the
+        ' below the input. Column n stands for HowMuchEct(n - 1). Below every voltage the
         ' result is EctMax.
         Dim Ect_Valtage As Single
         With FrmMain
             For n = 2 To .Dgv_vECT.ColumnCount - 1
                 Ect_Valtage = .Dgv_vECT.Item(n, 0).Value
                 If i >= .Dgv_vECT.Item(n, 0).Value Then
-                    Return (proReckonA(.Dgv_vECT.Item(n - 1, 0).Value, HowMachNumberEct(n - 2), .Dgv_vECT.Item(n, 0).Value, HowMachNumberEct(n - 1), i))
+                    Return (proReckonA(.Dgv_vECT.Item(n - 1, 0).Value, HowMuchEct(n - 2), .Dgv_vECT.Item(n, 0).Value, HowMuchEct(n - 1), i))
                 End If
             Next
             Return (EctMax)
@@ -92,10 +84,10 @@ Module macroReckon
         Dim Ect_째C As Single
         With FrmMain
             For n = 2 To .Dgv_vECT.ColumnCount - 1
-                Ect_째C = HowMachNumberEct(n - 1)
+                Ect_째C = HowMuchEct(n - 1)
                 If i <= Ect_째C Then
                     '再判断寻最接近 i的两个表格数
-                    Dim NewDat = proReckonA(HowMachNumberEct(n - 2), .Dgv_vECT.Item(n - 1, 0).Value, HowMachNumberEct(n - 1), .Dgv_vECT.Item(n - 0, 0).Value, i)
+                    Dim NewDat = proReckonA(HowMuchEct(n - 2), .Dgv_vECT.Item(n - 1, 0).Value, HowMuchEct(n - 1), .Dgv_vECT.Item(n - 0, 0).Value, i)
                     NewDat = CInt(VoltageToNumber(NewDat) / 4)
                     Return (NewDat)
                 End If
@@ -152,7 +144,7 @@ Module macroReckon
 
             If cVoltage > s Then
                 '输入增大浓度增大
-                Return proReckonA(s, 14.7, MapMinValtage, 9, cVoltage)
+                Return proReckonA(s, 14.7, MapMinVoltage, 9, cVoltage)
             Else
                 Return proReckonA(s, 14.7, 0.1, 18, cVoltage)
             End If

@@ -5,8 +5,8 @@ Module proToolBar
     Public Const ToolHeight As Byte = 33
     Public Const ToolNoHeight As Byte = 22
     Public Const ToolWidth As Byte = 140
-    Public Const Tool3Width As Byte = 50
-    Public Const Tool3WidthEvvirio As Byte = 60
+    Public Const ToolNoWidth As Byte = 50
+    Public Const ToolNoWidthEvvirio As Byte = 60
     Public Const ToolNoHeightEvvirio As Byte = 33
 
     Sub __Reset_tspOtherDown()
@@ -93,12 +93,12 @@ Module proToolBar
         End With
     End Sub
 
-    Sub ResToolStrip2B()
+    Sub ResTspNumber()
         With FrmMain
-            ResTool3(.TspNo1)
-            ResTool3(.TspNo2)
-            ResTool3(.TspNo3)
-            ResTool3(.TspNo4)
+            ResTspNo(.TspNo1)
+            ResTspNo(.TspNo2)
+            ResTspNo(.TspNo3)
+            ResTspNo(.TspNo4)
         End With
 
         With FrmMain.tspNumber
@@ -130,7 +130,7 @@ Module proToolBar
         End With
     End Sub
 
-    Sub ResTspAddSubAB(Obj As Object, iWidth As Integer, iHeight As Integer)
+    Sub ResFixedSize(Obj As Object, iWidth As Integer, iHeight As Integer)
         ' Late-bound: Obj must expose AutoSize, Width and Height. AutoSize is turned off first so
         ' the size sticks.
         Obj.AutoSize = False
@@ -138,7 +138,7 @@ Module proToolBar
         Obj.Height = iHeight
     End Sub
 
-    Sub __SetupSizeToolStripLabelBB(Obj As ToolStripLabel)
+    Sub __SetupSizeToolStripLabelOne(Obj As ToolStripLabel)
         Obj.AutoSize = True
         ' Measures the natural text width while AutoSize is on, adds 8 pixels, then fixes the
         ' size. With AutoSize left on, the layout would override the Width and Height set here.
@@ -149,16 +149,16 @@ Module proToolBar
         If __IsEvvirio() Then __TspBackImage(Obj)
     End Sub
 
-    Sub ResTool3(sender As ToolStripLabel)
+    Sub ResTspNo(sender As ToolStripLabel)
         ' AutoSize must be off or the fixed size below is ignored.
         sender.AutoSize = False
         ' The Evvirio skin uses the taller, wider size: 60x33 instead of 50x22.
         If __IsEvvirio() = False Then
             sender.Height = ToolNoHeight
-            sender.Width = Tool3Width
+            sender.Width = ToolNoWidth
         Else
             sender.Height = ToolHeight
-            sender.Width = Tool3WidthEvvirio
+            sender.Width = ToolNoWidthEvvirio
         End If
         sender.TextAlign = ContentAlignment.BottomCenter
     End Sub
@@ -343,7 +343,7 @@ Module proToolBar
     Sub __tspFunInfo(obj As Object)
         With FrmMain
             If obj.Name = .tspBtnInfoA.Name Then
-                AllNoShow(False)
+                AllNumberShow(False)
                 proADgv(.Dgv_No)
                 proShow(.ChkGwVoltage)
                 proShow(.GrpSoftSettings)
@@ -375,11 +375,11 @@ Module proToolBar
         End With
     End Sub
 
-    Sub aaaaComp_Ect_Inj(obj As Object, obj2 As Object)
+    Sub __tspFunEct_Inj(obj As Object, obj2 As Object)
         With FrmMain
             If obj.Name = obj2.Name Then
                 proSelect(obj2, True)
-                AllNoShow(False)
+                AllNumberShow(False)
                 ShowDgv = .Dgv_ECT_INJ
                 proADgv(.Dgv_ECT_INJ)
                 ImpEctInj.Visible = True
@@ -393,7 +393,7 @@ Module proToolBar
         With FrmMain
             If obj.Name = obj2.Name Then
                 proSelect(obj2, True)
-                AllNoShow(False)
+                AllNumberShow(False)
                 proADgv(.Dgv_ECT_IGN)
                 ShowDgv = .Dgv_ECT_IGN
                 ImpEctIgn.Visible = True
@@ -428,7 +428,7 @@ Module proToolBar
         With FrmMain
             If obj.Name = .tspBtnCompMap9.Name Then
                 proSelect(.tspBtnCompMap9, True)
-                AllNoShow(False)
+                AllNumberShow(False)
                 proShow(.Dgv_MAP_INJ)
                 proADgv(.Dgv_MAP_INJ)
                 ImpMapInj.Visible = True
@@ -450,7 +450,7 @@ Module proToolBar
         With FrmMain
             If obj.Name = .tspBtnOptionA.Name Then
                 proSelect(.tspBtnOptionA, True)
-                AllNoShow(False)
+                AllNumberShow(False)
                 If __IsA15() = True Then
                     ' On A15 the image strip replaces TspDown.
                     proShow(TspDownJpg)
@@ -502,7 +502,7 @@ Module proToolBar
         With FrmMain
             If obj.Name = .tspBtnParameterA.Name Then
                 proSelect(.tspBtnParameterA, True)
-                AllNoShow(False)
+                AllNumberShow(False)
                 proShow(TspVoltage)
                 ' Re-anchored to DGV_TOP on every visit, since the grid top can change when the
                 ' window is resized.
@@ -537,7 +537,7 @@ Module proToolBar
         End With
     End Sub
 
-    Sub AllNoShow(i As Boolean)
+    Sub AllNumberShow(i As Boolean)
         With FrmMain
             If __IsA15() Then
                 __A15_Number_Show(i)
@@ -641,24 +641,24 @@ Module proToolBar
         End With
     End Sub
 
-    Sub proToolStrip2(Obj As Object, ObjNumber As Object)
+    Sub proToolStripPage(Obj As Object, ObjNumber As Object)
         SwObjFun = Obj
         SwObjNumber = ObjNumber
         sInput = ""
         DisVisibleAllMenuAdd()
-        proToolStrip3(ObjNumber)
+        proToolStripNumber(ObjNumber)
         With FrmMain
             __HowMuchDgv(Obj)
             ' ShowDgv is reset before the handlers run. If no handler picks a grid, it stays
             ' Dgv_No. Dgv_No is not in the AllDgvShow list, so every table grid is then hidden.
             ShowDgv = .Dgv_No
-            aaaaIdleLimit(SwObjFun, .tspBtnIdleLimit6)
-            aaaaOilTime(SwObjFun, .tspBtnOilTime1)
-            aaaaOilAngle(SwObjFun, .tspBtnOilAngle2)
-            aaaaIgnAngle(SwObjFun, .tspBtnIgnAngle3)
-            aaaaIgnTime(SwObjFun, .tspBtnIgnTime4)
+            __tspFunIdleLimit(SwObjFun, .tspBtnIdleLimit6)
+            __tspFunOilTime(SwObjFun, .tspBtnOilTime1)
+            __tspFunOilAngle(SwObjFun, .tspBtnOilAngle2)
+            __tspFunIgnAngle(SwObjFun, .tspBtnIgnAngle3)
+            __tspFunIgnTime(SwObjFun, .tspBtnIgnTime4)
             __tspFunAFR(SwObjFun, .tspBtnAFR5)
-            aaaaComp_Ect_Inj(SwObjFun, .tspBtnCompEctInj7)
+            __tspFunEct_Inj(SwObjFun, .tspBtnCompEctInj7)
             __tspFunEct_Ign(SwObjFun, .tspBtnCompEctIgn8)
             __tspFunCompMap(SwObjFun)
             __tspFunInfo(SwObjFun)
@@ -678,7 +678,7 @@ Module proToolBar
         AllRowHeader()
     End Sub
 
-    Sub proToolStrip3(obj As Object)
+    Sub proToolStripNumber(obj As Object)
         With FrmMain
             Sw_Number(obj, .TspNo1)
             Sw_Number(obj, .TspNo2)
@@ -690,14 +690,14 @@ Module proToolBar
     Sub Sw_Number(Obj1 As Object, Obj2 As Object)
         ' Exactly one of the four number strips ends up selected, the one whose Name matches.
         If Obj1.name = Obj2.name Then
-            proSelect3(Obj2, True)
+            proSelectNumberLabel(Obj2, True)
         Else
-            proSelect3(Obj2, False)
+            proSelectNumberLabel(Obj2, False)
         End If
     End Sub
     Public Sub __SetupSizeToolStripLabel()
         For Each Item In FrmMain.tspFunction.Items
-            If TypeOf Item Is ToolStripLabel Then __SetupSizeToolStripLabelBB(Item)
+            If TypeOf Item Is ToolStripLabel Then __SetupSizeToolStripLabelOne(Item)
         Next
     End Sub
 End Module

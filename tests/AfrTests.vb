@@ -119,7 +119,7 @@ Public Class AfrTests
             ' frmCOM is still a skeleton (issue 4): the end of a 0x48 transfer is done here.
             Ui.Run(Sub()
                        norteRen.My.MyProject.Forms.frmCOM.Hide()
-                       CloseMainKey(True)
+                       EnableMainKey(True)
                        proIntoRT()
                        If old IsNot Nothing Then Calibrate(old)
                        Rec.Hide()

@@ -145,7 +145,7 @@ Public Class EditTests
                    Dim a1 = m.Dgv_AFR_Dat1, a2 = m.Dgv_AFR_Dat2, a3 = m.Dgv_AFR_Dat3
                    Dim s = Snap(a1, a2, a3)
                    Try
-                       norteRen.proToolStrip2(m.tspBtnAFR5, m.TspNo1)
+                       norteRen.proToolStripPage(m.tspBtnAFR5, m.TspNo1)
                        Assert.Same(a1, norteRen.ShowDgv)
                        m.menuCopyTo.PerformClick()
                        Assert.False(m.menuCopyTo1.Enabled)
@@ -169,7 +169,7 @@ Public Class EditTests
                        Assert.Equal(before2, a2(2, 1).Value)
                    Finally
                        Restore(s)
-                       norteRen.proToolStrip2(fun, num)
+                       norteRen.proToolStripPage(fun, num)
                    End Try
                End Sub)
     End Sub

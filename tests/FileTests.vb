@@ -125,7 +125,7 @@ Public Class FileTests
                            proWriteDgvDat(.Dgv_Ign_Time1, 3, 0, 8)
                            ' File > import > injection time No.2 while No.1 is shown, as
                            ' proImport_Click and proImportFile do once the dialog gave the file.
-                           proToolStrip2(.tspBtnOilTime1, .TspNo1)
+                           proToolStripPage(.tspBtnOilTime1, .TspNo1)
                            proImpDgvTo(.Dgv_Oil_Time2)
                            __ReadFileString(f)
                            FileVer = ReadFileVer()
@@ -142,7 +142,7 @@ Public Class FileTests
                            .Dgv_Oil_Time2.Item(3, 2).Value = old(1)
                            .Dgv_Ign_Time1.Item(3, 0).Value = old(2)
                        End With
-                       proToolStrip2(old(3), old(4))
+                       proToolStripPage(old(3), old(4))
                    End Sub)
             File.Delete(f)
         End Try
@@ -181,7 +181,7 @@ Public Class FileTests
             Ui.Run(Sub()
                        InfoTxt(3).Text = ""
                        ECU_MODE = 2
-                       proToolStrip2(Ui.Main.tspBtnOilTime1, Ui.Main.TspNo3)
+                       proToolStripPage(Ui.Main.tspBtnOilTime1, Ui.Main.TspNo3)
                        proSaveFile(f, True)
                    End Sub)
             WaitFileWindowGone()
@@ -191,7 +191,7 @@ Public Class FileTests
             Ui.Run(Sub()
                        InfoTxt(3).Text = old(0)
                        ECU_MODE = old(1)
-                       proToolStrip2(old(2), old(3))
+                       proToolStripPage(old(2), old(3))
                    End Sub)
             File.Delete(f)
         End Try

@@ -33,7 +33,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub F8WithoutEcuSaysNotConnected()
-        Ui.Run(Sub() proLogin(New KeyEventArgs(Keys.F8), Ui.Main))
+        Ui.Run(Sub() proFormKeyDown(New KeyEventArgs(Keys.F8), Ui.Main))
         Assert.False(Ui.Run(Function() Ui.Main.MenuStrip.Enabled))
         Dim hint = Ui.Run(Function()
                               Login.txtInputPassword.Text = "0000"
@@ -48,7 +48,7 @@ Public Class LoginTests
 
     <Fact>
     Public Sub F12RefusesAMasterPasswordGuess()
-        Dim ended = Later(Sub() proLogin(New KeyEventArgs(Keys.F12), Ui.Main))
+        Dim ended = Later(Sub() proFormKeyDown(New KeyEventArgs(Keys.F12), Ui.Main))
         Answer(Dialog("F12"), "88888888")
         Assert.True(Ui.WaitFor(ended, 10))
         Assert.Equal(0, Ui.Run(Function() BLogin))
@@ -119,7 +119,7 @@ Public Class LoginTests
     Public Sub WrongOrEmptyEntryIsShownInTheHint()
         Assert.True(Ecu.Connect())
         Try
-            Ui.Run(Sub() proLogin(New KeyEventArgs(Keys.F8), Ui.Main))
+            Ui.Run(Sub() proFormKeyDown(New KeyEventArgs(Keys.F8), Ui.Main))
             Assert.Equal("请输入密码", Enter(""))
             Assert.Equal("密码错误", Enter("1234"))
             Assert.Equal(0, Ui.Run(Function() BLogin))
@@ -133,7 +133,7 @@ Public Class LoginTests
     Private Function Change(old As String, pw As String, again As String) As frmChangePassword
         Return Ui.Run(Function()
                           OverLogin(1)
-                          proLogin(New KeyEventArgs(Keys.F7), Ui.Main)
+                          proFormKeyDown(New KeyEventArgs(Keys.F7), Ui.Main)
                           Dim f As frmChangePassword = Application.OpenForms("frmChangePassword")
                           f.TextBox1.Text = old : f.TextBox2.Text = pw : f.TextBox3.Text = again
                           Return f

@@ -31,7 +31,7 @@ Public Class PagesTests
                                m.TspNo1.PerformClick()
                                r.Add(String.Join(",", grids.Where(Function(g) Grid(g).Visible)))
                                ECU_MODE = wasMode : InfoTxt(3).Text = wasTxt
-                               proToolStrip2(wasFun, wasNo)
+                               proToolStripPage(wasFun, wasNo)
                                proNumEight()
                                Return r
                            End Function)
@@ -49,7 +49,7 @@ Public Class PagesTests
                            __EcuMode("1")
                            Dim res = (SwObjNumber.Name, m.TspNo1.Enabled, m.TspNo4.Enabled)
                            ECU_MODE = wasMode : InfoTxt(3).Text = wasTxt
-                           proToolStrip2(SwObjFun, wasNo)
+                           proToolStripPage(SwObjFun, wasNo)
                            proNumEight()
                            Return res
                        End Function)
@@ -85,8 +85,8 @@ Public Class PagesTests
             Ecu.Disconnect()
             Ui.Run(Sub()
                        ResetRT()
-                       __DrawRefrsh()
-                       proToolStrip2(wasFun, SwObjNumber)
+                       __DrawRefresh()
+                       proToolStripPage(wasFun, SwObjNumber)
                    End Sub)
         End Try
     End Sub
@@ -151,7 +151,7 @@ Public Class PagesTests
                            m.tspBtnAfrYes.PerformClick()
                            Dim opened = (g(3, 4).Style.BackColor, proReadDgvDat(g, 3, 4))
                            g(3, 4).Value = was : g(3, 4).Style.BackColor = wasColor
-                           proToolStrip2(wasFun, SwObjNumber)
+                           proToolStripPage(wasFun, SwObjNumber)
                            Return (closed, opened)
                        End Function)
         Assert.Equal(Color_AfrNo, r.Item1.Item1)
@@ -209,9 +209,9 @@ Public Class PagesTests
         Dim r = Ui.Run(Function()
                            Dim m = Ui.Main
                            Dim ctrlL = New KeyEventArgs(Keys.Control Or Keys.L)
-                           proLogin(ctrlL, m)
+                           proFormKeyDown(ctrlL, m)
                            Dim hidden = Not m.tspBtnParameterA.Visible
-                           proLogin(ctrlL, m)
+                           proFormKeyDown(ctrlL, m)
                            Return (hidden, m.tspBtnParameterA.Visible)
                        End Function)
         Assert.Equal((True, True), r)

@@ -37,9 +37,9 @@ Public Class TransferTests
                            For r = 0 To g.RowCount - 1 : g(c, r).Value = Saved(g)(c, r) : Next
                        Next
                    Next
-                   CloseMainKey(True)
+                   EnableMainKey(True)
                    OverLogin(Login)
-                   proToolStrip2(Page(0), Page(1))
+                   proToolStripPage(Page(0), Page(1))
                    AllRowHeader()
                    proDgv_Color()
                End Sub)
@@ -89,7 +89,7 @@ Public Class TransferTests
 
     <Fact>
     Public Sub WriteCurrentThenReadCurrentReturnsTheEdit()
-        Ui.Run(Sub() proToolStrip2(Ui.Main.tspBtnIgnTime4, Ui.Main.TspNo2))
+        Ui.Run(Sub() proToolStripPage(Ui.Main.tspBtnIgnTime4, Ui.Main.TspNo2))
         Ui.Run(Sub() Ui.Main.tspBtnRead.PerformClick())
         Assert.True(Done())
         SetCell(Function() Ui.Main.Dgv_Ign_Time2, 3.52, 5)
@@ -143,7 +143,7 @@ Public Class TransferTests
 
     <Fact>
     Public Sub ResetBringsBackTheFactoryImage()
-        Ui.Run(Sub() proToolStrip2(Ui.Main.tspBtnIgnTime4, Ui.Main.TspNo1))
+        Ui.Run(Sub() proToolStripPage(Ui.Main.tspBtnIgnTime4, Ui.Main.TspNo1))
         Ui.Run(Sub() Ui.Main.tspBtnRead.PerformClick())
         Assert.True(Done())
         SetCell(Function() Ui.Main.Dgv_Ign_Time1, 3.52)
