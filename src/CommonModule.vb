@@ -171,12 +171,12 @@ Module CommonModule
     Public Sub Wr6Number(ByVal i As Integer, ByVal s As String)
         ' Pads to exactly 6 characters and cuts anything longer. Example: 25 and "," give "25,
         ' ". The full value of i still goes into EvenProgram.
-        addString(Left(Int(i) & s + "              ", 6))
+        addString(Left(i & s + "              ", 6))
         EvenProgram = EvenProgram + i
     End Sub
 
     Public Sub Wr5Number(ByVal i As Integer, ByVal s As String)
-        addString(Left(Int(i) & s + "              ", 5))
+        addString(Left(i & s + "              ", 5))
         EvenProgram = EvenProgram + i
     End Sub
 

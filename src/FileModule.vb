@@ -81,14 +81,11 @@ Module FileModule
         Dim bw = New BinaryWriter(fs)
 
         Dim sBytes = Encoding.UTF8.GetBytes(FileString)
-        Dim x As Integer
         For i As Integer = 0 To sBytes.Length - 1
             ' Xor binds looser than minus, so each byte is xored with 255 - (i Mod 64). That key
             ' runs from 255 down to 192 and repeats every 64 bytes. Each byte is written as a
             ' 4-byte Integer, so the file is four times the text length.
-            x = Convert.ToInt32(sBytes(i) Xor 255 - (i Mod 64))
-
-            bw.Write(x)
+            bw.Write(sBytes(i) Xor 255 - (i Mod 64))
         Next
         bw.Close()
         fs.Close()
@@ -250,8 +247,7 @@ Module FileModule
         End If
         Dim sNumber As String = Mid(FileString, NumberStart + VER_DATA.Length, LEN)
 
-        Dim s As Single = CommaDecimal(sNumber)
-        Return s
+        Return CommaDecimal(sNumber)
     End Function
     '-----------------------------------------------------------------------
     Public Sub proReadFile(path As String)
@@ -632,16 +628,12 @@ Module FileModule
                 For i As Long = 0 To length - 1
                     ' Uses the same key as saving: Mod binds tighter than minus, so the key is 255 -
                     ' (i Mod 64).
-                    sBytes(i) = CLng(br.ReadInt32.ToString) Xor 255 - i Mod 64
+                    sBytes(i) = br.ReadInt32 Xor 255 - i Mod 64
                 Next
 
             End Using
 
             FileString = Encoding.UTF8.GetString(sBytes)
-        Else
-
-            FileString = FileString
-
         End If
         With FrmMain.TextBox2
             .Left = 0

@@ -104,7 +104,7 @@ Module ModelPassword
     Public Sub proPasswordModify()
         Dim s As String
         With frmChangePassword
-            s = .TextBox1.Text.ToString
+            s = .TextBox1.Text
             ' A mismatch is reported before an empty entry. Any password CheckLogin accepts is
             ' taken as the old one.
             If .TextBox2.Text <> .TextBox3.Text Then

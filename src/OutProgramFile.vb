@@ -99,9 +99,8 @@ Module OutProgramFile
         AllString = ""
         With FrmMain
             Dim I As Integer, n As Byte = 17
-            ' There are 18 entries (0 to 17), which matches the declared size n + 1. Int truncates
-            ' toward negative infinity.
-            For I = 0 To n : Wr5Number(Int(proOptionToProgram(.Dgv_Option, I)), ",") : Next
+            ' There are 18 entries (0 to 17), which matches the declared size n + 1.
+            For I = 0 To n : Wr5Number(proOptionToProgram(.Dgv_Option, I), ",") : Next
             Call addString("};")
             AddStringFile("const u8  DGV_OPTION[" & n + 1 & "] = {" & AllString & vbCrLf)
         End With
@@ -351,10 +350,9 @@ Module OutProgramFile
             Case 3
                 Dat = __PCT_Switch(Dat, CurIsPc)
             Case 4
-                Dat = (__Datum_Switch(Dat, CurIsPc))
+                Dat = __Datum_Switch(Dat, CurIsPc)
             ' These columns pass through unchanged.
             Case 5, 6, 7, 8, 9
-                Dat = (Dat)
         End Select
         ' Toward the controller the value is clamped to a byte. Toward the grid it is rounded to 2
         ' places.
@@ -421,7 +419,7 @@ Module OutProgramFile
                         If Chk103K.Checked Then
                             ' On the reduced board the pulse value is divided by 32. A result
                             ' above 255 makes CByte throw.
-                            dat = CByte(CInt(dat / 32))
+                            dat = CByte(dat / 32)
                             Wr5Number(dat, ",")
                         Else
                             Wr5Number(dat, ",")

@@ -935,7 +935,7 @@ Module UartDatRx
 
             For Each ck In Dat
 
-                Uart.Dat = Uart.Dat & Right(("00" & Hex(CType(ck, String))), 2) & " "
+                Uart.Dat = Uart.Dat & Right(("00" & Hex(ck)), 2) & " "
 
             Next
             Uart.lastLength1 = 0

@@ -36,7 +36,7 @@ Module UartOther
                 PositiveCloseUart()
                 Call System.Threading.Thread.Sleep(10)
                 Dim strName As String
-                strName = FrmMain.SwCom.Text.ToString
+                strName = FrmMain.SwCom.Text
                 ' A name shorter than four characters or not starting with COM leaves the port
                 ' closed without a message.
                 If strName.Length < 4 Then Exit Sub

@@ -6,7 +6,7 @@ Module ____A15DrawTypeDef
     Public A15_More_TALDAREN As ContextMenuStrip
     '上面创建的菜单
 
-    '30回调窗的操作
+    '回调窗的操作
     Public A15_MoreTest_Inj As ToolStripMenuItem
     Public A15_MoreDat_Reset As ToolStripMenuItem
     Public A15_SwCom As ToolStripComboBox

@@ -31,7 +31,7 @@ Module ____Color_Setup
         Else
             ' The sum wraps at 256. A negative iStep can make a channel negative, and
             ' Color.FromArgb rejects values outside 0 to 255.
-            Return Color.FromArgb(Math.Truncate((iColor.R + iStep) Mod (256)), Math.Truncate((iColor.G + iStep) Mod 256), Math.Truncate((iColor.B + iStep) Mod 256))
+            Return Color.FromArgb((iColor.R + iStep) Mod 256, (iColor.G + iStep) Mod 256, (iColor.B + iStep) Mod 256)
         End If
     End Function
     Public Function __ForeColorOpp(iColor As Color, iStep As Integer) As Color
@@ -43,7 +43,7 @@ Module ____Color_Setup
             Dim iB As Byte = (512 - iColor.B - (iStep * 1.5)) Mod 256
             Return Color.FromArgb(iR, iG, iB)
         Else
-            Return Color.FromArgb(Math.Truncate((iColor.R + iStep) Mod (256)), Math.Truncate((iColor.G + iStep) Mod 256), Math.Truncate((iColor.B + iStep) Mod 256))
+            Return Color.FromArgb((iColor.R + iStep) Mod 256, (iColor.G + iStep) Mod 256, (iColor.B + iStep) Mod 256)
         End If
     End Function
     ''' <summary>

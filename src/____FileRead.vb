@@ -89,7 +89,7 @@ Module ____FileRead
                 ' rows and 6 columns give 8 values. CByte limits the index to 255.
                 For n As Double = 0 To Obj.RowCount * Int(Obj.ColumnCount / 3) - 1
 
-                    s1 = CSng(ReadFileNumber())
+                    s1 = ReadFileNumber()
                     s1 = CSng(Math.Round(s1, 2))
                     If bAll = True Then
                         If ObjName(Obj) <> ObjName(FrmMain.Dgv_Option) Or FileVer >= 9.2 Then
@@ -124,11 +124,11 @@ Module ____FileRead
                                 s1 = Time_TrueOrFalse(s1, True, B_True)
                             Case ObjName(.Dgv_Ign_Angle1)
                                 s1 = Ign_TrueOrFalse(s1, True, B_True)
-                                s1 = CSng(Math.Round(CDbl(s1), 1))
+                                s1 = CSng(Math.Round(s1, 1))
                             Case ObjName(.Dgv_ECT_IGN)
-                                s1 = CSng(Math.Round(CDbl(s1), 1))
+                                s1 = CSng(Math.Round(s1, 1))
                         End Select
-                        s1 = CSng(Math.Round(CDbl(s1), 2))
+                        s1 = CSng(Math.Round(s1, 2))
 
                         If bAll = True Then
                             Call proWriteDgvDat(Obj, nCol, nRow, s1)

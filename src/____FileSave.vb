@@ -78,12 +78,12 @@ Module ____FileSave
                                 s1 = Time_TrueOrFalse(s1, B_True, True)
                             Case ObjName(.Dgv_Ign_Angle1)
                                 s1 = Ign_TrueOrFalse(s1, B_True, True)
-                                s1 = CSng(Math.Round(CDbl(s1), 1))
+                                s1 = CSng(Math.Round(s1, 1))
                             Case ObjName(.Dgv_ECT_IGN)
-                                s1 = CSng(Math.Round(CDbl(s1), 1))
+                                s1 = CSng(Math.Round(s1, 1))
                         End Select
 
-                        s1 = CSng(Math.Round(CDbl(s1), 2))
+                        s1 = CSng(Math.Round(s1, 2))
                         CommonModule.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
                     Next
                     CommonModule.AddStringFile(vbCrLf)
@@ -105,7 +105,7 @@ Module ____FileSave
         ' CByte throws when RowCount is above 255.
         Dim n1length As Byte = CByte(Obj.RowCount)
         nCol = CByte(Int(n / n1length) * 3 + 1)
-        nRow = CByte(Int(n Mod n1length))
+        nRow = CByte(n Mod n1length)
 
         s1 = CSng(Obj.Item(nCol, nRow).Value)
         RdSetupDgvB = CStr(s1)

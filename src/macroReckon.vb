@@ -341,7 +341,7 @@ Module macroReckon
     Public Sub __ErrorTishi(Obj As DataGridView)
         Dim Buttons As MsgBoxStyle = vbExclamation
         ' Underscores become spaces, so Dgv_Chg shows as "Dgv Chg".
-        Dim Message As String = Obj.Name.ToString.Replace("_"c, " "c) & " Data error, please check......"
+        Dim Message As String = Obj.Name.Replace("_"c, " "c) & " Data error, please check......"
         Dim Title As String = "Exclamation"
         Dim Response As MsgBoxResult = MsgBox(Message, Buttons, Title)
     End Sub

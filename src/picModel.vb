@@ -25,9 +25,8 @@ Module picModel
         rect.X = iWidth - Pic3.Width
         rect.Width = Pic3.Width
         g.DrawImage(Pic3, rect)
-        Dim Result As Image = _Target
         g.Dispose()
-        Return Result
+        Return _Target
     End Function
 
 

@@ -186,7 +186,7 @@ Public Class FileTests
                    End Sub)
             WaitFileWindowGone()
             Assert.True(OpenFile(f))
-            Assert.Equal(New Object() {2, Ui.Main.TspNo3.Name}, Ui.Run(Function() New Object() {CInt(ECU_MODE), SwObjNumber.Name}))
+            Assert.Equal(New Object() {2, Ui.Main.TspNo3.Name}, Ui.Run(Function() New Object() {ECU_MODE, SwObjNumber.Name}))
         Finally
             Ui.Run(Sub()
                        InfoTxt(3).Text = old(0)
