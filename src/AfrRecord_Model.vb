@@ -165,7 +165,7 @@ Module AfrRecord_Model
         End If
         Return False
     End Function
-    Sub proReckonAfr_a(ByVal nTps As Byte, ByVal nRpm As Byte)
+    Sub proReckonCellAfr(ByVal nTps As Byte, ByVal nRpm As Byte)
         Dim freeAfr1 As Single
         Dim freeAfr2 As Single
         Dim iAFR As Single
@@ -224,7 +224,7 @@ Module AfrRecord_Model
                 meanTps(nTps, nRpm) = sumTps(nTps, nRpm) / nAfrAdd(nTps, nRpm)
                 meanRpm(nTps, nRpm) = sumRpm(nTps, nRpm) / nAfrAdd(nTps, nRpm)
                 meanAfr(nTps, nRpm) = sumAfr(nTps, nRpm) / nAfrAdd(nTps, nRpm)
-                proReckonAfr_a(nTps, nRpm)
+                proReckonCellAfr(nTps, nRpm)
             End If
         End If
     End Sub

@@ -42,7 +42,7 @@ Module AfrRecord_Read
             For j = 0 To 29
                 ' Cells at or below 500 rpm, including never-recorded ones at 0, are skipped.
                 If meanRpm(i, j) > 500 Then
-                    proReckonAfr_a(i, j)
+                    proReckonCellAfr(i, j)
                 End If
             Next j
         Next i

@@ -87,19 +87,19 @@ Module CommonModule
     End Sub
 
     'AdminOrPs Or Rdl
-    Public Sub __AdminOrSpecial(ByVal IsBoon As Boolean)
+    Public Sub __AdminOrSpecial(ByVal IsShow As Boolean)
         With FrmMain
             ' On A15 both pictures stay hidden whatever the login level.
             If __IsA15() Then
                 .picSecond.Visible = False
                 .picFirst.Visible = False
             Else
-                .picSecond.Visible = IsBoon
-                .picFirst.Visible = IsBoon
+                .picSecond.Visible = IsShow
+                .picFirst.Visible = IsShow
             End If
-            iTspbtn(4).Visible = IsBoon
-            iTspbtn(5).Visible = IsBoon
-            .MnuClolorSetup.Visible = IsBoon
+            iTspbtn(4).Visible = IsShow
+            iTspbtn(5).Visible = IsShow
+            .MnuClolorSetup.Visible = IsShow
         End With
     End Sub
 
@@ -192,13 +192,13 @@ Module CommonModule
         If x1 = x2 Then Return y1
         If y1 = y2 Then Return y1
         If y1 > y2 Then
-            Dim strY = y1 - Math.Abs(curX - x1) / (Math.Abs(x2 - x1) / Math.Abs(y2 - y1))
-            If strY < y2 Then Return y2
-            Return strY
+            Dim curY = y1 - Math.Abs(curX - x1) / (Math.Abs(x2 - x1) / Math.Abs(y2 - y1))
+            If curY < y2 Then Return y2
+            Return curY
         Else
-            Dim strY = y1 + Math.Abs(curX - x1) / (Math.Abs(x2 - x1) / Math.Abs(y2 - y1))
-            If strY > y2 Then Return y2
-            Return strY
+            Dim curY = y1 + Math.Abs(curX - x1) / (Math.Abs(x2 - x1) / Math.Abs(y2 - y1))
+            If curY > y2 Then Return y2
+            Return curY
         End If
 
     End Function

@@ -188,7 +188,7 @@ Module FileModule
         End If
     End Sub
 
-    Public Sub proFrmFileIfShow(B As Boolean, bTimer As Integer, s As String)
+    Public Sub proFrmFileIfShow(B As Boolean, tWait As Integer, s As String)
         If B = True Then
             EnableMainKey(False)
             bFileExit = False
@@ -196,7 +196,7 @@ Module FileModule
         Else
             WaitMode = s
             ' A value of 400 gives timeFile 4.
-            timeFile = bTimer / 100
+            timeFile = tWait / 100
             bFileExit = True
         End If
     End Sub
@@ -498,7 +498,7 @@ Module FileModule
 
         Next i
         Password_PC = s
-        proLabel1()
+        proShowPasswords()
 
     End Sub
 

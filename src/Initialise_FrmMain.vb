@@ -21,8 +21,8 @@ Module Initialise_FrmMain
             Call proDgvDoublebuffered()
             Call TypeDef_Guest.proGuest()
             Call ResFrmMain()
-            Call ResFrmAfrRecord(frmAfrRecord)
-            Call ResFrmAfrRecord(frmAfrPoor)
+            Call ResFrmAfr(frmAfrRecord)
+            Call ResFrmAfr(frmAfrPoor)
             Call ResFont()
             ' The initial number and function selections are set before ResToolStripMain and the
             ' later setup calls run.

@@ -44,7 +44,7 @@ Module Initialise_Res1
         End With
     End Sub
 
-    Public Sub ResFrmAfrRecord(ByVal iForm As Form)
+    Public Sub ResFrmAfr(ByVal iForm As Form)
         With iForm
             .Font = FontMain
             .ImeMode = ImeMode.Disable
@@ -120,7 +120,7 @@ Module Initialise_Res1
         End With
     End Sub
 
-    Public Sub proNSET2_Unit(ByVal n As Integer, ByVal s2 As String)
+    Public Sub proIdleLimitUnit(ByVal n As Integer, ByVal s2 As String)
         With FrmMain
             ' The same row n gets the same unit in all four idle limit grids.
             WrDgvIdeLimit(.Dgv_Idle_Limit1, n, 2, s2)
@@ -172,14 +172,14 @@ Module Initialise_Res1
             WrDgvIdeLimit(.Dgv_Option, 6, 2, "STEP")
             WrDgvIdeLimit(.Dgv_Option, 7, 2, "°C")
 
-            proNSET2_Unit(0, "RPM")
-            proNSET2_Unit(1, "RPM")
-            proNSET2_Unit(4, "RPM")
-            proNSET2_Unit(5, "RPM")
-            proNSET2_Unit(3, "RPM")
-            proNSET2_Unit(6, "%")
-            proNSET2_Unit(2, "Level")
-            proNSET2_Unit(7, "RPM")
+            proIdleLimitUnit(0, "RPM")
+            proIdleLimitUnit(1, "RPM")
+            proIdleLimitUnit(4, "RPM")
+            proIdleLimitUnit(5, "RPM")
+            proIdleLimitUnit(3, "RPM")
+            proIdleLimitUnit(6, "%")
+            proIdleLimitUnit(2, "Level")
+            proIdleLimitUnit(7, "RPM")
             proResetDgvEctMotor(.Dgv_Ect_Motor)
             proResetDgvEctStrtAdd(.Dgv_EctStrt_Add)
         End With

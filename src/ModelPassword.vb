@@ -125,11 +125,11 @@ Module ModelPassword
     End Function
     Public Sub PasswordPcToEcu()
         Password_ECU = Password_PC
-        proLabel1()
+        proShowPasswords()
     End Sub
     Public Sub PasswordEcuToPc()
         Password_PC = Password_ECU
-        proLabel1()
+        proShowPasswords()
     End Sub
     Public Sub frmLoginEnter()
         Dim LoginType As String = CheckLogin(frmLogin.txtInputPassword.Text)

@@ -108,11 +108,11 @@ Module OutProgramFile
     Public Sub Tab_IdleLimit_Start(ByVal Obj As DataGridView, ByVal IfBit8 As Boolean)
         AllString = ""
         ' The last character of the grid name, the table number, is dropped.
-        Dim ie As String = Mid(Obj.Name, 1, Obj.Name.Length - 1).ToUpper
+        Dim tName As String = Mid(Obj.Name, 1, Obj.Name.Length - 1).ToUpper
         If Chk103K.Checked Then
-            AllString = "const u16 " & ie & "[" & 12 & "] = { "
+            AllString = "const u16 " & tName & "[" & 12 & "] = { "
         Else
-            AllString = "const u16 " & ie & "[4][" & 12 & "] = { "
+            AllString = "const u16 " & tName & "[4][" & 12 & "] = { "
         End If
     End Sub
 

@@ -36,7 +36,7 @@ Module TypeDef_Color
     Public FontColorUnSelect As Color = Color.Honeydew
 
     Public penScaleNumber As Pen = New Pen(Color.LightSalmon, 2)
-    Public penStringRedleo As SolidBrush = New SolidBrush(Color.FromArgb(240, 240, 240))
+    Public brushStringRedleo As SolidBrush = New SolidBrush(Color.FromArgb(240, 240, 240))
     Public penScaleShort2 As Pen = New Pen(Color.LightSalmon, 2)
     Public penScaleLong2 As Pen = New Pen(Color.LightSalmon, 4)
     Public penPointer As Pen = New Pen(Color.Red, 3)

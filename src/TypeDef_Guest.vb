@@ -76,11 +76,8 @@ Module TypeDef_Guest
     ''' </summary>
     Public Const Guest As Byte = Code.DORMEVIO
     Public Sub proGuestEvvirio()
-        Dim bNN9 As Boolean = Nothing
         With FrmMain
-            ' bNN9 starts from Nothing, which is False for a Boolean, so only __IsEvvirio()
-            ' decides this.
-            If __IsEvvirio() Or bNN9 Or bNN9 Then
+            If __IsEvvirio() Then
                 If .Chk_TrueFalse.Checked = False Then .Chk_TrueFalse.Checked = True
             End If
         End With
@@ -318,7 +315,6 @@ Module TypeDef_Guest
             For i As Integer = 0 To Code.ECU_LAST
                 If i = Guest Then
                     Customer.Name = [Enum].Parse(GetType(WhichCustomer.Code), i).ToString.Replace("_"c, " "c)
-                    Dim bNN9 As Boolean = Nothing
                     Customer.Company = Customer.Name & " Electronics Co., LTD"
                     Exit For
                 End If
@@ -358,9 +354,8 @@ Module TypeDef_Guest
     ''' on and locked. Other builds leave it editable.
     ''' </summary>
     Public Sub proGuestEvvirio(ByVal Dat As Integer)
-        Dim bNN9 As Boolean = Nothing
         With FrmMain.Chk_TrueFalse
-            If __IsEvvirio() Or bNN9 Then
+            If __IsEvvirio() Then
                 If BLogin = 3 Then
                     .Enabled = True
                 Else

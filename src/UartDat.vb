@@ -22,12 +22,12 @@ Module UartDat
             End If
         End If
         '===================================================================================
-        proLabel1()
+        proShowPasswords()
 
     End Sub
 
 
-    Public Sub proLabel1()
+    Public Sub proShowPasswords()
         '===================================================================================
         FrmMain.Label1.Text = ModelPassword.Password_ECU & " " & ModelPassword.Password_PC
     End Sub

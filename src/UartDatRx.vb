@@ -799,9 +799,9 @@ Module UartDatRx
         End If
     End Function
 
-    Function __EctMotor_EcuPc(Dat As Single, IsRow0 As Boolean, IsToEcu As Boolean) As Single
+    Function __EctMotor_EcuPc(Dat As Single, IsNotRow0 As Boolean, IsToEcu As Boolean) As Single
         If IsToEcu = False Then
-            If IsRow0 = False Then
+            If IsNotRow0 = False Then
                 ' The unit stores 1000 / 64 steps per shown unit. For example, 500 shows as 32 and
                 ' 32 is sent back as 500.
                 __EctMotor_EcuPc = Round(Dat * 64 / 1000, 2)
@@ -814,7 +814,7 @@ Module UartDatRx
 
             End If
         Else
-            If IsRow0 = False Then
+            If IsNotRow0 = False Then
                 __EctMotor_EcuPc = CInt(Dat * 1000 / 64)
             Else
                 __EctMotor_EcuPc = CInt(Dat / 2)
@@ -983,10 +983,10 @@ Module UartDatRx
         Next
         Password_ECU = string0
         Password_PC = Password_ECU
-        proLabel1()
+        proShowPasswords()
     End Sub
     Sub __UartToDgvTpsRpm()
-        Dim temp_tps(14) As Integer, temp_202(30) As Integer
+        Dim temp_tps(14) As Integer, temp_rpm(30) As Integer
         Dim j As Byte, i As Integer, k As Integer, temp As Byte
         ' 28 bytes are read to keep the cursor aligned, but only the second 14 are used as TPS
         ' points.
@@ -997,7 +997,7 @@ Module UartDatRx
             Next
         Next
         For i = 0 To 29
-            temp_202(i) = RdByte2(Uart.nByte)
+            temp_rpm(i) = RdByte2(Uart.nByte)
         Next
 
         With FrmMain
@@ -1006,9 +1006,9 @@ Module UartDatRx
                 .Dgv_Tps_Option(k + 1, 0).Value = temp_tps(k) / 2
             Next
             For k = 0 To 29
-                .Dgv_Rpm_Option(k + 1, 0).Value = temp_202(k) * 20
+                .Dgv_Rpm_Option(k + 1, 0).Value = temp_rpm(k) * 20
                 ' Stored as rpm / 20. For example, 150 shows as 3000.
-                __RefreshRpm(k + 1, temp_202(k) * 20)
+                __RefreshRpm(k + 1, temp_rpm(k) * 20)
             Next
         End With
     End Sub

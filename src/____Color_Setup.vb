@@ -143,15 +143,15 @@ Module ____Color_Setup
                 End Select
 
 
-                ' For example a white background gives black for iData75 and white again for
-                ' iData5.
-                Dim iData75 As Color = __BackColorOpp(iBack, 90)
-                Dim iData5 As Color = __BackColorOpp(iData75, 90)
+                ' For example a white background gives black for iMarkBack and white again for
+                ' iMarkFore.
+                Dim iMarkBack As Color = __BackColorOpp(iBack, 90)
+                Dim iMarkFore As Color = __BackColorOpp(iMarkBack, 90)
 
                 ' Any grid with exactly 14 rows gets this marker, whichever grid it is.
                 If (Obj1.RowCount - 1) = 13 Then
-                    Obj1.Rows(13).Cells(0).Style.BackColor = iData75
-                    Obj1.Rows(13).Cells(0).Style.SelectionBackColor = iData75
+                    Obj1.Rows(13).Cells(0).Style.BackColor = iMarkBack
+                    Obj1.Rows(13).Cells(0).Style.SelectionBackColor = iMarkBack
                     Obj1.Rows(13).Cells(0).Style.ForeColor = iBack
                     Obj1.Rows(13).Cells(0).Style.SelectionForeColor = iBack
                 End If
@@ -160,20 +160,20 @@ Module ____Color_Setup
                 ' rows and 16 columns, and Dgv_EctStrt_Add needs 3 rows.
                 Select Case ObjNameFull(Obj1)
                     Case ObjNameFull(.Dgv_vAFR)
-                        Obj1.Rows(0).Cells(11).Style.BackColor = iData75
+                        Obj1.Rows(0).Cells(11).Style.BackColor = iMarkBack
 
-                        Obj1.Rows(0).Cells(11).Style.ForeColor = iData5
+                        Obj1.Rows(0).Cells(11).Style.ForeColor = iMarkFore
                     Case ObjNameFull(.Dgv_EX_ADJ)
-                        Obj1.Rows(0).Cells(15).Style.BackColor = iData75
-                        Obj1.Rows(1).Cells(15).Style.BackColor = iData75
+                        Obj1.Rows(0).Cells(15).Style.BackColor = iMarkBack
+                        Obj1.Rows(1).Cells(15).Style.BackColor = iMarkBack
 
-                        Obj1.Rows(0).Cells(15).Style.ForeColor = iData5
-                        Obj1.Rows(1).Cells(15).Style.ForeColor = iData5
+                        Obj1.Rows(0).Cells(15).Style.ForeColor = iMarkFore
+                        Obj1.Rows(1).Cells(15).Style.ForeColor = iMarkFore
                     Case ObjNameFull(.Dgv_EctStrt_Add)
-                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.BackColor = iData75
-                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.ForeColor = iData5
-                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.SelectionBackColor = iData75
-                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.SelectionForeColor = iData5
+                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.BackColor = iMarkBack
+                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.ForeColor = iMarkFore
+                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.SelectionBackColor = iMarkBack
+                        .Dgv_EctStrt_Add.Rows(2).Cells(0).Style.SelectionForeColor = iMarkFore
                     ' Only the first AFR grid sets these shared colors, and the other three use
                     ' them as they stand.
                     Case ObjNameFull(.Dgv_AFR_Dat1)

@@ -169,8 +169,8 @@ Module ____DrawAddControl
     ''' = 0 lands at 75 - 20 + 3 = 58.
     ''' </summary>
     Sub __PlaceHowMuchRT(ByVal Obj As Label, ByVal i As Integer, ByVal iLeft As Integer, ByVal iHeight As Integer)
-        Dim Disdiv As Byte = 6
-        Obj.Top = (i + 1.5) * (picRtDat.Height - Disdiv) / 8 - iHeight + Disdiv / 2
+        Dim iMargin As Byte = 6
+        Obj.Top = (i + 1.5) * (picRtDat.Height - iMargin) / 8 - iHeight + iMargin / 2
         Obj.Left = iLeft + 0
         Obj.TextAlign = ContentAlignment.MiddleLeft
         Obj.AutoSize = True : Obj.Visible = True

@@ -55,6 +55,6 @@ Module ____DrawPaint
         Dim sf As New System.Drawing.StringFormat
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
-        e.DrawString(s, Font_Tab, penStringRedleo, New Rectangle(0, y, iWidth, 20), sf)
+        e.DrawString(s, Font_Tab, brushStringRedleo, New Rectangle(0, y, iWidth, 20), sf)
     End Sub
 End Module

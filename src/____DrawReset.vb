@@ -40,13 +40,13 @@ Module ____DrawReset
     Public Const RPM_SUM_UNIT As Integer = 75
     Public Const RPM_LEISURE As Integer = (A_F_UNIT * 3) * 3    '90
     Public Const RPM_START_ANGLE As Single = (360 - RPM_LEISURE) / 2
-    Public Const RPM_ABC As Single = 55.555557F
+    Public Const RPM_PER_DEGREE As Single = 55.555557F
     '-----------------
     Public Const A_F_UNIT As Integer = 10
     Public Const A_F_SUM_UNIT As Integer = A_F_UNIT * 9 '90
     Public Const A_F_LEISURE As Integer = RPM_LEISURE * 4 / 3 '120
     Public Const A_F_START_ANGLE As Single = (RPM_LEISURE * 5 / 3) '75+75
-    Public Const A_F_ABC As Single = 0.0375F
+    Public Const A_F_PER_DEGREE As Single = 0.0375F
     '-----------------
     Public Const MPH_UNIT As Integer = A_F_UNIT
     Public Const MPH_SUM_UNIT As Integer = MPH_UNIT * 10 '100
@@ -55,7 +55,7 @@ Module ____DrawReset
     ''' Built from MPH_SUM_UNIT: (360 - 100) / 2 = 130.
     ''' </summary>
     Public Const MPH_START_ANGLE As Single = (360 - MPH_SUM_UNIT) / 2
-    Public Const MPH_ABC As Single = 7.142857F
+    Public Const MPH_PER_DEGREE As Single = 7.142857F
 
     Public SquareScaleHeight As Integer = JPG_HEIGHT - 40
     Public SquareLength As Byte = 68

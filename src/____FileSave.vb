@@ -61,7 +61,7 @@ Module ____FileSave
             If ObjName(Obj) = ObjName(.Dgv_Option) OrElse ObjName(Obj) = ObjName(.Dgv_Idle_Limit1) Then
 
                 For n As Double = 0 To Obj.RowCount * Int(Obj.ColumnCount / 3) - 1
-                    s1 = CSng(RdSetupDgvB(CByte(n), Obj))
+                    s1 = CSng(RdSetupDgvByIndex(CByte(n), Obj))
                     ' Each value is "&" plus its first 5 characters, space padded, with no closing
                     ' marker. For example, 1.5 gives "&1.5  " and 123.45 gives "&123.4".
                     CommonModule.AddStringFile("&" + Left(CStr(s1) + "      ", 5))
@@ -96,7 +96,7 @@ Module ____FileSave
     ''' Maps a linear index onto every third column (1, 4, 7...), filling rows first. For example,
     ''' with 4 rows, n = 5 gives column 4, row 1.
     ''' </summary>
-    Public Function RdSetupDgvB(ByVal n As Byte, ByVal Obj As DataGridView) As String
+    Public Function RdSetupDgvByIndex(ByVal n As Byte, ByVal Obj As DataGridView) As String
 
         Dim nCol As Byte
         Dim nRow As Byte
@@ -108,6 +108,6 @@ Module ____FileSave
         nRow = CByte(n Mod n1length)
 
         s1 = CSng(Obj.Item(nCol, nRow).Value)
-        RdSetupDgvB = CStr(s1)
+        RdSetupDgvByIndex = CStr(s1)
     End Function
 End Module

@@ -8,9 +8,9 @@ Module ____iniFile
     Public Sub __ReadIniConfig()
 
         Try
-            Dim srtring As New System.IO.StreamReader(ModelPassword.iniConfigPath)
-            FileString = srtring.ReadToEnd()
-            srtring.Close()
+            Dim iniReader As New System.IO.StreamReader(ModelPassword.iniConfigPath)
+            FileString = iniReader.ReadToEnd()
+            iniReader.Close()
 
             ' Field scanning restarts at the first character of the freshly loaded text.
             NumberStart = 1
@@ -59,10 +59,10 @@ Module ____iniFile
             End Select
 
             For nCol = 0 To nColorSetup - 1
-                Dim nuMusst As Double = TypeDef_ColorSetup.__ColorArray(nRow, nCol)
+                Dim colorValue As Double = TypeDef_ColorSetup.__ColorArray(nRow, nCol)
                 ' Each colour becomes a 16-character field. For example, -14869219 gives
                 ' "&-14869219*" plus five spaces.
-                CommonModule.AddStringFile(Left("&" + nuMusst.ToString() + "*                ", 16))
+                CommonModule.AddStringFile(Left("&" + colorValue.ToString() + "*                ", 16))
             Next
             CommonModule.AddStringFile(vbCrLf)
         Next

@@ -36,7 +36,7 @@ Module formSizeChange
         picBackLowest.Refresh()
     End Sub
 
-    Public Function iiHeight(iObj1 As Object, iObj2 As Object) As Integer
+    Public Function RetCenterTop(iObj1 As Object, iObj2 As Object) As Integer
         ' Centres iObj1 vertically on iObj2, 2 px lower. Example: top 10, heights 20 and 12 give
         ' 16.
         Return iObj2.top + iObj2.height / 2 - iObj1.height / 2 + 2

@@ -81,11 +81,11 @@ Module macroReckon
         ' Finds the first column whose temperature is at or above the input. It works out a
         ' voltage from that column and the one before it. The voltage then becomes a count / 4, so
         ' 2.5 V gives 512 / 4 = 128.
-        Dim Ect_째C As Single
+        Dim EctTemp As Single
         With FrmMain
             For n = 2 To .Dgv_vECT.ColumnCount - 1
-                Ect_째C = HowMuchEct(n - 1)
-                If i <= Ect_째C Then
+                EctTemp = HowMuchEct(n - 1)
+                If i <= EctTemp Then
                     '再判断寻最接近 i的两个表格数
                     Dim NewDat = proReckonA(HowMuchEct(n - 2), .Dgv_vECT.Item(n - 1, 0).Value, HowMuchEct(n - 1), .Dgv_vECT.Item(n - 0, 0).Value, i)
                     NewDat = CInt(VoltageToNumber(NewDat) / 4)
