@@ -23,9 +23,9 @@ Module ____A15Draw
     End Sub
 
     Public Sub __SquareRt_A15()
-        __SquareRtA15(A15_Square(Enum_Square_A15.ECT), -14, 126, RT.GW)
-        __SquareRtA15(A15_Square(Enum_Square_A15.INJ), 0, 16, RT.OilSum)
-        __SquareRtA15(A15_Square(Enum_Square_A15.BT), 0, 16, RT.vBt)
+        __SquareRtA15(A15_Square(Enum_Square_A15.ECT), EctMin, EctMax, RT.GW)
+        __SquareRtA15(A15_Square(Enum_Square_A15.INJ), InjMinTab, InjMaxTab, RT.OilSum)
+        __SquareRtA15(A15_Square(Enum_Square_A15.BT), BtMin, BtMax, RT.vBt)
     End Sub
 
     Sub __SquareRtA15(iObj As PictureBox, yMin As Single, yMax As Single, Dat As Single)
@@ -35,11 +35,11 @@ Module ____A15Draw
     End Sub
 
     Public Sub __CircleRtUpdate_A15()
-        A15_Circle(EnumCircleA15.RPM).Image = RotatePic(imgPointer, proReckonA(0, AngRpmMinA15, 15000, AngRpmMaxA15, RT.RPM))
-        A15_Circle(EnumCircleA15.TPS).Image = RotatePic(imgPointer, proReckonA(0, AngTpsMinA15, 100, AngTpsMaxA15, RT.TpsCnt))
-        A15_Circle(EnumCircleA15.AFR).Image = RotatePic(imgPointer, proReckonA(9, AngAfrMinA15, 18, AngAfrMaxA15, RT.AFR))
-        A15_Circle(EnumCircleA15.IAT).Image = RotatePic(imgPointer, proReckonA(-14, AngIatMinA15, 56, AngIatMaxA15, RT.IAT))
-        A15_Circle(EnumCircleA15.MAP).Image = RotatePic(imgPointer, proReckonA(0, AngMapMinA15, 120, AngMapMaxA15, RT.MAP))
+        A15_Circle(EnumCircleA15.RPM).Image = RotatePic(imgPointer, proReckonA(NumRpmMin, AngRpmMinA15, NumRpmMax, AngRpmMaxA15, RT.RPM))
+        A15_Circle(EnumCircleA15.TPS).Image = RotatePic(imgPointer, proReckonA(NumTpsMin, AngTpsMinA15, NumTpsMax, AngTpsMaxA15, RT.TpsCnt))
+        A15_Circle(EnumCircleA15.AFR).Image = RotatePic(imgPointer, proReckonA(NumAfrMin, AngAfrMinA15, NumAfrMax, AngAfrMaxA15, RT.AFR))
+        A15_Circle(EnumCircleA15.IAT).Image = RotatePic(imgPointer, proReckonA(IatMin, AngIatMinA15, IatMax, AngIatMaxA15, RT.IAT))
+        A15_Circle(EnumCircleA15.MAP).Image = RotatePic(imgPointer, proReckonA(MapMin, AngMapMinA15, MapMax, AngMapMaxA15, RT.MAP))
         A15_Circle(EnumCircleA15.IGN).Image = RotatePic(imgPointer, proReckonA(-10, AngIgnMinA15, 60, AngIgnMaxA15, RT.IgnAngle))
     End Sub
 End Module

@@ -12,23 +12,23 @@ Module ____DrawCircle
             Dim BasicAngle As Single = 3.6
             ' 76 ticks 3.6° apart, starting at 135°, sweep 270° clockwise (GDI+ y grows downward)
             ' to 45°. Every fifth tick is long and labelled i / 5, giving 0 to 15.
-            For i = 0 To 75
-                Angle = i * BasicAngle + 135
+            For i = 0 To RPM_SUM_UNIT
+                Angle = i * BasicAngle + RPM_START_ANGLE
                 If i < 50 Then
-                    If i Mod 5 = 0 Then
-                        __DrawCircleUnit(e, Angle, 10, penScaleLong1, RadiusUnit)
-                        __DrawCircleString(e, Angle, 20, penScaleLong1, RadiusUnit, i / 5)
+                    If i Mod RPM_UNIT = 0 Then
+                        __DrawCircleUnit(e, Angle, RpmScaleBig, penScaleLong1, RadiusUnit)
+                        __DrawCircleString(e, Angle, RpmString, penScaleLong1, RadiusUnit, i / RPM_UNIT)
                     Else
-                        __DrawCircleUnit(e, Angle, 6, penScaleShort1, RadiusUnit)
+                        __DrawCircleUnit(e, Angle, RpmScaleLittle, penScaleShort1, RadiusUnit)
                     End If
                 Else
                     ' From tick 50 (label 10) on, the second pen set marks the upper part of the
                     ' scale.
-                    If i Mod 5 = 0 Then
-                        __DrawCircleUnit(e, Angle, 10, penScaleLong2, RadiusUnit)
-                        __DrawCircleString(e, Angle, 20, penScaleLong1, RadiusUnit, i / 5)
+                    If i Mod RPM_UNIT = 0 Then
+                        __DrawCircleUnit(e, Angle, RpmScaleBig, penScaleLong2, RadiusUnit)
+                        __DrawCircleString(e, Angle, RpmString, penScaleLong1, RadiusUnit, i / RPM_UNIT)
                     Else
-                        __DrawCircleUnit(e, Angle, 6, penScaleShort2, RadiusUnit)
+                        __DrawCircleUnit(e, Angle, RpmScaleLittle, penScaleShort2, RadiusUnit)
                     End If
                 End If
             Next
@@ -39,7 +39,7 @@ Module ____DrawCircle
             ' 55.555557 is 200 / 3.6, so each minor tick is 200 rpm and each label a thousand.
             ' Example: 3000 rpm gives 54° + 135° = 189°. Values outside 0 to 15000 are not
             ' clamped, and the pointer passes the scale ends.
-            Angle = RT.RPM / 55.555557F + 135
+            Angle = RT.RPM / RPM_PER_DEGREE + RPM_START_ANGLE
             __DrawCircleUnit(e, Angle, PointerLength, penPointer, PointerLength)
             Call ____DrawCircle.__DrawCenterStringGeneric(e, JPG_HEIGHT * 1.496 / 2, Obj.Width, RT.RPM)
         End If
@@ -53,18 +53,18 @@ Module ____DrawCircle
         If Not IsDat Then
             Dim BasicAngle As Single = 2.4
             ' 101 ticks 2.4° apart from 150° span 240°. Every tenth is labelled, 0 to 10.
-            For i = 0 To 100
-                Angle = i * BasicAngle + 150
-                If i Mod 10 = 0 Then
+            For i = 0 To TPS_SUM_UNIT
+                Angle = i * BasicAngle + TPS_START_ANGLE
+                If i Mod TPS_UNIT = 0 Then
                     __DrawCircleUnit(g, Angle, 10, penScaleLong1, RadiusUnit)
-                    __DrawCircleString(g, Angle, 20, penScaleLong1, RadiusUnit, i / 10)
+                    __DrawCircleString(g, Angle, 20, penScaleLong1, RadiusUnit, i / TPS_UNIT)
                 Else
                     __DrawCircleUnit(g, Angle, 6, penScaleShort1, RadiusUnit)
                 End If
             Next
             Call ____DrawCircle.__DrawCenterStringGeneric(g, JPG_HEIGHT * 0.64, Obj.Width, "TPS")
         Else
-            Angle = proReckonA(100, 240, 0, 0, RT.TpsCnt) + 150
+            Angle = proReckonA(100, 240, 0, 0, RT.TpsCnt) + TPS_START_ANGLE
             __DrawCircleUnit(g, Angle, PointerLength, penPointer, PointerLength)
             Call ____DrawCircle.__DrawCenterStringGeneric(g, JPG_HEIGHT * 0.712, Obj.Width, Math.Round(RT.TpsCnt, 1) & "%")
             Call ____DrawCircle.__DrawCenterStringGeneric(g, JPG_HEIGHT * 0.784, Obj.Width, To4String(RT.vTps) & "V ")
@@ -84,11 +84,11 @@ Module ____DrawCircle
         If Not IsDat Then
             Dim DisAngle As Single = 2.6666667F
             ' 91 ticks over 240° from 150°, labelled i / 10 + 9, so the scale reads 9 to 18.
-            For i = 0 To 90
-                Angle = DisAngle * i + 150
-                If i Mod 10 = 0 Then
+            For i = 0 To A_F_SUM_UNIT
+                Angle = DisAngle * i + A_F_START_ANGLE
+                If i Mod A_F_UNIT = 0 Then
                     __DrawCircleUnit(e, Angle, 10, penScaleLong1, RadiusUnit)
-                    __DrawCircleString(e, Angle, 20, penScaleLong1, RadiusUnit, i / 10 + 9)
+                    __DrawCircleString(e, Angle, 20, penScaleLong1, RadiusUnit, i / A_F_UNIT + NumAfrMin)
                 Else
                     __DrawCircleUnit(e, Angle, 6, penScaleShort1, RadiusUnit)
                 End If
@@ -102,7 +102,7 @@ Module ____DrawCircle
         Else
             ' 0.0375 is 0.1 AFR per 2.6667° tick. Example: AFR 14.7 gives 5.7 / 0.0375 = 152°,
             ' then 302°, which matches tick 57.
-            Angle = (RT.AFR - 9) / 0.0375F + 150
+            Angle = (RT.AFR - NumAfrMin) / A_F_PER_DEGREE + A_F_START_ANGLE
             __DrawCircleUnit(e, Angle, PointerLength, penPointer, PointerLength)
 
             ' ChkA_FVoltage chooses between showing the sensor voltage and the ratio itself.

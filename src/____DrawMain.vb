@@ -47,9 +47,9 @@ Module ____DrawMain
     Public Sub ___UpdateCircle()
         If __IsEvvirio() Then
             ' The scale ends passed are AFR 9 to 18, RPM 0 to 15000, and throttle 0 to 100.
-            picCircleRt(2).Image = RotatePic(imgPointer, proReckon(9, 20.3, 18, 247.7, RT.AFR))
-            picCircleRt(0).Image = RotatePic(imgPointer, proReckon(0, 0, 15000, 268.9, RT.RPM))
-            picCircleRt(1).Image = RotatePic(imgPointer, proReckon(0, 6.8, 100, 261.5, RT.TpsCnt))
+            picCircleRt(2).Image = RotatePic(imgPointer, proReckon(NumAfrMin, AngAfrMin, NumAfrMax, AngAfrMax, RT.AFR))
+            picCircleRt(0).Image = RotatePic(imgPointer, proReckon(NumRpmMin, AngRpmMin, NumRpmMax, AngRpmMax, RT.RPM))
+            picCircleRt(1).Image = RotatePic(imgPointer, proReckon(NumTpsMin, AngTpsMin, NumTpsMax, AngTpsMax, RT.TpsCnt))
         ElseIf __IsA15() Then
             __CircleRtUpdate_A15()
         End If

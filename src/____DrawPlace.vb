@@ -260,12 +260,12 @@ Module ____DrawPlace
     End Sub
 
     Sub __SquareRtNoSize()
-        picSquareRtNo(0).Height = proReckonA(-14, 0.872 * JPG_HEIGHT, 126, 0.264 * JPG_HEIGHT, RT.GW)
-        picSquareRtNo(1).Height = proReckonA(-14, 0.872 * JPG_HEIGHT, 56, 0.264 * JPG_HEIGHT, RT.IAT)
-        picSquareRtNo(2).Height = proReckonA(0, 0.872 * JPG_HEIGHT, 120, 0.264 * JPG_HEIGHT, RT.MAP)
-        picSquareRtNo(3).Height = proReckonA(-10, 0.872 * JPG_HEIGHT, 60, 0.264 * JPG_HEIGHT, RT.IgnAngle)
-        picSquareRtNo(4).Height = proReckonA(0, 0.872 * JPG_HEIGHT, 16, 0.264 * JPG_HEIGHT, RT.OilSum)
-        picSquareRtNo(5).Height = proReckonA(0, 0.872 * JPG_HEIGHT, 16, 0.264 * JPG_HEIGHT, RT.vBt)
+        picSquareRtNo(0).Height = proReckonA(EctMin, 0.872 * JPG_HEIGHT, EctMax, 0.264 * JPG_HEIGHT, RT.GW)
+        picSquareRtNo(1).Height = proReckonA(IatMin, 0.872 * JPG_HEIGHT, IatMax, 0.264 * JPG_HEIGHT, RT.IAT)
+        picSquareRtNo(2).Height = proReckonA(MapMin, 0.872 * JPG_HEIGHT, MapMax, 0.264 * JPG_HEIGHT, RT.MAP)
+        picSquareRtNo(3).Height = proReckonA(IgnMinTab, 0.872 * JPG_HEIGHT, IgnMaxTab, 0.264 * JPG_HEIGHT, RT.IgnAngle)
+        picSquareRtNo(4).Height = proReckonA(InjMinTab, 0.872 * JPG_HEIGHT, InjMaxTab, 0.264 * JPG_HEIGHT, RT.OilSum)
+        picSquareRtNo(5).Height = proReckonA(BtMin, 0.872 * JPG_HEIGHT, BtMax, 0.264 * JPG_HEIGHT, RT.vBt)
     End Sub
 
     Sub __PlaceSquareRtA15(ByVal iObj As PictureBox, ByVal SumWidth As Single, ByVal iWitdh As Single)

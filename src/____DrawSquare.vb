@@ -23,8 +23,8 @@ Module ____DrawSquare
             ' Matching is on the exact name string. An unmatched name leaves through Case Else and
             ' draws nothing.
             Case SquareBack.ECT.ToString
-                yMin = -14
-                yMax = 126
+                yMin = EctMin
+                yMax = EctMax
                 RtNameStr = "ECT"
                 ' One checkbox switches both temperature gauges, ECT and IAT, to show volts.
                 If FrmMain.ChkGwVoltage.Checked Then
@@ -35,8 +35,8 @@ Module ____DrawSquare
                     UnitStr = "℃"
                 End If
             Case NameSquareBack(SquareBack.IAT)
-                yMin = -14
-                yMax = 56
+                yMin = IatMin
+                yMax = IatMax
                 RtNameStr = "IAT"
                 If FrmMain.ChkGwVoltage.Checked Then
                     Dat = To4String(RT.vIat)
@@ -46,8 +46,8 @@ Module ____DrawSquare
                     UnitStr = "℃"
                 End If
             Case NameSquareBack(SquareBack.MAP)
-                yMin = 0
-                yMax = 120
+                yMin = MapMin
+                yMax = MapMax
                 RtNameStr = "MAP"
                 If FrmMain.ChkMapVoltage.Checked Then
                     Dat = To4String(RT.vMap)
@@ -57,20 +57,20 @@ Module ____DrawSquare
                     UnitStr = "KPa"
                 End If
             Case NameSquareBack(SquareBack.IGN)
-                yMin = -10
-                yMax = 60
+                yMin = IgnMinTab
+                yMax = IgnMaxTab
                 RtNameStr = "IGN"
                 Dat = To4String(RT.IgnAngle)
                 UnitStr = "∠°"
             Case NameSquareBack(SquareBack.INJ)
-                yMin = 0
-                yMax = 16
+                yMin = InjMinTab
+                yMax = InjMaxTab
                 RtNameStr = "INJ"
                 Dat = To4String(RT.OilSum)
                 UnitStr = "ms"
             Case NameSquareBack(SquareBack.BT)
-                yMin = 0
-                yMax = 16
+                yMin = BtMin
+                yMax = BtMax
                 RtNameStr = "Battery"
                 Dat = To4String(RT.vBt)
                 UnitStr = "V"
@@ -87,7 +87,7 @@ Module ____DrawSquare
         Dim yMin As Double = 0
         Dim yMax As Double = 0                                          '数字区域的下界。
         Dim Dat As Single = 0
-        Dim Tat As Single = 0                                           '代入文字区域的实数据
+        Dim BarDat As Single = 0                                           '代入文字区域的实数据
 
         g.ResetTransform()                                              '1）初始化Grahpics类
         g.TranslateTransform(1, 0)
@@ -96,12 +96,12 @@ Module ____DrawSquare
 
         Select Case Obj                                                 '以传进的名称作为筛选条件。
             Case SquareBack.ECT.ToString
-                yMin = -14
-                yMax = 126
+                yMin = EctMin
+                yMax = EctMax
                 RtNameStr = "ECT"
-                ' Tat always takes the engineering value, even when the text shows volts, so the
+                ' BarDat always takes the engineering value, even when the text shows volts, so the
                 ' bar stays on the gauge's own scale.
-                Tat = RT.GW
+                BarDat = RT.GW
                 If FrmMain.ChkGwVoltage.Checked Then
                     Dat = To4String(RT.vEct)
                     UnitStr = "V"
@@ -110,8 +110,8 @@ Module ____DrawSquare
                     UnitStr = "℃"
                 End If
             Case NameSquareBack(SquareBack.IAT)
-                yMin = -14
-                yMax = 56
+                yMin = IatMin
+                yMax = IatMax
                 RtNameStr = "IAT"
                 If FrmMain.ChkGwVoltage.Checked Then
                     Dat = To4String(RT.vIat)
@@ -120,10 +120,10 @@ Module ____DrawSquare
                     Dat = RT.IAT.ToString
                     UnitStr = "℃"
                 End If
-                Tat = RT.IAT
+                BarDat = RT.IAT
             Case NameSquareBack(SquareBack.MAP)
-                yMin = 0
-                yMax = 120
+                yMin = MapMin
+                yMax = MapMax
                 RtNameStr = "MAP"
                 If FrmMain.ChkMapVoltage.Checked Then
                     Dat = To4String(RT.vMap)
@@ -132,34 +132,34 @@ Module ____DrawSquare
                     Dat = RT.MAP.ToString
                     UnitStr = "KPa"
                 End If
-                Tat = RT.MAP
+                BarDat = RT.MAP
             Case NameSquareBack(SquareBack.IGN)
-                yMin = -10
-                yMax = 60
+                yMin = IgnMinTab
+                yMax = IgnMaxTab
                 RtNameStr = "IGN"
                 Dat = To4String(RT.IgnAngle)
                 UnitStr = "∠°"
-                Tat = RT.IgnAngle
+                BarDat = RT.IgnAngle
             Case NameSquareBack(SquareBack.INJ)
-                yMin = 0
-                yMax = 16
+                yMin = InjMinTab
+                yMax = InjMaxTab
                 RtNameStr = "INJ"
                 Dat = To4String(RT.OilSum)
                 UnitStr = "ms"
-                Tat = RT.OilSum
+                BarDat = RT.OilSum
             Case NameSquareBack(SquareBack.BT)
-                yMin = 0
-                yMax = 16
+                yMin = BtMin
+                yMax = BtMax
                 RtNameStr = "Battery"
                 Dat = To4String(RT.vBt)
                 UnitStr = "V"
-                Tat = RT.vBt
+                BarDat = RT.vBt
             Case Else
                 Exit Sub
         End Select
         ' This draws only the red bar with no background, so the gauge from __SquareBackGroup must
         ' already be on the surface.
-        __DrawJpgSquareBar(g, yMin, yMax, Tat)                            '绘制方格指针表
+        __DrawJpgSquareBar(g, yMin, yMax, BarDat)                            '绘制方格指针表
         ' The value row starts at SquareScaleHeight + 18, overlapping the name row by 2 pixels.
         __DrawRectangleString(g, SquareScaleHeight + 20 - 2, To4String(Dat) & UnitStr)         '绘制黄色背景上的字符
     End Sub
@@ -292,7 +292,7 @@ Module ____DrawSquare
             ' labels -14, 4, 21, 38 and 56.
             e.DrawString(Math.Round(barNumber, 0),
             font_Tab,
-            penStringRedleo,
+            brushStringRedleo,
             New Rectangle(0, barHeight - 10, rectX_Yellow, 20),
             sf)
             sf.Dispose()
@@ -313,8 +313,8 @@ Module ____DrawSquare
 
         Select Case Obj         '以传进的名称作为筛选条件。
             Case SquareBack.ECT.ToString
-                yMin = -14
-                yMax = 126
+                yMin = EctMin
+                yMax = EctMax
                 RtNameStr = "ECT"
                 If FrmMain.ChkGwVoltage.Checked Then
                     UnitStr = To4String(RT.vEct) & "V"
@@ -322,8 +322,8 @@ Module ____DrawSquare
                     UnitStr = RT.GW.ToString & "℃"
                 End If
             Case NameSquareBack(SquareBack.IAT)
-                yMin = -14
-                yMax = 56
+                yMin = IatMin
+                yMax = IatMax
                 RtNameStr = "IAT"
                 If FrmMain.ChkGwVoltage.Checked Then
                     UnitStr = To4String(RT.vIat) & "V"
@@ -331,8 +331,8 @@ Module ____DrawSquare
                     UnitStr = RT.IAT.ToString & "℃"
                 End If
             Case NameSquareBack(SquareBack.MAP)
-                yMin = 0
-                yMax = 120
+                yMin = MapMin
+                yMax = MapMax
                 RtNameStr = "MAP"
                 If FrmMain.ChkMapVoltage.Checked Then
                     UnitStr = To4String(RT.vMap) & "V"
@@ -340,18 +340,18 @@ Module ____DrawSquare
                     UnitStr = RT.MAP.ToString & "KPa"
                 End If
             Case NameSquareBack(SquareBack.IGN)
-                yMin = -10
-                yMax = 60
+                yMin = IgnMinTab
+                yMax = IgnMaxTab
                 RtNameStr = "IGN"
                 UnitStr = To4String(RT.IgnAngle) & "∠°"
             Case NameSquareBack(SquareBack.INJ)
-                yMin = 0
-                yMax = 16
+                yMin = InjMinTab
+                yMax = InjMaxTab
                 RtNameStr = "INJ"
                 UnitStr = To4String(RT.OilSum) & "ms"
             Case NameSquareBack(SquareBack.BT)
-                yMin = 0
-                yMax = 16
+                yMin = BtMin
+                yMax = BtMax
                 RtNameStr = "Battery"
                 UnitStr = To4String(RT.vBt) & "V"
             Case Else
