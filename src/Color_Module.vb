@@ -92,7 +92,7 @@ Module Color_Module
                     dgv(iCol, iRow).Value = Math.Round(Math.Min(Math.Max(Value, NumAfrMin), NumAfrMax), 2)
                     Exit Sub
                 Case ObjName(.Dgv_Idle_Limit1), ObjName(.Dgv_Option)
-                    If iCol Mod 3 = 1 Then WrDgvIdeLimit(dgv, Int(iCol / 3) * dgv.RowCount + iRow, 1, Value)
+                    If iCol Mod 3 = 1 Then WrDgvIdleLimit(dgv, Int(iCol / 3) * dgv.RowCount + iRow, 1, Value)
                     Exit Sub
             End Select
         End With

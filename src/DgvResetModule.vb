@@ -173,10 +173,10 @@ Module DgvResetModule
             proAddNum(.Dgv_Ign_Angle3, 2.0F, False)
             proAddNum(.Dgv_Ign_Angle4, 3.0F, False)
             ' Table 1 gets 10500, while tables 2 to 4 get 14500.
-            WrDgvIdeLimit(.Dgv_Idle_Limit1, 3, 1, 10500)
-            WrDgvIdeLimit(.Dgv_Idle_Limit2, 3, 1, 14500)
-            WrDgvIdeLimit(.Dgv_Idle_Limit3, 3, 1, 14500)
-            WrDgvIdeLimit(.Dgv_Idle_Limit4, 3, 1, 14500)
+            WrDgvIdleLimit(.Dgv_Idle_Limit1, 3, 1, 10500)
+            WrDgvIdleLimit(.Dgv_Idle_Limit2, 3, 1, 14500)
+            WrDgvIdleLimit(.Dgv_Idle_Limit3, 3, 1, 14500)
+            WrDgvIdleLimit(.Dgv_Idle_Limit4, 3, 1, 14500)
         End With
     End Sub
 
@@ -204,7 +204,7 @@ Module DgvResetModule
                 If ObjTo Is Nothing Then Exit Sub
                 If proIfDgvIdle() Then
                     For i As Integer = 0 To Obj.RowCount * 3 - 1
-                        WrDgvIdeLimit(ObjTo, i, 1, proRdDgv3(Obj, i))
+                        WrDgvIdleLimit(ObjTo, i, 1, proRdDgv3(Obj, i))
                     Next
                 Else
                     For i As Integer = 0 To Obj.RowCount - 1

@@ -123,10 +123,10 @@ Module Initialise_Res1
     Public Sub proIdleLimitUnit(ByVal n As Integer, ByVal s2 As String)
         With FrmMain
             ' The same row n gets the same unit in all four idle limit grids.
-            WrDgvIdeLimit(.Dgv_Idle_Limit1, n, 2, s2)
-            WrDgvIdeLimit(.Dgv_Idle_Limit2, n, 2, s2)
-            WrDgvIdeLimit(.Dgv_Idle_Limit3, n, 2, s2)
-            WrDgvIdeLimit(.Dgv_Idle_Limit4, n, 2, s2)
+            WrDgvIdleLimit(.Dgv_Idle_Limit1, n, 2, s2)
+            WrDgvIdleLimit(.Dgv_Idle_Limit2, n, 2, s2)
+            WrDgvIdleLimit(.Dgv_Idle_Limit3, n, 2, s2)
+            WrDgvIdleLimit(.Dgv_Idle_Limit4, n, 2, s2)
         End With
     End Sub
 
@@ -154,23 +154,23 @@ Module Initialise_Res1
     Public Sub proResetUnit()
         With FrmMain
             '四位 单位
-            WrDgvIdeLimit(.Dgv_Option, 8, 2, "V")
-            WrDgvIdeLimit(.Dgv_Option, 9, 2, "Second")
-            WrDgvIdeLimit(.Dgv_Option, 10, 2, "RPM")
-            WrDgvIdeLimit(.Dgv_Option, 12, 2, "RPM")
-            WrDgvIdeLimit(.Dgv_Option, 13, 2, "STEP")
-            WrDgvIdeLimit(.Dgv_Option, 14, 2, "STEP")
-            WrDgvIdeLimit(.Dgv_Option, 15, 2, "STEP")
-            WrDgvIdeLimit(.Dgv_Option, 11, 2, "%")
+            WrDgvIdleLimit(.Dgv_Option, 8, 2, "V")
+            WrDgvIdleLimit(.Dgv_Option, 9, 2, "Second")
+            WrDgvIdleLimit(.Dgv_Option, 10, 2, "RPM")
+            WrDgvIdleLimit(.Dgv_Option, 12, 2, "RPM")
+            WrDgvIdleLimit(.Dgv_Option, 13, 2, "STEP")
+            WrDgvIdleLimit(.Dgv_Option, 14, 2, "STEP")
+            WrDgvIdleLimit(.Dgv_Option, 15, 2, "STEP")
+            WrDgvIdleLimit(.Dgv_Option, 11, 2, "%")
             '四位 单位 COMPLETE = 16
-            WrDgvIdeLimit(.Dgv_Option, 0, 2, "V")
-            WrDgvIdeLimit(.Dgv_Option, 1, 2, "V")
-            WrDgvIdeLimit(.Dgv_Option, 4, 2, "∠°")
-            WrDgvIdeLimit(.Dgv_Option, 5, 2, "ms")
-            WrDgvIdeLimit(.Dgv_Option, 2, 2, "ms")
-            WrDgvIdeLimit(.Dgv_Option, 3, 2, "ms")
-            WrDgvIdeLimit(.Dgv_Option, 6, 2, "STEP")
-            WrDgvIdeLimit(.Dgv_Option, 7, 2, "°C")
+            WrDgvIdleLimit(.Dgv_Option, 0, 2, "V")
+            WrDgvIdleLimit(.Dgv_Option, 1, 2, "V")
+            WrDgvIdleLimit(.Dgv_Option, 4, 2, "∠°")
+            WrDgvIdleLimit(.Dgv_Option, 5, 2, "ms")
+            WrDgvIdleLimit(.Dgv_Option, 2, 2, "ms")
+            WrDgvIdleLimit(.Dgv_Option, 3, 2, "ms")
+            WrDgvIdleLimit(.Dgv_Option, 6, 2, "STEP")
+            WrDgvIdleLimit(.Dgv_Option, 7, 2, "°C")
 
             proIdleLimitUnit(0, "RPM")
             proIdleLimitUnit(1, "RPM")

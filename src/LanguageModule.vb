@@ -127,12 +127,12 @@ Module LanguageModule
     ''' <summary>
     ''' The same values are written to all four idle limit grids, set 1 to 4.
     ''' </summary>
-    Public Sub WrDgvIdeLimit_Eight(ByVal n As Byte, ByVal nTyte As Byte, ByVal s As String)
+    Public Sub WrDgvIdleLimit_Eight(ByVal n As Byte, ByVal nTyte As Byte, ByVal s As String)
         With FrmMain
-            WrDgvIdeLimit(.Dgv_Idle_Limit1, n, nTyte, s)
-            WrDgvIdeLimit(.Dgv_Idle_Limit2, n, nTyte, s)
-            WrDgvIdeLimit(.Dgv_Idle_Limit3, n, nTyte, s)
-            WrDgvIdeLimit(.Dgv_Idle_Limit4, n, nTyte, s)
+            WrDgvIdleLimit(.Dgv_Idle_Limit1, n, nTyte, s)
+            WrDgvIdleLimit(.Dgv_Idle_Limit2, n, nTyte, s)
+            WrDgvIdleLimit(.Dgv_Idle_Limit3, n, nTyte, s)
+            WrDgvIdleLimit(.Dgv_Idle_Limit4, n, nTyte, s)
         End With
     End Sub
 

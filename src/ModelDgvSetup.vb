@@ -3,30 +3,30 @@ Module ModelDgvSetup
         With FrmMain
             Select Case i
                 Case 9
-                    WrDgvIdeLimit(Obj, i, 1, To4String(Second_Or_200ms(Dat, True)))
+                    WrDgvIdleLimit(Obj, i, 1, To4String(Second_Or_200ms(Dat, True)))
                 Case 0, 1, 8
-                    WrDgvIdeLimit(Obj, i, 1, To4String(NumberToVoltage(Dat) * 4))
+                    WrDgvIdleLimit(Obj, i, 1, To4String(NumberToVoltage(Dat) * 4))
                 Case 10, 12
-                    WrDgvIdeLimit(Obj, i, 1, To4String(__RpmDiv50(Dat, False)))
+                    WrDgvIdleLimit(Obj, i, 1, To4String(__RpmDiv50(Dat, False)))
                 Case 11
-                    WrDgvIdeLimit(Obj, i, 1, To4String(__100To128(Dat, False)))
+                    WrDgvIdleLimit(Obj, i, 1, To4String(__100To128(Dat, False)))
                 Case 4
                     ' The +64 undoes the -64 that proOptionToProgram applies to index 4.
                     Dat = Ign_EcuToPc(Dat + 64, True)
-                    WrDgvIdeLimit(Obj, i, 1, Dat)
+                    WrDgvIdleLimit(Obj, i, 1, Dat)
                 Case 2, 3, 5
                     Dat = Oil_EcuToPc(Dat, True)
-                    WrDgvIdeLimit(Obj, i, 1, Dat)
+                    WrDgvIdleLimit(Obj, i, 1, Dat)
                 Case 6, 13, 14, 15
                     ' Halved again on the way back in proOptionToProgram.
                     Dat *= 2
-                    WrDgvIdeLimit(Obj, i, 1, Dat)
+                    WrDgvIdleLimit(Obj, i, 1, Dat)
                 Case 7
                     Dat = NumberToVoltage(Dat * 4)
                     Dat = proEct_VoltageToTemp(Dat)
-                    WrDgvIdeLimit(Obj, i, 1, Dat)
+                    WrDgvIdleLimit(Obj, i, 1, Dat)
                 Case Else
-                    WrDgvIdeLimit(Obj, i, 1, 0)
+                    WrDgvIdleLimit(Obj, i, 1, 0)
             End Select
         End With
     End Sub
@@ -34,11 +34,11 @@ Module ModelDgvSetup
         With FrmMain
             Select Case i
                 Case 0, 1, 3, 4, 5, 7
-                    WrDgvIdeLimit(Obj, i, 1, CInt(Dat))
+                    WrDgvIdleLimit(Obj, i, 1, CInt(Dat))
                 Case 6
-                    WrDgvIdeLimit(Obj, i, 1, PCT_TrueOrFalse(Dat, False, True))
+                    WrDgvIdleLimit(Obj, i, 1, PCT_TrueOrFalse(Dat, False, True))
                 Case Else
-                    WrDgvIdeLimit(Obj, i, 1, Dat)
+                    WrDgvIdleLimit(Obj, i, 1, Dat)
             End Select
         End With
     End Sub
@@ -47,7 +47,7 @@ Module ModelDgvSetup
     ''' i = 10 goes to columns 3–5, row 2. RowCount 0 divides by zero, and column or row indexes
     ''' above 255 overflow Byte.
     ''' </summary>
-    Public Sub WrDgvIdeLimit(Obj As DataGridView, i As Byte, DatType As Byte, s As String)
+    Public Sub WrDgvIdleLimit(Obj As DataGridView, i As Byte, DatType As Byte, s As String)
         Dim RowCnt As Byte = Obj.RowCount
         Dim ColIdx As Byte = Int(i / RowCnt) * 3
         Dim RowIdx As Byte = Int(i Mod RowCnt)
@@ -62,7 +62,7 @@ Module ModelDgvSetup
         End Select
     End Sub
     Public Function proRdDgv3(Obj As DataGridView, nSet As Byte) As String
-        ' Reads the value column, using the same layout as WrDgvIdeLimit.
+        ' Reads the value column, using the same layout as WrDgvIdleLimit.
         Dim ColIdx As Byte = Int(nSet / Obj.RowCount) * 3 + 1
         Dim RowIdx As Byte = Int(nSet Mod Obj.RowCount)
         Return Obj(ColIdx, RowIdx).Value

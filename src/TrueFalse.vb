@@ -14,9 +14,9 @@ Module TrueFalse
     '-------------Ign--------------'
     Public Function Ign_TrueFalse(Dat As Single, B As Boolean) As Single
         If B Then
-            Ign_TrueFalse = Math.Round(Dat * 360 / 256, 1)
+            Ign_TrueFalse = Math.Round(Dat * T360 / 256, 1)
         Else
-            Ign_TrueFalse = Math.Round(Dat * 256 / 360, 1)
+            Ign_TrueFalse = Math.Round(Dat * 256 / T360, 1)
         End If
     End Function
     Public Function Ign_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
@@ -36,7 +36,7 @@ Module TrueFalse
     '------PctToEcu0-----'
     Public Function EctInj_TrueFalse(Dat As Single, B As Boolean) As Single
         ' Unlike Oil_TrueFalse, the result is rounded to a whole number: 64 → 50 when B is True.
-        If B Then Dat = Dat * 50 / 64 Else Dat = Dat / 50 * 64
+        If B Then Dat = Dat * 50 / ECT_INJ_UNIT Else Dat = Dat / 50 * ECT_INJ_UNIT
         EctInj_TrueFalse = CInt(Dat)
     End Function
     Public Function PCT_TrueOrFalse(Dat As Single, NowTrueOrFalse As Boolean, AimTrueOrFalse As Boolean) As Single
@@ -87,16 +87,16 @@ Module TrueFalse
     Public Function OilAngle_TrueFalse(Dat As Single, B As Boolean) As Single
         If B Then
             ' Whole units here, whereas Ign_TrueFalse keeps one decimal.
-            OilAngle_TrueFalse = CInt(Dat * 360 / 256)
+            OilAngle_TrueFalse = CInt(Dat * T360 / OilAngleUnit)
         Else
-            OilAngle_TrueFalse = CInt(Dat * 256 / 360)
+            OilAngle_TrueFalse = CInt(Dat * OilAngleUnit / T360)
         End If
     End Function
     Public Function Oil_TrueFalse(Dat As Single, B As Boolean) As Single
         If B Then
-            Oil_TrueFalse = Dat * 64 / 50
+            Oil_TrueFalse = Dat * InjUnit / 50
         Else
-            Oil_TrueFalse = Dat * 50 / 64
+            Oil_TrueFalse = Dat * 50 / InjUnit
         End If
     End Function
     Public Function Oil_PcToEcu(Dat As Single, B As Boolean) As Single

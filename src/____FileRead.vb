@@ -93,20 +93,20 @@ Module ____FileRead
                     s1 = CSng(Math.Round(s1, 2))
                     If bAll = True Then
                         If ObjName(Obj) <> ObjName(FrmMain.Dgv_Option) Or FileVer >= 9.2 Then
-                            Call WrDgvIdeLimit(Obj, CByte(n), 1, CStr(s1))
+                            Call WrDgvIdleLimit(Obj, CByte(n), 1, CStr(s1))
                         Else
                             ' In Dgv_Option files older than 9.2, value 6 is discarded and value 8
                             ' is written to slot 7, replacing value 7.
                             If n = 8 Then
-                                Call WrDgvIdeLimit(Obj, 7, 1, CStr(s1))
+                                Call WrDgvIdleLimit(Obj, 7, 1, CStr(s1))
                             ElseIf n = 6 Then
 
                             Else
-                                Call WrDgvIdeLimit(Obj, CByte(n), 1, CStr(s1))
+                                Call WrDgvIdleLimit(Obj, CByte(n), 1, CStr(s1))
                             End If
                         End If
                     Else
-                        Call WrDgvIdeLimit(ImpDgvTo, CByte(n), 1, CStr(s1))
+                        Call WrDgvIdleLimit(ImpDgvTo, CByte(n), 1, CStr(s1))
                     End If
                 Next
 

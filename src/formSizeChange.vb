@@ -68,9 +68,9 @@ Module formSizeChange
                 If TypeOf ACtrl Is DataGridView Then
                     proDgv(ACtrl, Nothing)
                 ElseIf TypeOf ACtrl Is GroupBox Then
-                    For Each AAA In ACtrl.Controls
-                        If TypeOf AAA Is DataGridView Then
-                            proDgv(AAA, ACtrl)
+                    For Each InnerCtrl In ACtrl.Controls
+                        If TypeOf InnerCtrl Is DataGridView Then
+                            proDgv(InnerCtrl, ACtrl)
                         End If
                     Next
                 End If
@@ -196,17 +196,17 @@ Module formSizeChange
                 iGrp.Height = DGV_HIGHT * 3 + 2
             End If
             ' The check boxes sit 2 px above the group's top edge, inside the caption band.
-            Dim Topp = -2
+            Dim nChkTop = -2
             If iGrp.Name = GrpAutoShift.Name Then
                 ' The Ign box is 10 px from the right edge and the Inj box is one box width plus 5
                 ' px to its left; both use the width of box 1.
-                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 10
-                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn(1).Width - 5
+                Dim nIgnLeft As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 10
+                Dim nInjLeft As Integer = nIgnLeft - AutoShift_ChkIgn(1).Width - 5
                 For i As Integer = 1 To 4
-                    AutoShift_ChkIgn(i).top = Topp
-                    AutoShift_ChkIgn(i).left = LLL
-                    AutoShift_ChkInj(i).top = Topp
-                    AutoShift_ChkInj(i).left = LLL2
+                    AutoShift_ChkIgn(i).top = nChkTop
+                    AutoShift_ChkIgn(i).left = nIgnLeft
+                    AutoShift_ChkInj(i).top = nChkTop
+                    AutoShift_ChkInj(i).left = nInjLeft
                     Dgv_AutoShift(i).Item(0, 0).Value = "Data"
                     Dgv_AutoShift(i).Columns(0).HeaderCell.Value = "Name"
                 Next
@@ -248,16 +248,16 @@ Module formSizeChange
             iGrp.Height = DGV_HIGHT * (iDgv.RowCount + 2) + 2
             Dim LL As Integer = DGV_HIGHT
             If iGrp.Name = GrpAutoShift.Name Then
-                Dim LLL As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 20
-                Dim LLL2 As Integer = LLL - AutoShift_ChkIgn(1).Width - 5
+                Dim nIgnLeft As Integer = iGrp.Width - AutoShift_ChkIgn(1).Width - 20
+                Dim nInjLeft As Integer = nIgnLeft - AutoShift_ChkIgn(1).Width - 5
                 For i As Integer = 1 To 4
                     __A15_SetTabFont(AutoShift_ChkIgn(i))
                     __A15_SetTabFont(AutoShift_ChkInj(i))
                     ' Box bottoms line up with the first DGV_HIGHT band.
                     AutoShift_ChkIgn(i).top = LL - AutoShift_ChkIgn(i).Height
-                    AutoShift_ChkIgn(i).left = LLL
+                    AutoShift_ChkIgn(i).left = nIgnLeft
                     AutoShift_ChkInj(i).top = LL - AutoShift_ChkIgn(i).Height
-                    AutoShift_ChkInj(i).left = LLL2
+                    AutoShift_ChkInj(i).left = nInjLeft
                     Dgv_AutoShift(i).Item(0, 0).Value = "Data"
                     Dgv_AutoShift(i).Columns(0).HeaderCell.Value = "Name"
                 Next

@@ -123,7 +123,7 @@ Public Class TransferTests
         SetCell(Function() Ui.Main.Dgv_Ign_Time3, 3.52, 7)
         SetCell(Function() Ui.Main.Dgv_Oil_Time4, 6, 2, 3)
         ' Option 11 (0 to 25 in steps of 25/128): 12.5 is stored as 64.
-        Ui.Run(Sub() WrDgvIdeLimit(Ui.Main.Dgv_Option, 11, 1, "12.5"))
+        Ui.Run(Sub() WrDgvIdleLimit(Ui.Main.Dgv_Option, 11, 1, "12.5"))
         Dim ended = Later(Sub() Ui.Main.menuWrAll.PerformClick())
         Press("Yes")
         Assert.True(Done(ended))
@@ -132,7 +132,7 @@ Public Class TransferTests
         Assert.Equal("12 13 14 15 16 17 18 19 22 24 26 28 32 34 36 38 42 44 46 48 52 54 56 58 62 64 66 68 72 80 90 A0", String.Join(" ", pages))
         SetCell(Function() Ui.Main.Dgv_Ign_Time3, 0, 7)
         SetCell(Function() Ui.Main.Dgv_Oil_Time4, 0, 2, 3)
-        Ui.Run(Sub() WrDgvIdeLimit(Ui.Main.Dgv_Option, 11, 1, "0"))
+        Ui.Run(Sub() WrDgvIdleLimit(Ui.Main.Dgv_Option, 11, 1, "0"))
         ended = Later(Sub() Ui.Main.tspBtnReadAll.PerformClick())
         Press("Yes")
         Assert.True(Done(ended))
