@@ -30,7 +30,7 @@ Module KeyDown
     End Sub
 
     ''' <summary>
-    ''' Q/F9 and W/F10 open the AFR tables and E opens Initialise_Res1; any other key is ignored.
+    ''' Q/F9 and W/F10 open the AFR tables and E brings the main window back; any other key is ignored.
     ''' </summary>
     Public Sub proFormSwitch(ByVal e As System.Windows.Forms.KeyEventArgs)
         Select Case e.KeyCode

@@ -108,7 +108,7 @@ Module ____A15_DrawAddControl
         For I = 0 To 4
             ____A15DrawTypeDef.A15_More_Copy(I) = New ToolStripMenuItem
             ' The sub-menus hang off fixed entries of A15_More_tsmi: 0 reset, 1 port box, 2 copy,
-            ' 3 test injector, 4 AFR. The loop at 89 must therefore run first, and the enum order
+            ' 3 test injector, 4 AFR. The More loop above must therefore run first, and the enum order
             ' must keep these positions.
             ____A15DrawTypeDef.A15_More_tsmi(2).DropDownItems.Add(____A15DrawTypeDef.A15_More_Copy(I))
             ' Every capital T in the enum name becomes a dot in the shown text. The Name keeps the
@@ -327,7 +327,7 @@ Module ____A15_DrawAddControl
         __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(10), My.Resources.A15_Fun_Parameter, 10)
         __A15_PlaceFunBtn(____A15DrawTypeDef.A15_FunBtn(11), My.Resources.A15_Fun_Info, 11)
 
-        ' This call must stay before the dials at 324, because __ResetCircleBackA15 reads
+        ' This call must stay before the dials are placed, because __ResetCircleBackA15 reads
         ' FrmMain.tspAddSub.Top and Height to centre them.
         ____A15_Place.__A15_tspAddSub_AFR_Place()
 
