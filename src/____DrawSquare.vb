@@ -80,7 +80,7 @@ Module ____DrawSquare
         ' The red top band is SquareScaleHeight tall. The name goes in the 20-pixel row just below it, at
         ' y = SquareScaleHeight.
         __DrawJpgSquareScale(g, yMin, yMax)                            '绘制方格指针表
-        __DrawSquareNameString(g, SquareScaleHeight, RtNameStr)                                    '绘制黄色背景上的字符
+        __DrawRectangleString(g, SquareScaleHeight, RtNameStr)                                    '绘制黄色背景上的字符
     End Sub
 
     Public Sub __SquareRtGroup(g As Graphics, Obj As String)
@@ -178,19 +178,6 @@ Module ____DrawSquare
         sf.Dispose()
     End Sub
 
-    Public Sub __DrawSquareNameString(e As Graphics, y As Integer, s As String)
-        Dim sf As StringFormat = New StringFormat()
-        sf.Alignment = StringAlignment.Center
-        sf.LineAlignment = StringAlignment.Center
-
-        '绘制字符串 
-        e.DrawString(s,
-                fontMain,
-                Brushes.White,                                    '文字颜色
-                New Rectangle(0, y, SquareLength, 20),    '文字定位线。
-                 sf)
-        sf.Dispose()
-    End Sub
     ''' <summary>
     ''' JPG专用。  绘制一个竖置的方格。最大值在顶部。最小值在底部。
     ''' </summary>
